@@ -16,7 +16,7 @@ Public Class frmNames
         txtEastName.Text = ""
         ReDim Names(4)
         ' Button4_Click writes to this same path, so Load must have run before a save.
-        DataVariables.Path = DataVariables.CheckDirectory() & "\BidwhistPlayerNames.txt"
+        DataVariables.Path = DataVariables.CheckDirectory & "\BidwhistPlayerNames.txt"
         Fo = New Scripting.FileSystemObject
         ' With no saved names file yet, the boxes stay blank as cleared above.
         If Not Fo.FileExists(DataVariables.Path) Then Return

@@ -1,0 +1,6 @@
+Partial Module East
+    Public Sub EastP()
+        Throw New NotImplementedException("EastP")
+    End Sub
+
+End Module

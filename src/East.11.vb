@@ -1,0 +1,6 @@
+Partial Module East
+    Public Sub PlayEastCard()
+        Throw New NotImplementedException("PlayEastCard")
+    End Sub
+
+End Module

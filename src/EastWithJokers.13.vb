@@ -1,0 +1,6 @@
+Partial Module EastWithJokers
+    Public Sub EastPWithJokers()
+        Throw New NotImplementedException("EastPWithJokers")
+    End Sub
+
+End Module

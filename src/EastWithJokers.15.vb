@@ -1,0 +1,6 @@
+Partial Module EastWithJokers
+    Public Sub PlayEastCardWithJokers()
+        Throw New NotImplementedException("PlayEastCardWithJokers")
+    End Sub
+
+End Module

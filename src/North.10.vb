@@ -1,0 +1,6 @@
+Partial Module North
+    Public Sub NorthP()
+        Throw New NotImplementedException("NorthP")
+    End Sub
+
+End Module

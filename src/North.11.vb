@@ -1,0 +1,6 @@
+Partial Module North
+    Public Sub PlayNorthCard()
+        Throw New NotImplementedException("PlayNorthCard")
+    End Sub
+
+End Module

@@ -1,0 +1,6 @@
+Partial Module NorthWithJokers
+    Public Sub NorthPWithJokers()
+        Throw New NotImplementedException("NorthPWithJokers")
+    End Sub
+
+End Module
