@@ -6,8 +6,8 @@ Partial Public Class frmPlayTable
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The reload flag flips on every click; ReloadRound is set to 1 only when reloading switches
-    ''' on.
+    ''' The reload flag is turned on (with ReloadRound 1) unless it is already "Y", when it is turned
+    ''' off.
     ''' </summary>
     Private Sub Button9_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         TricksWonByNorthSouth = 0
@@ -23,7 +23,9 @@ Partial Public Class frmPlayTable
         RTU.Text = ""
         ' Repaints the cleared score boxes before NextDeal starts the next deal.
         Refresh()
-        If Reloading = "" Then
+        ' Load leaves Reloading "S" when the data folder already exists, so any value but "Y" turns
+        ' reloading on.
+        If Reloading <> "Y" Then
             Reloading = "Y"
             ReloadRound = 1
         Else
