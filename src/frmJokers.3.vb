@@ -1339,6 +1339,7 @@ NoReload:
         End If
         Action = "D"
         Call DealCards()
+        Call SaveRound()
 
 NoDeal:
         Me.Refresh()

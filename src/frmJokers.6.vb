@@ -86,7 +86,7 @@ Partial Public Class frmJokers
         ' when ShowButtons is "A" or "Y".
         If InTournament = "" Then
             CanReplayTournamentSets = ""
-            StartReplayTournament = 0
+            StartReplayTournament = ""
             lblTournament.Visible = False
             Button14.Visible = False
         Else
