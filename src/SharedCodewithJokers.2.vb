@@ -137,6 +137,8 @@ Partial Module SharedCodewithJokers
         I = 0
         Do While I < 6  'Save the east/west discarded kitty 
             SingleVal = DiscardedKittyPosition(I)
+            ' AdjustDeclarerSuitsWithJokers stores a discarded joker as "J" with position 1 or 2.
+            If DiscardedKittySuit(I) = "J" Then SingleVal = IIf(DiscardedKittyPosition(I) = 1, "A", "B")
             If DiscardedKittySuit(I) = "A" Then
                 SingleVal = "A"
                 DiscardedKittySuit(I) = "J"

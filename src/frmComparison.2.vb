@@ -16,11 +16,16 @@ Partial Public Class frmComparison
 #Region "Methods"
 
     ''' <summary>
-    ''' Builds all four grids from the field arrays, which must be filled first: twelve entries for
-    ''' the trick arrays and SS/SC, and six for KS/KC and DS/DC. It writes "T" back into the name
-    ''' arrays, so those arrays no longer hold their original letters after a call.
+    ''' Builds the four grids of one side (1 the master, 2 the alternative) from the field arrays,
+    ''' which must be filled first: twelve entries for the trick arrays and SS/SC, and six for KS/KC
+    ''' and DS/DC. It writes "T" back into the name arrays, so those arrays no longer hold their
+    ''' original letters after a call.
     ''' </summary>
-    Public Sub NewGrid()
+    Public Sub NewGrid(Optional ByVal Side As Integer = 1)
+        Dim Grid As DataGridView = DataGridView1, GridA As DataGridView = DataGridView1a, GridB As DataGridView = DataGridView1b, GridC As DataGridView = DataGridView1c
+        If Side = 2 Then
+            Grid = DataGridView2 : GridA = DataGridView2a : GridB = DataGridView2b : GridC = DataGridView2c
+        End If
 
         ' The icons are read once here. The CellFormatting handlers use these fields, not the
         ' picture boxes.
@@ -37,44 +42,44 @@ Partial Public Class frmComparison
             Exit Sub
         End Try
 
-        With Me.DataGridView1
+        With Grid
             ' Image columns sit at 0, 2, 4 and 6, each followed by a text column. The Rows.Add
             ' call below must pass its values in this same order.
             .Columns.AddRange(New DataGridViewColumn() {New DataGridViewImageColumn(), New DataGridViewTextBoxColumn(), New DataGridViewImageColumn(), New DataGridViewTextBoxColumn(), New DataGridViewImageColumn(), New DataGridViewTextBoxColumn(), New DataGridViewImageColumn(), New DataGridViewTextBoxColumn(), New DataGridViewTextBoxColumn(), New DataGridViewTextBoxColumn()})
             ' The formatting handler finds suit columns by these Name strings. Renaming one stops
             ' its letters being swapped for icons.
-            Me.DataGridView1.Columns(0).Name = "South Suit"
+            .Columns(0).Name = "South Suit"
             ' The suit column's header shows the player's name. The card column beside it has a
             ' blank header.
-            Me.DataGridView1.Columns(0).HeaderText = SouthName
-            Me.DataGridView1.Columns(0).Width = 50
-            Me.DataGridView1.Columns(1).Name = "South Card"
-            Me.DataGridView1.Columns(1).HeaderText = " "
-            Me.DataGridView1.Columns(1).Width = 30
-            Me.DataGridView1.Columns(2).Name = "West Suit"
-            Me.DataGridView1.Columns(2).HeaderText = WestName
-            Me.DataGridView1.Columns(2).Width = 50
-            Me.DataGridView1.Columns(3).Name = "West Card"
-            Me.DataGridView1.Columns(3).HeaderText = " "
-            Me.DataGridView1.Columns(3).Width = 30
-            Me.DataGridView1.Columns(4).Name = "North Suit"
-            Me.DataGridView1.Columns(4).HeaderText = NorthName
-            Me.DataGridView1.Columns(4).Width = 50
-            Me.DataGridView1.Columns(5).Name = "North Card"
-            Me.DataGridView1.Columns(5).HeaderText = " "
-            Me.DataGridView1.Columns(5).Width = 30
-            Me.DataGridView1.Columns(6).Name = "East Suit"
-            Me.DataGridView1.Columns(6).HeaderText = EastName
-            Me.DataGridView1.Columns(6).Width = 50
-            Me.DataGridView1.Columns(7).Name = "East Card"
-            Me.DataGridView1.Columns(7).HeaderText = " "
-            Me.DataGridView1.Columns(7).Width = 30
-            Me.DataGridView1.Columns(8).Name = "Lead By"
-            Me.DataGridView1.Columns(8).HeaderText = "Lead"
-            Me.DataGridView1.Columns(8).Width = 50
-            Me.DataGridView1.Columns(9).Name = "Won By"
-            Me.DataGridView1.Columns(9).HeaderText = "Won"
-            Me.DataGridView1.Columns(9).Width = 50
+            .Columns(0).HeaderText = SouthName
+            .Columns(0).Width = 50
+            .Columns(1).Name = "South Card"
+            .Columns(1).HeaderText = " "
+            .Columns(1).Width = 30
+            .Columns(2).Name = "West Suit"
+            .Columns(2).HeaderText = WestName
+            .Columns(2).Width = 50
+            .Columns(3).Name = "West Card"
+            .Columns(3).HeaderText = " "
+            .Columns(3).Width = 30
+            .Columns(4).Name = "North Suit"
+            .Columns(4).HeaderText = NorthName
+            .Columns(4).Width = 50
+            .Columns(5).Name = "North Card"
+            .Columns(5).HeaderText = " "
+            .Columns(5).Width = 30
+            .Columns(6).Name = "East Suit"
+            .Columns(6).HeaderText = EastName
+            .Columns(6).Width = 50
+            .Columns(7).Name = "East Card"
+            .Columns(7).HeaderText = " "
+            .Columns(7).Width = 30
+            .Columns(8).Name = "Lead By"
+            .Columns(8).HeaderText = "Lead"
+            .Columns(8).Width = 50
+            .Columns(9).Name = "Won By"
+            .Columns(9).HeaderText = "Won"
+            .Columns(9).Width = 50
 
             ' One row is added per trick, twelve in all.
             For I = 0 To 11
@@ -193,12 +198,12 @@ J13:
                 .Rows.Add(SName(I), SCard, WName(I), WCard, NName(I), NCard, EName(I), ECard, LeadBy, Wonby)
             Next I
         End With
-        With Me.DataGridView1a
+        With GridA
             .Columns.AddRange(New DataGridViewColumn() {New DataGridViewImageColumn(), New DataGridViewTextBoxColumn()})
-            Me.DataGridView1a.Columns(0).Name = "SS"
-            Me.DataGridView1a.Columns(0).Width = 35
-            Me.DataGridView1a.Columns(1).Name = "SC"
-            Me.DataGridView1a.Columns(1).Width = 30
+            .Columns(0).Name = "SS"
+            .Columns(0).Width = 35
+            .Columns(1).Name = "SC"
+            .Columns(1).Width = 30
             ' SS and SC are parallel arrays. SS gives the suit letter, or "A"/"B" for a joker. SC
             ' gives the CardArray index, which is used only when SS is not a joker.
             For I = 0 To 11
@@ -221,12 +226,12 @@ J13:
             Next I
 
         End With
-        With Me.DataGridView1b
+        With GridB
             .Columns.AddRange(New DataGridViewColumn() {New DataGridViewImageColumn(), New DataGridViewTextBoxColumn()})
-            Me.DataGridView1b.Columns(0).Name = "KS"
-            Me.DataGridView1b.Columns(0).Width = 35
-            Me.DataGridView1b.Columns(1).Name = "KC"
-            Me.DataGridView1b.Columns(1).Width = 30
+            .Columns(0).Name = "KS"
+            .Columns(0).Width = 35
+            .Columns(1).Name = "KC"
+            .Columns(1).Width = 30
             ' KS/KC and DS/DC have six entries each, against twelve for SS/SC.
             For I = 0 To 5
 
@@ -247,12 +252,12 @@ J13:
             Next I
 
         End With
-        With Me.DataGridView1c
+        With GridC
             .Columns.AddRange(New DataGridViewColumn() {New DataGridViewImageColumn(), New DataGridViewTextBoxColumn()})
-            Me.DataGridView1c.Columns(0).Name = "DS"
-            Me.DataGridView1c.Columns(0).Width = 35
-            Me.DataGridView1c.Columns(1).Name = "DC"
-            Me.DataGridView1c.Columns(1).Width = 30
+            .Columns(0).Name = "DS"
+            .Columns(0).Width = 35
+            .Columns(1).Name = "DC"
+            .Columns(1).Width = 30
             For I = 0 To 5
 
                 If DS(I) = "A" Then
@@ -280,17 +285,18 @@ J13:
     ''' </summary>
     Private Sub dataGridView1_CellFormatting(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) _
-        Handles DataGridView1.CellFormatting
+        Handles DataGridView1.CellFormatting, DataGridView2.CellFormatting
+        Dim Grid As DataGridView = CType(sender, DataGridView)
 
         Dim formattedValue As String
-        If DataGridView1.Columns(e.ColumnIndex).Name.Equals("South Suit") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("South Suit") Then
             formattedValue = TryCast(e.Value, String)
             ' Only a string still needs mapping. Any other value ends the handler, and no later
             ' column test could match this cell anyway.
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = DataGridView1(e.ColumnIndex, e.RowIndex)
+            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
             CellC.ToolTipText = formattedValue
 
             Select Case formattedValue
@@ -306,12 +312,12 @@ J13:
                     e.Value = Trash
             End Select
         End If
-        If DataGridView1.Columns(e.ColumnIndex).Name.Equals("West Suit") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("West Suit") Then
             formattedValue = TryCast(e.Value, String)
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = DataGridView1(e.ColumnIndex, e.RowIndex)
+            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
             CellC.ToolTipText = formattedValue
 
             Select Case formattedValue
@@ -327,12 +333,12 @@ J13:
                     e.Value = Trash
             End Select
         End If
-        If DataGridView1.Columns(e.ColumnIndex).Name.Equals("North Suit") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("North Suit") Then
             formattedValue = TryCast(e.Value, String)
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = DataGridView1(e.ColumnIndex, e.RowIndex)
+            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
             CellC.ToolTipText = formattedValue
 
             Select Case formattedValue
@@ -348,12 +354,12 @@ J13:
                     e.Value = Trash
             End Select
         End If
-        If DataGridView1.Columns(e.ColumnIndex).Name.Equals("East Suit") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("East Suit") Then
             formattedValue = TryCast(e.Value, String)
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = DataGridView1(e.ColumnIndex, e.RowIndex)
+            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
             CellC.ToolTipText = formattedValue
 
             Select Case formattedValue
@@ -372,7 +378,7 @@ J13:
 
         ' The lead and won cells hold the player names set in NewGrid. Only a value of exactly
         ' "S", "W", "N" or "E" is replaced by a compass name; anything else is shown as stored.
-        If DataGridView1.Columns(e.ColumnIndex).Name.Equals("Lead By") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("Lead By") Then
             Dim FV As String = TryCast(e.Value, String)
 
             Select Case FV
@@ -386,7 +392,7 @@ J13:
                     e.Value = "East"
             End Select
         End If
-        If DataGridView1.Columns(e.ColumnIndex).Name.Equals("Won By") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("Won By") Then
             Dim FV As String = TryCast(e.Value, String)
 
             Select Case FV
@@ -408,15 +414,16 @@ J13:
     ''' </summary>
     Private Sub dataGridView1a_CellFormatting(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) _
-    Handles DataGridView1a.CellFormatting
+    Handles DataGridView1a.CellFormatting, DataGridView2a.CellFormatting
+        Dim Grid As DataGridView = CType(sender, DataGridView)
 
         Dim formattedValue As String
-        If DataGridView1a.Columns(e.ColumnIndex).Name.Equals("SS") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("SS") Then
             formattedValue = TryCast(e.Value, String)
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellB As DataGridViewCell = DataGridView1a(e.ColumnIndex, e.RowIndex)
+            Dim CellB As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
             CellB.ToolTipText = formattedValue
 
             Select Case formattedValue
@@ -435,15 +442,16 @@ J13:
     End Sub
     Private Sub dataGridView1b_CellFormatting(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) _
-    Handles DataGridView1b.CellFormatting
+    Handles DataGridView1b.CellFormatting, DataGridView2b.CellFormatting
+        Dim Grid As DataGridView = CType(sender, DataGridView)
 
         Dim formattedValue As String
-        If DataGridView1b.Columns(e.ColumnIndex).Name.Equals("KS") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("KS") Then
             formattedValue = TryCast(e.Value, String)
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellB As DataGridViewCell = DataGridView1b(e.ColumnIndex, e.RowIndex)
+            Dim CellB As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
             CellB.ToolTipText = formattedValue
 
             Select Case formattedValue
@@ -462,15 +470,16 @@ J13:
     End Sub
     Private Sub dataGridView1c_CellFormatting(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) _
-    Handles DataGridView1c.CellFormatting
+    Handles DataGridView1c.CellFormatting, DataGridView2c.CellFormatting
+        Dim Grid As DataGridView = CType(sender, DataGridView)
 
         Dim formattedValue As String
-        If DataGridView1c.Columns(e.ColumnIndex).Name.Equals("DS") Then
+        If Grid.Columns(e.ColumnIndex).Name.Equals("DS") Then
             formattedValue = TryCast(e.Value, String)
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellB As DataGridViewCell = DataGridView1c(e.ColumnIndex, e.RowIndex)
+            Dim CellB As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
             CellB.ToolTipText = formattedValue
 
             Select Case formattedValue

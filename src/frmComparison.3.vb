@@ -57,7 +57,7 @@ Partial Public Class frmComparison
             ' HandReplayWithJokersRound-3-2.txt.
             If StartComparativeAnalysis = "" Or StartComparativeAnalysis = "F" Then
             Else
-                DataVariables.ReplayPath = "C:\Velbetor\" & "HandReplayWithJokersRound-" & CStr(ComparativeFileMaster) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
+                DataVariables.ReplayPath = DataVariables.CheckDirectory & "\HandReplayWithJokersRound-" & CStr(ComparativeFileMaster) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
                 StartComparativeAnalysis = "F"
                 GoTo Round1
             End If
@@ -66,7 +66,7 @@ Partial Public Class frmComparison
             'analysis is starting for the very first time.
             If StartComparativeAnalysis = "F" Then
                 StartComparativeAnalysis = ""
-                DataVariables.ReplayPath = "C:\Velbetor\" & "HandReplayWithJokersRound-" & CStr(FileNo) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
+                DataVariables.ReplayPath = DataVariables.CheckDirectory & "\HandReplayWithJokersRound-" & CStr(FileNo) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
                 If DataVariables.Iteration = -1 Then
                     DataVariables.Iteration = 0
                 End If
@@ -74,12 +74,12 @@ Partial Public Class frmComparison
                 If SetComparativeHand = "Y" Then
                     'Set Reload path and cards to for the Original Replay round that was opened during SetReplayArrayVariables which is the same as in the
                     'variable FileNo.
-                    DataVariables.ReplayPath = "C:\Velbetor\" & "HandReplayWithJokersRound-" & CStr(FileNo) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
+                    DataVariables.ReplayPath = DataVariables.CheckDirectory & "\HandReplayWithJokersRound-" & CStr(FileNo) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
                     ' The path was built from the current hand, so this call still reads that
                     ' hand; the new hand number only affects later calls.
                     DataVariables.ReplayHand = ComparativeReplayHand
                 Else
-                    DataVariables.ReplayPath = "C:\Velbetor\" & "HandReplayWithJokersRound-" & CStr(DataVariables.Iteration) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
+                    DataVariables.ReplayPath = DataVariables.CheckDirectory & "\HandReplayWithJokersRound-" & CStr(DataVariables.Iteration) & "-" & CStr(DataVariables.ReplayHand) & ".txt"
                 End If
             End If
 Round1:
@@ -203,7 +203,7 @@ Round1:
                                 ' hand label instead of South's name.
                                 If SetComparativeHand = "" Then
 
-                                    If Field = "S" Then
+                                    If Field = "S" And I = 0 Then
                                         txtWinner1.Text = SouthName
                                         If DataVariables.StartReplayTournament = "Y" Then
                                             txtWinner1.Text = txtReplayHand1.Text
@@ -211,7 +211,7 @@ Round1:
                                     End If
                                 End If
                                 If SetComparativeHand = "Y" Then
-                                    If Field = "S" Then
+                                    If Field = "S" And I = 0 Then
                                         txtWinner2.Text = SouthName
                                         If DataVariables.StartReplayTournament = "Y" Then
                                             txtWinner2.Text = txtReplayHand2.Text
@@ -219,41 +219,41 @@ Round1:
                                     End If
                                 End If
                             ElseIf CurrentField = "W" Then
-                                ' The winner is set only when column 4 repeats the row's own code,
-                                ' so the last matching S, W, N or E row decides it.
+                                ' The bidder leads the first trick, so the first trick's row whose
+                                ' column 4 repeats the row's own code names the bidder.
                                 If SetComparativeHand = "" Then
 
-                                    If Field = "W" Then
+                                    If Field = "W" And I = 0 Then
                                         txtWinner1.Text = WestName
                                     End If
                                 End If
                                 If SetComparativeHand = "Y" Then
 
-                                    If Field = "W" Then
+                                    If Field = "W" And I = 0 Then
                                         txtWinner2.Text = WestName
                                     End If
                                 End If
                             ElseIf CurrentField = "N" Then
                                 If SetComparativeHand = "" Then
 
-                                    If Field = "N" Then
+                                    If Field = "N" And I = 0 Then
                                         txtWinner1.Text = NorthName
                                     End If
                                 End If
                                 If SetComparativeHand = "Y" Then
-                                    If Field = "N" Then
+                                    If Field = "N" And I = 0 Then
                                         txtWinner2.Text = NorthName
                                     End If
                                 End If
                             ElseIf CurrentField = "E" Then
                                 If SetComparativeHand = "" Then
 
-                                    If Field = "E" Then
+                                    If Field = "E" And I = 0 Then
                                         txtWinner1.Text = EastName
                                     End If
                                 End If
                                 If SetComparativeHand = "Y" Then
-                                    If Field = "E" Then
+                                    If Field = "E" And I = 0 Then
                                         txtWinner2.Text = EastName
                                     End If
                                 End If
@@ -318,15 +318,15 @@ Round1:
                                     KC(I) = CInt(Field)
                                 End If
                             ElseIf CurrentField = "H" Then
-                                ' Joker cards in H rows take the trump suit. The B row that holds
-                                ' the trump in column 3 must therefore come before any H row;
-                                ' otherwise the TrumpSuit left from an earlier read is used.
+                                ' Joker cards in H rows take the trump suit, or T in no trump. The B
+                                ' row that holds the trump in column 3 must therefore come before
+                                ' any H row; otherwise the TrumpSuit left from an earlier read is used.
                                 If Field = "A" Then
                                     SC(I) = 14
-                                    SS(I) = TrumpSuit
+                                    SS(I) = IIf(TrumpSuit = "N", "T", TrumpSuit)
                                 ElseIf Field = "B" Then
                                     SC(I) = 15
-                                    SS(I) = TrumpSuit
+                                    SS(I) = IIf(TrumpSuit = "N", "T", TrumpSuit)
                                 Else
                                     SC(I) = CInt(Field)
                                 End If

@@ -68,7 +68,7 @@ Partial Public Class frmReplay
         ' example, Iteration 0 and ReplayHand 5 give "...Round-0-5.txt". A tie-breaker window
         ' opens only when that file exists.
         ReplayHand = 5
-        FileString(0) = "C:\Velbetor\HandReplayWithJokersRound-"
+        FileString(0) = CheckDirectory & "\HandReplayWithJokersRound-"
         FileString(1) = Iteration
         FileString(2) = "-"
         FileString(3) = ReplayHand

@@ -64,7 +64,7 @@ Partial Public Class frmReplay
         AOrB = ""
         Item = ""
         ' Iteration 3 and ReplayHand 2 give a file name ending in "Round-3-2.txt".
-        ReplayPath = "C:\Velbetor\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
+        ReplayPath = CheckDirectory & "\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
         ' A missing file skips every label update, so the labels keep what they showed before. The
         ' fields reset above stay at zero or empty.
         If My.Computer.FileSystem.FileExists(ReplayPath) Then
@@ -201,90 +201,90 @@ Partial Public Class frmReplay
                             ElseIf AOrB = "H" Then
                                 GoTo SkipIt
                             ElseIf AOrB = "S" Then
-                                ' Column 4 of an S row is kept in LB, and only the value S names
-                                ' South as winner. N, E and W rows likewise fill the winner label
-                                ' only when their column 4 repeats their own letter.
+                                ' Column 4 of an S row is kept in LB. The bidder leads the
+                                ' first trick, so the first trick's S, N, E or W row whose
+                                ' column 4 repeats its own letter fills the Bidder label.
                                 LB(I) = Tmp
                                 If ReplayHand = 1 Then
-                                    If Tmp = "S" Then
+                                    If Tmp = "S" And I = 0 Then
                                         txtWinner1.Text = SouthName
                                     End If
                                 End If
                                 If ReplayHand = 2 Then
-                                    If Tmp = "S" Then
+                                    If Tmp = "S" And I = 0 Then
                                         txtWinner2.Text = SouthName
                                     End If
                                 End If
                                 If ReplayHand = 3 Then
-                                    If Tmp = "S" Then
+                                    If Tmp = "S" And I = 0 Then
                                         txtWinner3.Text = SouthName
                                     End If
                                 End If
                                 If ReplayHand = 4 Then
-                                    If Tmp = "S" Then
+                                    If Tmp = "S" And I = 0 Then
                                         txtWinner4.Text = SouthName
                                     End If
                                 End If
                             ElseIf AOrB = "W" Then
                                 If ReplayHand = 1 Then
-                                    If Tmp = "W" Then
+                                    If Tmp = "W" And I = 0 Then
                                         txtWinner1.Text = WestName
                                     End If
                                 End If
                                 If ReplayHand = 2 Then
-                                    If Tmp = "W" Then
+                                    If Tmp = "W" And I = 0 Then
                                         txtWinner2.Text = WestName
                                     End If
                                 End If
                                 If ReplayHand = 3 Then
-                                    If Tmp = "W" Then
+                                    If Tmp = "W" And I = 0 Then
                                         txtWinner3.Text = WestName
                                     End If
                                 End If
                                 If ReplayHand = 4 Then
-                                    If Tmp = "W" Then
+                                    If Tmp = "W" And I = 0 Then
                                         txtWinner4.Text = WestName
                                     End If
                                 End If
                             ElseIf AOrB = "N" Then
                                 If ReplayHand = 1 Then
-                                    If Tmp = "N" Then
+                                    If Tmp = "N" And I = 0 Then
                                         txtWinner1.Text = NorthName
                                     End If
                                 End If
                                 If ReplayHand = 2 Then
-                                    If Tmp = "N" Then
+                                    If Tmp = "N" And I = 0 Then
                                         txtWinner2.Text = NorthName
                                     End If
                                 End If
                                 If ReplayHand = 3 Then
-                                    If Tmp = "N" Then
+                                    If Tmp = "N" And I = 0 Then
                                         txtWinner3.Text = NorthName
                                     End If
                                 End If
                                 If ReplayHand = 4 Then
-                                    If Tmp = "N" Then
+                                    If Tmp = "N" And I = 0 Then
                                         txtWinner4.Text = NorthName
                                     End If
                                 End If
                             ElseIf AOrB = "E" Then
                                 If ReplayHand = 1 Then
-                                    If Tmp = "E" Then
+                                    If Tmp = "E" And I = 0 Then
                                         txtWinner1.Text = EastName
                                     End If
                                 End If
                                 If ReplayHand = 2 Then
-                                    If Tmp = "E" Then
+                                    If Tmp = "E" And I = 0 Then
                                         txtWinner2.Text = EastName
                                     End If
                                 End If
                                 If ReplayHand = 3 Then
-                                    If Tmp = "E" Then
+                                    If Tmp = "E" And I = 0 Then
                                         txtWinner3.Text = EastName
                                     End If
                                 End If
                                 If ReplayHand = 4 Then
-                                    If Tmp = "E" Then
+                                    If Tmp = "E" And I = 0 Then
                                         txtWinner4.Text = EastName
                                     End If
                                 End If

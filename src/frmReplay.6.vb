@@ -53,7 +53,7 @@ Partial Public Class frmReplay
         NewGrid()
         ' A fifth hand file marks a tie breaker. For round 2 the path ends in "Round-2-5.txt".
         ReplayHand = 5
-        ReplayPath = "C:\Velbetor\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
+        ReplayPath = CheckDirectory & "\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
         If My.Computer.FileSystem.FileExists(ReplayPath) Then
             txtMsg.Text = "A tie breaker hand was played on this round."
             txtMsg.BackColor = Color.AliceBlue
@@ -89,7 +89,7 @@ Partial Public Class frmReplay
         DataGridView4c.Columns.Clear()
         Iteration = Iteration + 1
         ReplayHand = 1
-        ReplayPath = "C:\Velbetor\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
+        ReplayPath = CheckDirectory & "\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
         ' The grids were cleared above, so when no round remains they stay empty beside the
         ' message. Iteration also stays advanced.
         If My.Computer.FileSystem.FileExists(ReplayPath) Then
@@ -121,7 +121,7 @@ Partial Public Class frmReplay
         ReloadIt()
         NewGrid()
         ReplayHand = 5
-        ReplayPath = "C:\Velbetor\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
+        ReplayPath = CheckDirectory & "\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
         If My.Computer.FileSystem.FileExists(ReplayPath) Then
             txtMsg.Text = "A tie breaker hand was played on this round."
             txtMsg.BackColor = Color.AliceBlue

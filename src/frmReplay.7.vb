@@ -942,7 +942,7 @@ SkipNonAce4:
             ' The file name carries the round and the hand number. For example, Iteration 3 gives
             ' a name ending "Round-3-5.txt". Iteration is joined with &, so its string form goes
             ' into the path as is.
-            ReplayPath = "C:\Velbetor\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
+            ReplayPath = CheckDirectory & "\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
             ' When the file is missing, no window is opened and the sub simply returns.
             If My.Computer.FileSystem.FileExists(ReplayPath) Then
                 ' The flag is set before frmReplay2 is created, so it is already "Y" while that
