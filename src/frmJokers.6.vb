@@ -2,6 +2,7 @@ Partial Public Class frmJokers
     Inherits System.Windows.Forms.Form
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        PassOnTextBoxClicks(ToolStrip1)
         Me.Text = "Bid 2 Go® Bidwhist - EVALUATION SYSTEM"
         Button12.Enabled = False
         EvaluationHand = 0

@@ -21,6 +21,7 @@ Partial Public Class frmPlayTable
         ' West).
         CurrentDealer = -1
         TextBox5.Text = ChrW(174)
+        PassOnTextBoxClicks(ToolStrip1)
 
         'Folder used for any files that are loaded or saved locally.
         CheckDirectory = "C:\BidwhistEvaluation"

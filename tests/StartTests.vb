@@ -24,4 +24,17 @@ Public Class StartTests
         CloseMainTable()
     End Sub
 
+    <Fact>
+    Public Sub ClickOnAToolstripOptionsTextSavesTheChoice()
+        InFreshFolder()
+        Dim Table = MainTable()
+        Table.Show()
+        Application.DoEvents()
+        Table.ToolStrip1.Enabled = True
+        ' Under Mono the click lands on the option's text box, not on the toolstrip item.
+        PlainTableTests.Raise(Table.ToolStripTextBox8.TextBox, "OnClick", EventArgs.Empty)
+        Assert.Equal("G", ReadOption("BidwhistGameOption.txt"))
+        CloseMainTable()
+    End Sub
+
 End Class
