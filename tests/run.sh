@@ -9,7 +9,7 @@ runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.
 work=$(mktemp -d)
 cd "$work"
 set +e
-xvfb-run -a mono "$runner" "$out/bin/Bid2GoEval.Tests/debug/Bid2GoEval.Tests.dll" -noappdomain -parallel none -xml "$work/results.xml" "$@"
+timeout "${TEST_TIMEOUT:-1800}" xvfb-run -a mono "$runner" "$out/bin/Bid2GoEval.Tests/debug/Bid2GoEval.Tests.dll" -noappdomain -parallel none -xml "$work/results.xml" "$@"
 rc=$?
 set -e
 python3 - "$work/results.xml" <<'PY'
