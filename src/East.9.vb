@@ -35,7 +35,7 @@ Partial Module East
                     MyPoints = MyPoints + Mybid
                     If MyPoints >= 7 Then
                         If frmPlayTable.WBB.Text = "North" Then
-                            If DataVariables.WinningSuit <> "N" And DataVariables.SelectedWestTrumpSuit = "N" Then
+                            If DataVariables.WinningSuit <> "No" And DataVariables.SelectedEastTrumpSuit = "N" Then
                                 DataVariables.SelectedEastBid = DataVariables.SelectedNorthBid
                             Else
                                 DataVariables.SelectedEastBid = DataVariables.SelectedNorthBid + 1

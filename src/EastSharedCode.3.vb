@@ -28,11 +28,11 @@ Partial Module EastSharedCode
         'Check Hearts
         If Not LeadCardSuitPlayed = "H" Then
             'do nothing
-        ElseIf EastHasDiscardedOnHearts <> "Y" Or WestHasDiscardedOnHearts <> "Y" Then
+        ElseIf NorthHasDiscardedOnHearts <> "Y" Or SouthHasDiscardedOnHearts <> "Y" Then
             Exit Sub
         Else
-            Holder = PlayRemainingHeartsCount - NorthTotalHeartCount
-            If Holder >= NorthTotalHeartCount Then 'we can probably win and can control the suit
+            Holder = PlayRemainingHeartsCount - EastTotalHeartCount
+            If Holder >= EastTotalHeartCount Then 'we can probably win and can control the suit
                 Ans = "Y"
             End If
             Exit Sub
@@ -40,11 +40,11 @@ Partial Module EastSharedCode
         'Check Clubs
         If Not LeadCardSuitPlayed = "C" Then
             'do nothing
-        ElseIf EastHasDiscardedOnClubs <> "Y" Or WestHasDiscardedOnClubs <> "Y" Then
+        ElseIf NorthHasDiscardedOnClubs <> "Y" Or SouthHasDiscardedOnClubs <> "Y" Then
             Exit Sub
         Else
-            Holder = PlayRemainingClubsCount - NorthTotalClubCount
-            If Holder >= NorthTotalClubCount Then 'we can probably win and can control the suit
+            Holder = PlayRemainingClubsCount - EastTotalClubCount
+            If Holder >= EastTotalClubCount Then 'we can probably win and can control the suit
                 Ans = "Y"
             End If
             Exit Sub
@@ -52,11 +52,11 @@ Partial Module EastSharedCode
         'Check Diamonds
         If Not LeadCardSuitPlayed = "D" Then
             'do nothing
-        ElseIf EastHasDiscardedOnDiamonds <> "Y" Or WestHasDiscardedOnDiamonds <> "Y" Then
+        ElseIf NorthHasDiscardedOnDiamonds <> "Y" Or SouthHasDiscardedOnDiamonds <> "Y" Then
             Exit Sub
         Else
-            Holder = PlayRemainingDiamondsCount - NorthTotalDiamondCount
-            If Holder >= NorthTotalDiamondCount Then 'we can probably win and can control the suit
+            Holder = PlayRemainingDiamondsCount - EastTotalDiamondCount
+            If Holder >= EastTotalDiamondCount Then 'we can probably win and can control the suit
                 Ans = "Y"
                 Exit Sub
             End If

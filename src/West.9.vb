@@ -37,9 +37,9 @@ Partial Module West
                     If ScorePts >= 7 Then
                         If frmPlayTable.WBB.Text = "North" Then
                             If DataVariables.WinningSuit <> "No" And DataVariables.SelectedWestTrumpSuit = "N" Then
-                                DataVariables.SelectedWestBid = DataVariables.SelectedWestBid
+                                DataVariables.SelectedWestBid = DataVariables.SelectedNorthBid
                             Else
-                                DataVariables.SelectedWestBid = DataVariables.SelectedWestBid + 1
+                                DataVariables.SelectedWestBid = DataVariables.SelectedNorthBid + 1
                             End If
                         End If
                         If frmPlayTable.WBB.Text = "South" Then
@@ -49,7 +49,7 @@ Partial Module West
                                 DataVariables.SelectedWestBid = DataVariables.SelectedSouthBid + 1
                             End If
                         End If
-                        DataVariables.frmA.SBC.Text = DataVariables.SelectedEastBid
+                        DataVariables.frmA.SBC.Text = DataVariables.SelectedWestBid
                         ' A computed bid of 7 or more is cleared to 0, but the answer is still
                         ' "Y".
                         If DataVariables.SelectedWestBid >= 7 Then
@@ -196,7 +196,7 @@ Partial Module West
                     If DataVariables.SelectedEastBid >= 3 And DataVariables.EastHandDirection = DataVariables.WestHandDirection Then
                         Exit Sub
                     End If
-                    If DataVariables.SelectedWestBid >= 3 And DataVariables.WestHandDirection = DataVariables.WestHandDirection Then
+                    If DataVariables.SelectedWestBid >= 3 And DataVariables.WestHandDirection = DataVariables.NorthHandDirection Then
                         If DataVariables.CardCount(0) >= 2 Then
                             Exit Sub
                         End If
@@ -220,7 +220,7 @@ Partial Module West
                         If DataVariables.SelectedEastBid >= 3 Then
                             Exit Sub
                         End If
-                        If DataVariables.WestHandDirection = DataVariables.WestHandDirection Then
+                        If DataVariables.WestHandDirection = DataVariables.NorthHandDirection Then
                             Exit Sub
                         End If
                         If DataVariables.SelectedEastBid > 0 And DataVariables.EastHandDirection = DataVariables.WestHandDirection Then

@@ -131,13 +131,13 @@ TestHearts:
 		End If
 		
 		' Does Hearts need to be trumped
-		If EastHasDiscardedOnHearts <> "Y" Or WestHasDiscardedOnHearts <> "Y" Then
+		If NorthHasDiscardedOnHearts <> "Y" Or SouthHasDiscardedOnHearts <> "Y" Then
 			Exit Sub
 		End If
 		
 		' Do I have all the hearts
-		i = PlayRemainingHeartsCount - NorthTotalHeartCount
-		If i >= NorthTotalHeartCount Then
+		i = PlayRemainingHeartsCount - WestTotalHeartCount
+		If i >= WestTotalHeartCount Then
 			Ans = "Y"
 			Exit Sub
 		End If
@@ -150,13 +150,13 @@ TestClubs:
 		End If
 		
 		' Does Clubs need to be trumped
-		If EastHasDiscardedOnClubs <> "Y" Or WestHasDiscardedOnClubs <> "Y" Then
+		If NorthHasDiscardedOnClubs <> "Y" Or SouthHasDiscardedOnClubs <> "Y" Then
 			Exit Sub
 		End If
 		
 		' Do I have all the clubs
-		i = PlayRemainingClubsCount - NorthTotalClubCount
-		If i >= NorthTotalClubCount Then
+		i = PlayRemainingClubsCount - WestTotalClubCount
+		If i >= WestTotalClubCount Then
 			Ans = "Y"
 			Exit Sub
 		End If
@@ -169,13 +169,13 @@ TestDiamonds:
 		End If
 		
 		' Does Diamonds need to be trumped
-		If EastHasDiscardedOnDiamonds <> "Y" Or WestHasDiscardedOnDiamonds <> "Y" Then
+		If NorthHasDiscardedOnDiamonds <> "Y" Or SouthHasDiscardedOnDiamonds <> "Y" Then
 			Exit Sub
 		End If
 		
 		' Do I have all the diamonds
-		i = PlayRemainingDiamondsCount - NorthTotalDiamondCount
-		If i >= NorthTotalDiamondCount Then
+		i = PlayRemainingDiamondsCount - WestTotalDiamondCount
+		If i >= WestTotalDiamondCount Then
 			Ans = "Y"
 			Exit Sub
 		End If

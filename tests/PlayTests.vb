@@ -1,0 +1,236 @@
+Imports System.Reflection
+
+''' <summary>
+''' The computer seats' card play on both tables, driven as a player drives it: Deal, the bid
+''' dialog, the kitty discards and South's card clicks, with the tables' timers pumped.
+''' </summary>
+Public Class PlayTests
+
+    ''' <summary>Raises a control's Click or mouse event so that the form's own handler runs.</summary>
+    Friend Shared Sub Raise(ByVal Box As Control, ByVal OnEvent As String)
+        Dim e As EventArgs = EventArgs.Empty
+        If OnEvent <> "OnClick" Then e = New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+        GetType(Control).GetMethod(OnEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Box, New Object() {e})
+    End Sub
+
+    ''' <summary>The form's control called Name.</summary>
+    Friend Shared Function Box(ByVal Table As Form, ByVal Name As String) As Control
+        Return Table.Controls.Find(Name, True)(0)
+    End Function
+
+    ''' <summary>
+    ''' Answers the bid dialog (either table's) when it opens: Level 0 passes, or bids when South
+    ''' dealt and nobody has bid; otherwise Level in Trump ("N" no trump), going up.
+    ''' </summary>
+    Friend Shared Function AnswerBid(ByVal Level As Integer, ByVal Trump As String) As Timer
+        Dim Answer As New Timer With {.Interval = 50}
+        AddHandler Answer.Tick,
+            Sub()
+                For Each Dialog As Form In Application.OpenForms
+                    If (TypeOf Dialog Is frmBid Or TypeOf Dialog Is frmBidWithJokers) AndAlso Dialog.Visible Then
+                        Answer.Stop()
+                        If Level = 0 And (WinningBidLevel > 0 Or CurrentDealer <> 0) Then
+                            Raise(Box(Dialog, "PictureBox2"), "OnMouseUp")
+                            Exit Sub
+                        End If
+                        ' Levels 3 to 7 are boxes 1 to 5, Up is box 6, S H C D N are 12, 7, 8, 9, 10.
+                        For Each Name As String In {"CheckBox" & (Math.Max(Level, 3) - 2), "CheckBox6", "CheckBox" & {12, 7, 8, 9, 10}(Math.Max(InStr("SHCDN", Trump), 1) - 1)}
+                            CType(Box(Dialog, Name), CheckBox).Checked = True
+                        Next
+                        Raise(Box(Dialog, "PictureBox1"), "OnMouseUp")
+                        Exit Sub
+                    End If
+                Next
+            End Sub
+        Answer.Start()
+        Return Answer
+    End Function
+
+    ''' <summary>
+    ''' Clicks Deal, lets the bidding run, and when South takes the kitty discards the kitty cards
+    ''' D1 to D(Kitty) and clicks Button5, so that play starts.
+    ''' </summary>
+    Friend Shared Sub DealAndBid(ByVal Table As Form, ByVal Kitty As Integer, ByVal Level As Integer, ByVal Trump As String)
+        Dim Answer = AnswerBid(Level, Trump)
+        Raise(Box(Table, "Button13"), "OnMouseUp")
+        ' The answer stops the timer; then South takes the kitty, or a computer bidder has led.
+        Assert.True(PumpUntil(Function() Not Answer.Enabled AndAlso (Box(Table, "Button5").Visible Or (WinningBidder <> "" And WinningBidder <> "S"))))
+        If WinningBidder = "S" Then
+            For D As Integer = 1 To Kitty
+                Raise(Box(Table, "D" & D), "OnClick")
+            Next
+            Raise(Box(Table, "Button5"), "OnMouseUp")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' South plays each time its turn comes, through its S1 to S12 clicks: its first card of the
+    ''' led suit; void in no trump, a joker; else its first card, a joker last. Timer1 is kept
+    ''' short. Stops after the twelfth trick or once Done is true.
+    ''' </summary>
+    Friend Shared Sub SouthPlays(ByVal Table As Form, ByVal Timer1 As Timer, Optional ByVal Done As Func(Of Boolean) = Nothing)
+        If Done Is Nothing Then Done = Function() False
+        Do
+            Assert.True(PumpUntil(Function() Quick(Timer1) AndAlso (SouthPlay = "P" Or RoundWonBy(11) <> "" Or Done())))
+            If RoundWonBy(11) <> "" Or Done() Then Exit Do
+            Dim Hand = Enumerable.Range(0, 12).Where(Function(X) Box(Table, "S" & (X + 1)).Enabled).ToList()
+            Dim Joker = Function(X As Integer) SortedSouthHandSuit(X) = "A" Or SortedSouthHandSuit(X) = "B"
+            Dim Pick = Hand.Where(Function(X) PlayLead <> "S" And SortedSouthHandSuit(X) = LeadCardSuitPlayed).
+                Concat(Hand.Where(Function(X) PlayLead <> "S" And PlayTrumpSuit = "N" And Joker(X))).
+                Concat(Hand.Where(Function(X) Not Joker(X))).Concat(Hand).First()
+            Raise(Box(Table, "S" & (Pick + 1)), "OnClick")
+        Loop
+    End Sub
+
+    Private Shared Function Quick(ByVal Timer1 As Timer) As Boolean
+        If Timer1.Interval <> 1 Then Timer1.Interval = 1
+        Return True
+    End Function
+
+    ''' <summary>Seat's card of trick Round as suit and value, e.g. "H12"; "-1" when none.</summary>
+    Friend Shared Function Played(ByVal Seat As String, ByVal Round As Integer) As String
+        Select Case Seat
+            Case "S" : Return SouthRoundSuitPlayed(Round) & SouthRoundValuePlayed(Round)
+            Case "W" : Return WestRoundSuitPlayed(Round) & WestRoundValuePlayed(Round)
+            Case "N" : Return NorthRoundSuitPlayed(Round) & NorthRoundValuePlayed(Round)
+        End Select
+        Return EastRoundSuitPlayed(Round) & EastRoundValuePlayed(Round)
+    End Function
+
+    ''' <summary>
+    ''' Twelve tricks were won, each seat put down a card in each, no card twice (jokers apart),
+    ''' and a seat that did not follow the led suit never played that suit afterwards.
+    ''' </summary>
+    Friend Shared Sub AssertTwelveLegalTricks()
+        Dim Cards As New List(Of String)
+        For Round As Integer = 0 To 11
+            Assert.Contains(RoundWonBy(Round), {"S", "W", "N", "E"})
+            Dim Led As String = Played(RoundLeadBy(Round), Round).Substring(0, 1)
+            For Each Seat As String In {"S", "W", "N", "E"}
+                Dim Card As String = Played(Seat, Round)
+                Assert.Matches("^[SHCDAB]\d+$", Card)
+                If Not Card.EndsWith("0") Or Card.Length > 2 Then Cards.Add(Card)
+                If Card.Substring(0, 1) <> Led Then
+                    For Later As Integer = Round + 1 To 11
+                        Assert.NotEqual(Led, Played(Seat, Later).Substring(0, 1))
+                    Next
+                End If
+            Next
+        Next
+        Assert.Equal(Cards.Count, Cards.Distinct().Count())
+    End Sub
+
+    Private Shared Sub StartPlainTable(ByVal Table As frmPlayTable)
+        Table.Show()
+        Application.DoEvents()
+        Raise(Table.Button2, "OnMouseUp")
+        ' Preset deal 1, laid out straight, South dealing; South waits for its turn.
+        HandRotation = 0
+        EvaluationHand = 0
+        SouthPlay = ""
+    End Sub
+
+    Private Shared Sub StopTable(ByVal Timer1 As Timer, ByVal Timer2 As Timer)
+        Timer1.Enabled = False
+        Timer2.Enabled = False
+    End Sub
+
+    <Fact>
+    Public Sub ComputerSeatsPlayAPresetDealToTheEndAndItIsScored()
+        InFreshFolder()
+        Dim Table = MainTable()
+        StartPlainTable(Table)
+        Try
+            ' South passes; the computer bidder takes the kitty and leads.
+            DealAndBid(Table, 4, 0, "")
+            SouthPlays(Table, Table.Timer1)
+
+            AssertTwelveLegalTricks()
+            Assert.Equal(13, Val(Table.txtBlueBooks.Text) + Val(Table.txtRedBooks.Text))
+            Assert.True(Table.BTU.Text <> "" Or Table.RTU.Text <> "")
+            Assert.Equal(11, PlayRound)
+        Finally
+            StopTable(Table.Timer1, Table.Timer2)
+            CloseMainTable()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ASeatThatCannotFollowSuitTrumpsOrDiscards()
+        InFreshFolder()
+        Dim Table = MainTable()
+        StartPlainTable(Table)
+        Try
+            ' South declares four hearts; the first trick in which a computer seat cannot follow.
+            DealAndBid(Table, 4, 4, "H")
+            Dim Seat As String = "", Round As Integer = -1
+            SouthPlays(Table, Table.Timer1,
+                       Function()
+                           For Round = 0 To PlayRound
+                               If RoundWonBy(Round) = "" Then Continue For
+                               For Each Seat In {"W", "N", "E"}
+                                   If Played(Seat, Round)(0) <> Played(RoundLeadBy(Round), Round)(0) Then Return True
+                               Next
+                           Next
+                           Return False
+                       End Function)
+            Dim Led As String = Played(RoundLeadBy(Round), Round).Substring(0, 1)
+            Dim Card As String = Played(Seat, Round)
+
+            ' The card is a trump or a discard from another side suit, and the seat holds no card
+            ' of the led suit.
+            Assert.Contains(Card.Substring(0, 1), {"S", "H", "C", "D"})
+            Assert.NotEqual(Led, Card.Substring(0, 1))
+            Dim Suits() As String = If(Seat = "W", SortedWestHandSuit, If(Seat = "N", SortedNorthHandSuit, SortedEastHandSuit))
+            Dim Marks() As String = If(Seat = "W", WestHandDiscard, If(Seat = "N", NorthHandDiscard, EastHandDiscard))
+            For Slot As Integer = 0 To 11
+                If Marks(Slot) <> "P" Then Assert.NotEqual(Led, Suits(Slot))
+            Next
+        Finally
+            StopTable(Table.Timer1, Table.Timer2)
+            CloseMainTable()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ComputerSeatsPlayAPresetJokersDealWithTheJokersAsTopTrumps()
+        InFreshFolder()
+        Directory.CreateDirectory("C:\BidwhistEvaluation")
+        File.WriteAllText("C:\BidwhistEvaluation\BidwhistJokerOption.txt", "Y" & vbCrLf)
+        Dim Main = MainTable()
+        Main.Show()
+        Application.DoEvents()
+        Raise(Main.Button2, "OnMouseUp")
+        ' Preset jokers deal 2, laid out straight, South dealing; South waits for its turn.
+        HandRotation = 0
+        EvaluationHand = 1
+        CurrentDealer = -1
+        SouthPlay = ""
+        Dim Table = frmJ
+        Try
+            DealAndBid(Table, 6, 0, "")
+            SouthPlays(Table, Table.Timer1)
+
+            AssertTwelveLegalTricks()
+            Assert.Equal(13, Val(Table.txtBlueBooks.Text) + Val(Table.txtRedBooks.Text))
+            ' A trick with the big joker goes to its player; one with only the small joker too.
+            Dim Jokers As Integer = 0
+            For Round As Integer = 0 To 11
+                Dim Big As String = "", Small As String = ""
+                For Each Seat As String In {"S", "W", "N", "E"}
+                    Dim Joker = {SouthJokerPlayed, WestJokerPlayed, NorthJokerPlayed, EastJokerPlayed}(InStr("SWNE", Seat) - 1)(Round)
+                    If Joker = "B" Then Big = Seat
+                    If Joker = "S" Then Small = Seat
+                Next
+                If Big <> "" Then Assert.Equal(Big, RoundWonBy(Round)) : Jokers += 1
+                If Big = "" And Small <> "" Then Assert.Equal(Small, RoundWonBy(Round)) : Jokers += 1
+            Next
+            Assert.NotEqual(0, Jokers)
+        Finally
+            StopTable(Table.Timer1, Table.Timer2)
+            Table.Close()
+            CloseMainTable()
+        End Try
+    End Sub
+
+End Class
