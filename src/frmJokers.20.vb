@@ -324,6 +324,10 @@ StartUnusedSearch:
                         EastClubStartAt, EastClubEndAt, EastDiamondStartAt, EastDiamondEndAt, _
                         EastHandJokerCount, EastBigJoker, EastSmallJoker)
         EastWithJokers.ResetEastHandWithJokers()
+        ResetEastSuitRangeWithJokers("S")
+        ResetEastSuitRangeWithJokers("H")
+        ResetEastSuitRangeWithJokers("C")
+        ResetEastSuitRangeWithJokers("D")
     End Sub
 
     Private Sub SortNorth()
@@ -339,6 +343,10 @@ StartUnusedSearch:
                         NorthClubStartAt, NorthClubEndAt, NorthDiamondStartAt, NorthDiamondEndAt, _
                         NorthHandJokerCount, NorthBigJoker, NorthSmallJoker)
         NorthWithJokers.ResetNorthHandWithJokers()
+        ResetNorthSuitRangeWithJokers("S")
+        ResetNorthSuitRangeWithJokers("H")
+        ResetNorthSuitRangeWithJokers("C")
+        ResetNorthSuitRangeWithJokers("D")
     End Sub
 
     Private Sub SortWest()
@@ -354,6 +362,10 @@ StartUnusedSearch:
                         WestClubStartAt, WestClubEndAt, WestDiamondStartAt, WestDiamondEndAt, _
                         WestHandJokerCount, WestBigJoker, WestSmallJoker)
         WestWithJokers.ResetWestHandWithJokers()
+        ResetWestSuitRangeWithJokers("S")
+        ResetWestSuitRangeWithJokers("H")
+        ResetWestSuitRangeWithJokers("C")
+        ResetWestSuitRangeWithJokers("D")
     End Sub
 
     ''' <summary>
