@@ -20,9 +20,10 @@ Public Class PlayTests
 
     ''' <summary>
     ''' Answers the bid dialog (either table's) when it opens: Level 0 passes, or bids when South
-    ''' dealt and nobody has bid; otherwise Level in Trump ("N" no trump), going up.
+    ''' dealt and nobody has bid; otherwise Level in Trump ("N" no trump), going up, or down
+    ''' when Direction is "D".
     ''' </summary>
-    Friend Shared Function AnswerBid(ByVal Level As Integer, ByVal Trump As String) As Timer
+    Friend Shared Function AnswerBid(ByVal Level As Integer, ByVal Trump As String, Optional ByVal Direction As String = "U") As Timer
         Dim Answer As New Timer With {.Interval = 50}
         AddHandler Answer.Tick,
             Sub()
@@ -33,8 +34,8 @@ Public Class PlayTests
                             Raise(Box(Dialog, "PictureBox2"), "OnMouseUp")
                             Exit Sub
                         End If
-                        ' Levels 3 to 7 are boxes 1 to 5, Up is box 6, S H C D N are 12, 7, 8, 9, 10.
-                        For Each Name As String In {"CheckBox" & (Math.Max(Level, 3) - 2), "CheckBox6", "CheckBox" & {12, 7, 8, 9, 10}(Math.Max(InStr("SHCDN", Trump), 1) - 1)}
+                        ' Levels 3 to 7 are boxes 1 to 5, Up is box 6, Down 11, S H C D N are 12, 7, 8, 9, 10.
+                        For Each Name As String In {"CheckBox" & (Math.Max(Level, 3) - 2), If(Direction = "D", "CheckBox11", "CheckBox6"), "CheckBox" & {12, 7, 8, 9, 10}(Math.Max(InStr("SHCDN", Trump), 1) - 1)}
                             CType(Box(Dialog, Name), CheckBox).Checked = True
                         Next
                         Raise(Box(Dialog, "PictureBox1"), "OnMouseUp")
@@ -50,8 +51,8 @@ Public Class PlayTests
     ''' Clicks Deal, lets the bidding run, and when South takes the kitty discards the kitty cards
     ''' D1 to D(Kitty) and clicks Button5, so that play starts.
     ''' </summary>
-    Friend Shared Sub DealAndBid(ByVal Table As Form, ByVal Kitty As Integer, ByVal Level As Integer, ByVal Trump As String)
-        Dim Answer = AnswerBid(Level, Trump)
+    Friend Shared Sub DealAndBid(ByVal Table As Form, ByVal Kitty As Integer, ByVal Level As Integer, ByVal Trump As String, Optional ByVal Direction As String = "U")
+        Dim Answer = AnswerBid(Level, Trump, Direction)
         Raise(Box(Table, "Button13"), "OnMouseUp")
         ' The answer stops the timer; then South takes the kitty, or a computer bidder has led.
         Assert.True(PumpUntil(Function() Not Answer.Enabled AndAlso (Box(Table, "Button5").Visible Or (WinningBidder <> "" And WinningBidder <> "S"))))
@@ -192,8 +193,11 @@ Public Class PlayTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ComputerSeatsPlayAPresetJokersDealWithTheJokersAsTopTrumps()
+    ''' <summary>
+    ''' Starts the program on the jokers table with preset jokers deal Preset + 1 next, laid out
+    ''' straight, South dealing; South waits for its turn.
+    ''' </summary>
+    Private Shared Function StartJokersTable(ByVal Preset As Integer) As frmJokers
         InFreshFolder()
         Directory.CreateDirectory("C:\BidwhistEvaluation")
         File.WriteAllText("C:\BidwhistEvaluation\BidwhistJokerOption.txt", "Y" & vbCrLf)
@@ -201,12 +205,16 @@ Public Class PlayTests
         Main.Show()
         Application.DoEvents()
         Raise(Main.Button2, "OnMouseUp")
-        ' Preset jokers deal 2, laid out straight, South dealing; South waits for its turn.
         HandRotation = 0
-        EvaluationHand = 1
+        EvaluationHand = Preset
         CurrentDealer = -1
         SouthPlay = ""
-        Dim Table = frmJ
+        Return frmJ
+    End Function
+
+    <Fact>
+    Public Sub ComputerSeatsPlayAPresetJokersDealWithTheJokersAsTopTrumps()
+        Dim Table = StartJokersTable(1)
         Try
             DealAndBid(Table, 6, 0, "")
             SouthPlays(Table, Table.Timer1)
@@ -226,6 +234,25 @@ Public Class PlayTests
                 If Big = "" And Small <> "" Then Assert.Equal(Small, RoundWonBy(Round)) : Jokers += 1
             Next
             Assert.NotEqual(0, Jokers)
+        Finally
+            StopTable(Table.Timer1, Table.Timer2)
+            Table.Close()
+            CloseMainTable()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub JokersTableNoTrumpDealPlaysOutWithTheDefendersLeading()
+        Dim Table = StartJokersTable(1)
+        Try
+            ' South declares seven no trump downtown; West or East leads after each trick it takes.
+            DealAndBid(Table, 6, 7, "N", "D")
+            SouthPlays(Table, Table.Timer1)
+
+            Assert.Equal("ND", PlayTrumpSuit & PlayHandDirection)
+            AssertTwelveLegalTricks()
+            Assert.Equal(13, Val(Table.txtBlueBooks.Text) + Val(Table.txtRedBooks.Text))
+            Assert.True(RoundLeadBy.Take(12).Any(Function(Seat) Seat = "W" Or Seat = "E"))
         Finally
             StopTable(Table.Timer1, Table.Timer2)
             Table.Close()
