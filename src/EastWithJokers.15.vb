@@ -203,9 +203,12 @@ Partial Module EastWithJokers
                 End If
             Case "A", "B"
                 ' A joker outside the suits is marked, shown and recorded as the play routines do.
+                ' Only in no trump is a joker outside the suits. As for South, the seat's
+                ' played-joker flags then stay unset, so the trick is saved with suit A or B and
+                ' value 0.
                 Dim I As Integer = EastFreeJoker()
-                If SortedEastHandJokerValue(I) = 1 Then BigJokerPlayed = "Y" : EastPlayedBigJoker = "Y" : EastBigJoker = ""
-                If SortedEastHandJokerValue(I) = 2 Then SmallJokerPlayed = "Y" : EastPlayedSmallJoker = "Y" : EastSmallJoker = ""
+                If SortedEastHandJokerValue(I) = 1 Then BigJokerPlayed = "Y" : EastBigJoker = ""
+                If SortedEastHandJokerValue(I) = 2 Then SmallJokerPlayed = "Y" : EastSmallJoker = ""
                 EastHandDiscard(I) = "P"
                 EastCardSuitPlayed = SortedEastHandSuit(I)
                 EastCardValuePlayed = SortedEastHandValue(I)

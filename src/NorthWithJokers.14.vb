@@ -203,9 +203,12 @@ Partial Module NorthWithJokers
                 End If
             Case "A", "B"
                 ' A joker outside the suits is marked, shown and recorded as the play routines do.
+                ' Only in no trump is a joker outside the suits. As for South, the seat's
+                ' played-joker flags then stay unset, so the trick is saved with suit A or B and
+                ' value 0.
                 Dim I As Integer = NorthFreeJoker()
-                If SortedNorthHandJokerValue(I) = 1 Then BigJokerPlayed = "Y" : NorthPlayedBigJoker = "Y" : NorthBigJoker = ""
-                If SortedNorthHandJokerValue(I) = 2 Then SmallJokerPlayed = "Y" : NorthPlayedSmallJoker = "Y" : NorthSmallJoker = ""
+                If SortedNorthHandJokerValue(I) = 1 Then BigJokerPlayed = "Y" : NorthBigJoker = ""
+                If SortedNorthHandJokerValue(I) = 2 Then SmallJokerPlayed = "Y" : NorthSmallJoker = ""
                 NorthHandDiscard(I) = "P"
                 NorthCardSuitPlayed = SortedNorthHandSuit(I)
                 NorthCardValuePlayed = SortedNorthHandValue(I)

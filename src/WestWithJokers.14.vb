@@ -203,9 +203,12 @@ Partial Module WestWithJokers
                 End If
             Case "A", "B"
                 ' A joker outside the suits is marked, shown and recorded as the play routines do.
+                ' Only in no trump is a joker outside the suits. As for South, the seat's
+                ' played-joker flags then stay unset, so the trick is saved with suit A or B and
+                ' value 0.
                 Dim I As Integer = WestFreeJoker()
-                If SortedWestHandJokerValue(I) = 1 Then BigJokerPlayed = "Y" : WestPlayedBigJoker = "Y" : WestBigJoker = ""
-                If SortedWestHandJokerValue(I) = 2 Then SmallJokerPlayed = "Y" : WestPlayedSmallJoker = "Y" : WestSmallJoker = ""
+                If SortedWestHandJokerValue(I) = 1 Then BigJokerPlayed = "Y" : WestBigJoker = ""
+                If SortedWestHandJokerValue(I) = 2 Then SmallJokerPlayed = "Y" : WestSmallJoker = ""
                 WestHandDiscard(I) = "P"
                 WestCardSuitPlayed = SortedWestHandSuit(I)
                 WestCardValuePlayed = SortedWestHandValue(I)

@@ -260,4 +260,37 @@ Public Class PlayTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ANoTrumpJokerThrownByAComputerSeatIsSavedAndShownInTheReplay()
+        ' Preset 3: West holds the small joker and throws it when it cannot follow.
+        Dim Table = StartJokersTable(2)
+        Try
+            ' Under tournament rules the first hand of set 0 is saved for the replay window.
+            PlayTournamentRules = "Y"
+            TournamentRound = 0
+            DealRound = 1
+            ReplayIteration = 0
+            FR1 = Nothing
+            DealAndBid(Table, 6, 7, "N")
+            SouthPlays(Table, Table.Timer1)
+            Dim Round As Integer = Array.IndexOf(WestRoundSuitPlayed, "B")
+            Assert.InRange(Round, 0, 11)
+
+            FR1 = New frmReplay
+            FR1.Show()
+            ' The joker is drawn on the trash picture; a suit cell left as text cannot be painted.
+            Dim Trick = FR1.DataGridView1.Rows(Round)
+            Assert.Equal("SJ", Trick.Cells("West Card").Value)
+            Assert.Equal("T", Trick.Cells("West Suit").Value)
+            Assert.IsAssignableFrom(Of Image)(Trick.Cells("West Suit").FormattedValue)
+            Application.DoEvents()
+        Finally
+            If FR1 IsNot Nothing Then FR1.Dispose()
+            PlayTournamentRules = "N"
+            StopTable(Table.Timer1, Table.Timer2)
+            Table.Close()
+            CloseMainTable()
+        End Try
+    End Sub
+
 End Class
