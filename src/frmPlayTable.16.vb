@@ -1190,6 +1190,25 @@ Partial Public Class frmPlayTable
         Input(1, Jokers)
         FileClose(1)
 
+        ' Names saved by Enter Names, shown where its Save shows them on this table.
+        Path = CheckDirectory & "\BidwhistPlayerNames.txt"
+        If My.Computer.FileSystem.FileExists(Path) Then
+            FileOpen(1, Path, OpenMode.Input)
+            Input(1, SouthName)
+            Input(1, NorthName)
+            Input(1, WestName)
+            Input(1, EastName)
+            FileClose(1)
+            txtWestName.Text = WestName
+            txtEastName.Text = EastName
+            txtNorthName.Text = NorthName
+            txtSouthName.Text = SouthName
+            txtGSBlueTeamName.Text = SouthName
+            txtGSBlueTeamName2.Text = NorthName
+            txtGSRedTeamName.Text = WestName
+            txtGSRedTeamName2.Text = EastName
+        End If
+
         ' The deck in GetImage's order: clubs 0-12, spades 13-25, hearts 26-38, diamonds 39-51,
         ' each from the Ace (1) to the Two (13), then the big (52) and small (53) jokers.
         ReDim CardDeck(53)

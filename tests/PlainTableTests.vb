@@ -114,6 +114,7 @@ Public Class PlainTableTests
         File.WriteAllText("C:\BidwhistEvaluation\BidwhistGameOption.txt", "G" & vbCrLf)
         File.WriteAllText("C:\BidwhistEvaluation\BidwhistHalfBidOption.txt", "Y" & vbCrLf)
         File.WriteAllText("C:\BidwhistEvaluation\BidwhistJokerOption.txt", "N" & vbCrLf)
+        File.WriteAllText("C:\BidwhistEvaluation\BidwhistPlayerNames.txt", "Ann" & vbCrLf & "Bo" & vbCrLf & "Cy" & vbCrLf & "Di" & vbCrLf)
         GameOptions = ""
         PlayHalfBid = ""
         MaxKittySize = 0
@@ -125,6 +126,10 @@ Public Class PlainTableTests
         Assert.Equal(Color.Black, Table.ToolStripTextBox8.BackColor)
         Assert.Equal(Color.Black, Table.ToolStripTextBox9.BackColor)
         Assert.True(Table.Visible)
+        Assert.Equal("Ann", Table.txtSouthName.Text)
+        Assert.Equal("Di", Table.txtGSRedTeamName2.Text)
+        Assert.Equal("Bo", NorthName)
+        SouthName = ""
         CloseMainTable()
     End Sub
 
