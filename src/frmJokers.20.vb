@@ -72,16 +72,8 @@ Partial Public Class frmJokers
         End If
         ReadOption("TournamentRules.txt", Rules)
 
-        ' Names saved by Enter Names, unless they are already known (a player chosen in frmPlayer).
-        Path = CheckDirectory & "\BidwhistPlayerNames.txt"
-        If SouthName = "" And My.Computer.FileSystem.FileExists(Path) Then
-            FileOpen(1, Path, OpenMode.Input)
-            Input(1, SouthName)
-            Input(1, NorthName)
-            Input(1, WestName)
-            Input(1, EastName)
-            FileClose(1)
-        End If
+        ' The names: those saved by Enter Names, read back by the plain table's StartNow, which
+        ' always runs before this table opens, or a player chosen in frmPlayer.
         If SouthName <> "" Then
             txtWestName.Text = WestName
             txtEastName.Text = EastName
