@@ -347,7 +347,7 @@ Partial Module East
                         Else
                             GoTo SkipSpadeFinesse
                         End If
-                        If EastSpadesFive = "Y" Then
+                        If EastSpadesNine = "Y" Then
                             DeclarerCountSpadeWinners = DeclarerCountSpadeWinners + 1
                         Else
                             GoTo SkipSpadeFinesse
@@ -443,7 +443,7 @@ SkipSpadeFinesse:
                         Else
                             GoTo SkipHeartFinesse
                         End If
-                        If EastHeartsFive = "Y" Then
+                        If EastHeartsNine = "Y" Then
                             DeclarerCountHeartWinners = DeclarerCountHeartWinners + 1
                         Else
                             GoTo SkipHeartFinesse
@@ -537,7 +537,7 @@ SkipHeartFinesse:
                         Else
                             GoTo SkipClubFinesse
                         End If
-                        If EastClubsFive = "Y" Then
+                        If EastClubsNine = "Y" Then
                             DeclarerCountClubWinners = DeclarerCountClubWinners + 1
                         Else
                             GoTo SkipClubFinesse
@@ -633,7 +633,7 @@ SkipClubFinesse:
                         Else
                             GoTo SkipDiamondFinesse
                         End If
-                        If EastDiamondsFive = "Y" Then
+                        If EastDiamondsNine = "Y" Then
                             DeclarerCountDiamondWinners = DeclarerCountDiamondWinners + 1
                         Else
                             GoTo SkipDiamondFinesse
@@ -812,6 +812,7 @@ SkipDiamondFinesse:
                                         DeclarerRunInSequenceSuit2 = "C"
                                     End If
                                 Else
+                                    DeclarerRunInSequenceSuit1 = "C"
                                     GoTo BackToSub
                                 End If
                             Else
@@ -870,7 +871,7 @@ SkipDiamondFinesse:
                         End If
                         If DeclarerCountSpadeWinners > 0 Then
                             If DeclarerRunInSequenceSuit1 = "" Then
-                                DeclarerRunInSequenceSuit1 = "C"
+                                DeclarerRunInSequenceSuit1 = "S"
                                 If DeclarerCountDiamondWinners > 0 Then
                                     If DeclarerCountSpadeWinners >= DeclarerCountDiamondWinners Then
                                         DeclarerRunInSequenceSuit2 = "D"
