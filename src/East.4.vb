@@ -302,6 +302,7 @@ DiamondDone:
                 GoTo NextDiamond
 
             ElseIf EastTotalDiamondCount = 1 Then
+                If PlayFirstOrSecond = "F" Then PlayFirstOrSecond = ""
                 GoTo PlayDiamond
 
             ElseIf SortedEastHandValue(EastDiamondStartAt) = 1 And EastHandDiscard(EastDiamondStartAt) <> "P" Then
