@@ -128,6 +128,7 @@ ConsiderNextEastTrumpCardUf:
         EastTrumpCardElementCounter = EastTrumpCardElementCounter - 1
         If EastTrumpCardElementCounter >= DataVariables.EastHeartStartAt Then GoTo ConsiderEastTrumpCardUf
         'No Other Hearts To Play Look For Better Hearts
+        If UnPlayedBetterHeartToPlayForEast = "Y" Then Exit Sub
         UnPlayedBetterHeartToPlayForEast = "Y"
         GoTo LookForHeartToPlayUf
 PlayTopTrumpCardUf:
@@ -311,6 +312,7 @@ ConsiderNextEastTrumpCardUc:
         EastTrumpCardElementCounter = EastTrumpCardElementCounter - 1
         If EastTrumpCardElementCounter >= DataVariables.EastClubStartAt Then GoTo ConsiderEastTrumpCardUc
         'No Other Clubs To Play Look For Better Clubs
+        If UnPlayedBetterClubToPlayForEast = "Y" Then Exit Sub
         UnPlayedBetterClubToPlayForEast = "Y"
         GoTo LookForClubToPlayUc
 PlayTopTrumpCardUc:
