@@ -359,7 +359,7 @@ Partial Module EastSharedCode
                         Exit Sub
                     End If
                 End If
-                If DataVariables.EastTotalClubCount > 0 And DataVariables.EastTotalSpadeCount = 0 And DataVariables.EastTotalDiamondCount = 0 And (DataVariables.DeclarerLeadClubs = "" Or (DataVariables.DeclarerLeadClubs = "Y" And (DataVariables.DeclarerHasDiscardedOnClubs = "Y" Or DataVariables.DeclarerTrumpedClubs = "Y"))) Then
+                If DataVariables.EastTotalHeartCount > 0 And DataVariables.EastTotalSpadeCount = 0 And DataVariables.EastTotalDiamondCount = 0 And (DataVariables.DeclarerLeadClubs = "" Or (DataVariables.DeclarerLeadClubs = "Y" And (DataVariables.DeclarerHasDiscardedOnClubs = "Y" Or DataVariables.DeclarerTrumpedClubs = "Y"))) Then
                     If DataVariables.EastTotalClubCount > 0 And DataVariables.PlayTrumpSuit <> "C" Then
                         Ans = "C"
                         Exit Sub
@@ -690,43 +690,43 @@ NoTrumpLeads:
                     Ans = "S"
                     If DataVariables.EastHighestRemainingSpadeValue >= DataVariables.EastHighestRemainingHeartValue And DataVariables.EastTotalHeartCount > 0 Then
                         Ans = "S"
-                    Else
+                    ElseIf DataVariables.EastTotalHeartCount > 0 Then
                         Ans = "H"
                     End If
 
                     If Ans = "S" And DataVariables.EastHighestRemainingSpadeValue >= DataVariables.EastHighestRemainingClubValue And DataVariables.EastTotalClubCount > 0 Then
                         Ans = "S"
-                    Else
+                    ElseIf Ans = "S" And DataVariables.EastTotalClubCount > 0 Then
                         Ans = "C"
                     End If
 
                     If Ans = "H" And DataVariables.EastHighestRemainingHeartValue >= DataVariables.EastHighestRemainingClubValue And DataVariables.EastTotalClubCount > 0 Then
                         Ans = "H"
-                    Else
+                    ElseIf Ans = "H" And DataVariables.EastTotalClubCount > 0 Then
                         Ans = "C"
                     End If
 
                     If Ans = "S" And DataVariables.EastHighestRemainingSpadeValue >= DataVariables.EastHighestRemainingDiamondValue And DataVariables.EastTotalDiamondCount > 0 Then
                         Ans = "S"
-                    Else
+                    ElseIf Ans = "S" And DataVariables.EastTotalDiamondCount > 0 Then
                         Ans = "D"
                     End If
 
                     If Ans = "H" And DataVariables.EastHighestRemainingHeartValue >= DataVariables.EastHighestRemainingClubValue And DataVariables.EastTotalClubCount > 0 Then
                         Ans = "H"
-                    Else
+                    ElseIf Ans = "H" And DataVariables.EastTotalClubCount > 0 Then
                         Ans = "C"
                     End If
 
                     If Ans = "H" And DataVariables.EastHighestRemainingHeartValue >= DataVariables.EastHighestRemainingDiamondValue And DataVariables.EastTotalDiamondCount > 0 Then
                         Ans = "H"
-                    Else
+                    ElseIf Ans = "H" And DataVariables.EastTotalDiamondCount > 0 Then
                         Ans = "D"
                     End If
 
                     If Ans = "C" And DataVariables.EastHighestRemainingClubValue >= DataVariables.EastHighestRemainingDiamondValue And DataVariables.EastTotalDiamondCount > 0 Then
                         Ans = "C"
-                    Else
+                    ElseIf Ans = "C" And DataVariables.EastTotalDiamondCount > 0 Then
                         Ans = "D"
                     End If
                 End If
