@@ -150,6 +150,7 @@ Partial Module EastSharedCode
                     GoTo SkipKeepSpades
                 End If
             End If
+            GoTo SkipKeepSpades
         End If
 
         ' This walk is for a suit without the ace. The King opens the run but is not counted
@@ -422,6 +423,7 @@ SkipKeepSpades:
                     GoTo SkipKeepHearts
                 End If
             End If
+            GoTo SkipKeepHearts
         End If
         ' Without the heart ace, the King opens the run but is not counted itself. For example, K
         ' Q with the Jack missing gives 1.
@@ -687,6 +689,7 @@ SkipKeepHearts:
                     GoTo SkipKeepClubs
                 End If
             End If
+            GoTo SkipKeepClubs
         End If
         ' Without the club ace, the King opens the run uncounted, so K Q J 10 with the Nine
         ' missing gives 3.
@@ -951,6 +954,7 @@ SkipKeepClubs:
                     Exit Sub
                 End If
             End If
+            Exit Sub
         End If
         ' Without the diamond ace, the King opens the run but is not counted itself. For example,
         ' K Q J with the Ten missing gives 2.
