@@ -2158,8 +2158,8 @@ H1H2Ident:
                     EastGapCount("S", MySpade1, MySpade2)
                     SecondGap = GapCount
                     If FirstGap <= SecondGap Then
-                        ThirdSuit = "S"
-                        FourthSuit = "C"
+                        ThirdSuit = "C"
+                        FourthSuit = "S"
                     Else
                         ThirdSuit = "S"
                         FourthSuit = "C"
@@ -2322,13 +2322,13 @@ SpadeSecondHeartsChecked:
                     GoTo SuitsSet
                 End If
                 If SortTotalDiamondCount = SortTotalClubCount Then
-                    ' Only two zero weights go to EastCheckCombo. Control then returns to
-                    ' ThirdSuitSet, so the slot comparisons run again with the new values.
+                    ' Only two zero weights go to EastCheckCombo, which fills Fourth and Third.
+                    ' Control then goes to SuitsSet.
                     If SortTotalDiamondCount = 0 And SortTotalClubCount = 0 Then
                         EastCheckCombo("D", "C", GetThis, GetThis2)
-                        ThirdSuit = GetThis
-                        SecondSuit = GetThis2
-                        GoTo ThirdSuitSet
+                        FourthSuit = GetThis
+                        ThirdSuit = GetThis2
+                        GoTo SuitsSet
                     End If
                     If PlayHandDirection = "U" Then
                         If MustKeepClubUptownCnt > MustKeepDiamondUptownCnt Then
