@@ -3,8 +3,8 @@ Partial Module EastSharedCode
     ''' <summary>
     ''' Ranks two of East's suits, Suit1 and Suit2, by the gap between each suit's top two cards,
     ''' and writes the results to Weaker and Stronger. Suits are handled in the order S, H, C, D.
-    ''' The first suit met with two or more cards becomes LongSuit. The next one becomes OtherSuit,
-    ''' and control jumps straight to the matching Compare label.
+    ''' The first suit met becomes LongSuit, or the weaker suit at once when East is void in it.
+    ''' The next one becomes OtherSuit, and control jumps straight to the matching Compare label.
     ''' </summary>
     Public Sub EastCheckCombo(ByRef Suit1 As String, ByRef Suit2 As String, ByRef Weaker As String, ByRef Stronger As String)
         Dim LongSuitGapCount As Integer
@@ -26,9 +26,19 @@ Partial Module EastSharedCode
         If EastTotalSpadeCount = 0 Then
             FirstHonorCard = -1
             SecondHonorCard = -1
+            If Suit1 = "S" Then
+                Weaker = Suit1
+                Stronger = Suit2
+            Else
+                Weaker = Suit2
+                Stronger = Suit1
+            End If
+            Exit Sub
         ElseIf EastTotalSpadeCount = 1 Then
-            FirstHonorCard = SortedEastHandValue(HeartStartAt)
+            FirstHonorCard = SortedEastHandValue(SpadeStartAt)
             SecondHonorCard = -1
+            EastGapCount("S", FirstHonorCard, SecondHonorCard)
+            LongSuitGapCount = GapCount
         Else
             ' In "D" mode the top cards are at the end of the suit's run, so both reads come from
             ' SpadeEndAt and SpadeEndAt - 1.
@@ -53,22 +63,38 @@ AfterSpadeGapCount:
             ' EastGapCount, with -1 marking both heart cards.
             If Suit1 = "S" Or Suit2 = "S" Then
                 OtherFirstCard = -1 : OtherSecondCard = -1
+                OtherSuit = "H"
+                OtherSuitGapCount = LongSuitGapCount + 1
                 If PlayHandDirection = "D" Then GoTo CompareSpadeHeartDown
                 GoTo CompareSpadeHeart
             Else
                 FirstHonorCard = -1
                 SecondHonorCard = -1
+                If Suit1 = "H" Then
+                    Weaker = Suit1
+                    Stronger = Suit2
+                Else
+                    Weaker = Suit2
+                    Stronger = Suit1
+                End If
+                Exit Sub
             End If
         ElseIf EastTotalHeartCount = 1 Then
             If Suit1 = "S" Or Suit2 = "S" Then
                 OtherFirstCard = SortedEastHandValue(HeartStartAt)
                 OtherSecondCard = -1
+                OtherSuit = "H"
+                EastGapCount("H", OtherFirstCard, OtherSecondCard)
+                OtherSuitGapCount = GapCount
                 If PlayHandDirection = "D" Then GoTo CompareSpadeHeartDown
                 GoTo CompareSpadeHeart
             End If
 
+            LongSuit = "H"
             FirstHonorCard = SortedEastHandValue(HeartStartAt)
             SecondHonorCard = -1
+            EastGapCount("H", FirstHonorCard, SecondHonorCard)
+            LongSuitGapCount = GapCount
         Else
             If PlayHandDirection = "D" Then GoTo HeartDownGapCount
             ' If spades already took LongSuit, hearts become OtherSuit and the comparison runs at
@@ -109,15 +135,27 @@ AfterHeartGapCount:
         If EastTotalClubCount = 0 Then
             If Suit1 = "S" Or Suit2 = "S" Then
                 OtherFirstCard = -1 : OtherSecondCard = -1
+                OtherSuit = "C"
+                OtherSuitGapCount = LongSuitGapCount + 1
                 If PlayHandDirection = "D" Then GoTo CompareSpadeClubDown
                 GoTo CompareSpadeClub
             ElseIf Suit1 = "H" Or Suit2 = "H" Then
                 OtherFirstCard = -1 : OtherSecondCard = -1
+                OtherSuit = "C"
+                OtherSuitGapCount = LongSuitGapCount + 1
                 If PlayHandDirection = "D" Then GoTo CompareHeartClubDown
                 GoTo CompareHeartClub
             Else
                 FirstHonorCard = -1
                 SecondHonorCard = -1
+                If Suit1 = "C" Then
+                    Weaker = Suit1
+                    Stronger = Suit2
+                Else
+                    Weaker = Suit2
+                    Stronger = Suit1
+                End If
+                Exit Sub
             End If
         ElseIf EastTotalClubCount = 1 Then
             ' A club singleton paired with a major has no second card, so -1 fills OtherSecondCard
@@ -125,18 +163,27 @@ AfterHeartGapCount:
             If Suit1 = "S" Or Suit2 = "S" Then
                 OtherFirstCard = SortedEastHandValue(ClubStartAt)
                 OtherSecondCard = -1
+                OtherSuit = "C"
+                EastGapCount("C", OtherFirstCard, OtherSecondCard)
+                OtherSuitGapCount = GapCount
                 If PlayHandDirection = "D" Then GoTo CompareSpadeClubDown
                 GoTo CompareSpadeClub
             ElseIf Suit1 = "H" Or Suit2 = "H" Then
                 OtherFirstCard = SortedEastHandValue(ClubStartAt)
                 OtherSecondCard = -1
+                OtherSuit = "C"
+                EastGapCount("C", OtherFirstCard, OtherSecondCard)
+                OtherSuitGapCount = GapCount
                 If PlayHandDirection = "D" Then GoTo CompareHeartClubDown
                 GoTo CompareHeartClub
 
             End If
 
+            LongSuit = "C"
             FirstHonorCard = SortedEastHandValue(ClubStartAt)
             SecondHonorCard = -1
+            EastGapCount("C", FirstHonorCard, SecondHonorCard)
+            LongSuitGapCount = GapCount
         Else
             If PlayHandDirection = "D" Then GoTo ClubDownGapCount
             If LongSuit <> "" Then GoTo ClubOtherGapCount
@@ -203,20 +250,20 @@ AfterClubGapCount:
         ' The comparison is picked by whichever suit became LongSuit.
         If LongSuit = "S" Then GoTo CompareSpadeDiamond
         If LongSuit = "H" Then GoTo CompareHeartDiamond
-        GoTo CompareSpadeClub
+        GoTo CompareClubDiamond
 DiamondDownGapCount:
         If EastTotalDiamondCount = 1 Then
             OtherFirstCard = SortedEastHandValue(DiamondStartAt)
             OtherSecondCard = -1
         Else
-            OtherFirstCard = SortedEastHandValue(DiamondStartAt)
-            OtherSecondCard = SortedEastHandValue(DiamondStartAt + 1)
+            OtherFirstCard = SortedEastHandValue(DiamondEndAt)
+            OtherSecondCard = SortedEastHandValue(DiamondEndAt - 1)
         End If
         EastGapCount("D", OtherFirstCard, OtherSecondCard)
         OtherSuitGapCount = GapCount
         If LongSuit = "S" Then GoTo CompareSpadeDiamondDown
         If LongSuit = "H" Then GoTo CompareHeartDiamondDown
-        GoTo CompareSpadeClubDown
+        GoTo CompareClubDiamondDown
 
 CompareSpadeHeart:
         ' A smaller gap means the top cards sit closer together, so the suit with the smaller gap
@@ -411,6 +458,44 @@ CompareHeartDiamondDown:
             If EastHeartsThree = "Y" And EastTotalHeartCount >= 3 Then TertiaryControlSuit = "H"
         Else
             Weaker = "H"
+            Stronger = "D"
+            If EastDiamondsThree = "Y" And EastTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+        End If
+        Exit Sub
+CompareClubDiamond:
+        If LongSuitGapCount < OtherSuitGapCount Then
+            Weaker = OtherSuit
+            Stronger = LongSuit
+            If FirstHonorCard = 3 And EastTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+        ElseIf LongSuitGapCount > OtherSuitGapCount Then
+            Stronger = OtherSuit
+            Weaker = LongSuit
+            If OtherFirstCard = 3 And EastTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+        ElseIf EastTotalClubCount >= EastTotalDiamondCount Then
+            Weaker = "D"
+            Stronger = "C"
+            If EastClubsQueen = "Y" And EastTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+        Else
+            Weaker = "C"
+            Stronger = "D"
+            If EastDiamondsQueen = "Y" And EastTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+        End If
+        Exit Sub
+CompareClubDiamondDown:
+        If LongSuitGapCount < OtherSuitGapCount Then
+            Weaker = OtherSuit
+            Stronger = LongSuit
+            If FirstHonorCard = 12 And EastTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+        ElseIf LongSuitGapCount > OtherSuitGapCount Then
+            Stronger = OtherSuit
+            Weaker = LongSuit
+            If OtherFirstCard = 12 And EastTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+        ElseIf EastTotalClubCount >= EastTotalDiamondCount Then
+            Weaker = "D"
+            Stronger = "C"
+            If EastClubsThree = "Y" And EastTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+        Else
+            Weaker = "C"
             Stronger = "D"
             If EastDiamondsThree = "Y" And EastTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
         End If
