@@ -113,21 +113,21 @@ Continue_EastWinners:
         ElseIf PlayHandDirection <> "U" Then
             If PlayLowestRemainingSpadeValue <> EastLowestRemainingSpadeValue Then
                 'do nothing
-            ElseIf PlayRemainingSpadesCount - 1 = EastTotalSpadeCount - 1 Then
-                q = PlayRemainingSpadesCount
+            ElseIf PlayRemainingSpadesCount - 1 = EastTotalSpadeCount Then
+                q = EastTotalSpadeCount
             ElseIf PlaySecondLowestRemainingSpadeValue <> EastSecondLowestRemainingSpadeValue Then
                 'do nothing
-            ElseIf PlayRemainingSpadesCount - 2 = EastTotalSpadeCount - 2 Then
-                q = PlayRemainingSpadesCount
+            ElseIf PlayRemainingSpadesCount - 2 = EastTotalSpadeCount Then
+                q = EastTotalSpadeCount
             End If
         ElseIf PlayHighestRemainingSpadeValue <> EastHighestRemainingSpadeValue Then
             'do nothing
-        ElseIf PlayRemainingSpadesCount - 1 = EastTotalSpadeCount - 1 Then
-            q = PlayRemainingSpadesCount
+        ElseIf PlayRemainingSpadesCount - 1 = EastTotalSpadeCount Then
+            q = EastTotalSpadeCount
         ElseIf PlaySecondHighestRemainingSpadeValue <> EastSecondHighestRemainingSpadeValue Then
             'do nothing
-        ElseIf PlayRemainingSpadesCount - 2 = EastTotalSpadeCount - 2 Then
-            q = PlayRemainingSpadesCount
+        ElseIf PlayRemainingSpadesCount - 2 = EastTotalSpadeCount Then
+            q = EastTotalSpadeCount
         End If
 
 
@@ -138,21 +138,21 @@ Continue_EastWinners:
         ElseIf PlayHandDirection <> "U" Then
             If PlayLowestRemainingHeartValue <> EastLowestRemainingHeartValue Then
                 'do nothing
-            ElseIf PlayRemainingHeartsCount - 1 = EastTotalHeartCount - 1 Then
-                q = q + PlayRemainingHeartsCount
+            ElseIf PlayRemainingHeartsCount - 1 = EastTotalHeartCount Then
+                q = q + EastTotalHeartCount
             ElseIf PlaySecondLowestRemainingHeartValue <> EastSecondLowestRemainingHeartValue Then
                 'do nothing
-            ElseIf PlayRemainingHeartsCount - 2 = EastTotalHeartCount - 2 Then
-                q = q + PlayRemainingHeartsCount
+            ElseIf PlayRemainingHeartsCount - 2 = EastTotalHeartCount Then
+                q = q + EastTotalHeartCount
             End If
         ElseIf PlayHighestRemainingHeartValue <> EastHighestRemainingHeartValue Then
             'do nothing
-        ElseIf PlayRemainingHeartsCount - 1 = EastTotalHeartCount - 1 Then
-            q = q + PlayRemainingHeartsCount
+        ElseIf PlayRemainingHeartsCount - 1 = EastTotalHeartCount Then
+            q = q + EastTotalHeartCount
         ElseIf PlaySecondHighestRemainingHeartValue <> EastSecondHighestRemainingHeartValue Then
             'do nothing
-        ElseIf PlayRemainingHeartsCount - 2 = EastTotalHeartCount - 2 Then
-            q = q + PlayRemainingHeartsCount
+        ElseIf PlayRemainingHeartsCount - 2 = EastTotalHeartCount Then
+            q = q + EastTotalHeartCount
         End If
 
         If EastTotalClubCount = 0 Or PlayTrumpSuit = "C" Then
@@ -162,21 +162,21 @@ Continue_EastWinners:
         ElseIf PlayHandDirection <> "U" Then
             If PlayLowestRemainingClubValue <> EastLowestRemainingClubValue Then
                 'do nothing
-            ElseIf PlayRemainingClubsCount - 1 = EastTotalClubCount - 1 Then
-                q = q + PlayRemainingClubsCount
+            ElseIf PlayRemainingClubsCount - 1 = EastTotalClubCount Then
+                q = q + EastTotalClubCount
             ElseIf PlaySecondLowestRemainingClubValue <> EastSecondLowestRemainingClubValue Then
                 'do nothing
-            ElseIf PlayRemainingClubsCount - 2 = EastTotalClubCount - 2 Then
-                q = q + PlayRemainingClubsCount
+            ElseIf PlayRemainingClubsCount - 2 = EastTotalClubCount Then
+                q = q + EastTotalClubCount
             End If
         ElseIf PlayHighestRemainingClubValue <> EastHighestRemainingClubValue Then
             'do nothing
-        ElseIf PlayRemainingClubsCount - 1 = EastTotalClubCount - 1 Then
-            q = q + PlayRemainingClubsCount
+        ElseIf PlayRemainingClubsCount - 1 = EastTotalClubCount Then
+            q = q + EastTotalClubCount
         ElseIf PlaySecondHighestRemainingClubValue <> EastSecondHighestRemainingClubValue Then
             'do nothing
-        ElseIf PlayRemainingClubsCount - 2 = EastTotalClubCount - 2 Then
-            q = q + PlayRemainingClubsCount
+        ElseIf PlayRemainingClubsCount - 2 = EastTotalClubCount Then
+            q = q + EastTotalClubCount
         End If
 
         If EastTotalDiamondCount = 0 Or PlayTrumpSuit = "D" Then
@@ -186,21 +186,21 @@ Continue_EastWinners:
         ElseIf PlayHandDirection <> "U" Then
             If PlayLowestRemainingDiamondValue <> EastLowestRemainingDiamondValue Then
                 'do nothing
-            ElseIf PlayRemainingDiamondsCount - 1 = EastTotalDiamondCount - 1 Then
-                q = q + PlayRemainingDiamondsCount
+            ElseIf PlayRemainingDiamondsCount - 1 = EastTotalDiamondCount Then
+                q = q + EastTotalDiamondCount
             ElseIf PlaySecondLowestRemainingDiamondValue <> EastSecondLowestRemainingDiamondValue Then
                 'do nothing
-            ElseIf PlayRemainingDiamondsCount - 2 = EastTotalDiamondCount - 2 Then
-                q = q + PlayRemainingDiamondsCount
+            ElseIf PlayRemainingDiamondsCount - 2 = EastTotalDiamondCount Then
+                q = q + EastTotalDiamondCount
             End If
         ElseIf PlayHighestRemainingDiamondValue <> EastHighestRemainingDiamondValue Then
             'do nothing
-        ElseIf PlayRemainingDiamondsCount - 1 = EastTotalDiamondCount - 1 Then
-            q = q + PlayRemainingDiamondsCount
+        ElseIf PlayRemainingDiamondsCount - 1 = EastTotalDiamondCount Then
+            q = q + EastTotalDiamondCount
         ElseIf PlaySecondHighestRemainingDiamondValue <> EastSecondHighestRemainingDiamondValue Then
             'do nothing
-        ElseIf PlayRemainingDiamondsCount - 2 = EastTotalDiamondCount - 2 Then
-            q = q + PlayRemainingDiamondsCount
+        ElseIf PlayRemainingDiamondsCount - 2 = EastTotalDiamondCount Then
+            q = q + EastTotalDiamondCount
         End If
         ' Example: PlayRound 5 gives p = 12 - 5 - 1 = 6, so six or more winners answer "Y".
         TotalRemainingWinners = q + TrumpCount
