@@ -423,10 +423,10 @@ SuitWinnersOK1:
             If (PlayHandDirection = "U") Then
                 If (EastHighestRemainingSpadeValue = DataVariables.DeclarerHighestRemainingSpadeValue) Then
                     ' And binds tighter than Or in VB, so this reads as (trump is not "N" and
-                    ' North is "Y" and South is "W") or PlayRound 5 or later. From round 5 on, a
+                    ' North is "Y" and South is "Y") or PlayRound 5 or later. From round 5 on, a
                     ' top card qualifies without ValidateGoodLead. The same reading holds for
                     ' every copy of this test below.
-                    If (DataVariables.PlayTrumpSuit <> "N" And DataVariables.NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And DataVariables.NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "s"
                         Exit Sub
@@ -463,7 +463,7 @@ SuitWinnersOK1:
             End If
             If (PlayHandDirection = "D") Then
                 If (EastLowestRemainingSpadeValue = DataVariables.DeclarerLowestRemainingSpadeValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "s"
                         Exit Sub
@@ -503,7 +503,7 @@ SuitTrumpOK1:
             End If
             If (PlayHandDirection = "U") Then
                 If (EastHighestRemainingHeartValue = DataVariables.DeclarerHighestRemainingHeartValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "h"
                         Exit Sub
@@ -530,7 +530,7 @@ SuitTrumpOK1:
             End If
             If (PlayHandDirection = "D") Then
                 If (EastLowestRemainingHeartValue = DataVariables.DeclarerLowestRemainingHeartValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "h"
                         Exit Sub
@@ -569,7 +569,7 @@ SuitTrumpOK2:
             End If
             If (DataVariables.PlayHandDirection = "U") Then
                 If (EastHighestRemainingClubValue = DataVariables.DeclarerHighestRemainingClubValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "c"
                         Exit Sub
@@ -596,7 +596,7 @@ SuitTrumpOK2:
             End If
             If (DataVariables.PlayHandDirection = "D") Then
                 If (EastLowestRemainingClubValue = DataVariables.DeclarerLowestRemainingClubValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "c"
                         Exit Sub
@@ -635,7 +635,7 @@ SuitTrumpOK3:
             End If
             If (DataVariables.PlayHandDirection = "U") Then
                 If (EastHighestRemainingDiamondValue = DataVariables.DeclarerHighestRemainingDiamondValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "d"
                         Exit Sub
@@ -662,7 +662,7 @@ SuitTrumpOK3:
             End If
             If (DataVariables.PlayHandDirection = "D") Then
                 If (EastLowestRemainingDiamondValue = DataVariables.DeclarerLowestRemainingDiamondValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "d"
                         Exit Sub
@@ -868,7 +868,7 @@ SuitWinnersOK3:
             If (PlayHandDirection = "U") Then
                 If (EastHighestRemainingSpadeValue = DataVariables.PlayHighestRemainingSpadeValue) Then
                     ' The same And/Or reading applies here: PlayRound 5 or later alone is enough.
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "s"
                         Exit Sub
@@ -888,7 +888,7 @@ SuitWinnersOK3:
             End If
             If (PlayHandDirection = "D") Then
                 If (EastLowestRemainingSpadeValue = DataVariables.PlayLowestRemainingSpadeValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "s"
                         Exit Sub
@@ -917,7 +917,7 @@ SuitTrumpOK5:
             End If
             If (PlayHandDirection = "U") Then
                 If (EastHighestRemainingHeartValue = DataVariables.PlayHighestRemainingHeartValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "h"
                         Exit Sub
@@ -937,7 +937,7 @@ SuitTrumpOK5:
             End If
             If (PlayHandDirection = "D") Then
                 If (EastLowestRemainingHeartValue = DataVariables.PlayLowestRemainingHeartValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "h"
                         Exit Sub
@@ -967,7 +967,7 @@ SuitTrumpOK6:
             End If
             If (DataVariables.PlayHandDirection = "U") Then
                 If (EastHighestRemainingClubValue = DataVariables.PlayHighestRemainingClubValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "c"
                         Exit Sub
@@ -987,7 +987,7 @@ SuitTrumpOK6:
             End If
             If (DataVariables.PlayHandDirection = "D") Then
                 If (EastLowestRemainingClubValue = DataVariables.PlayLowestRemainingClubValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "c"
                         Exit Sub
@@ -1017,7 +1017,7 @@ SuitTrumpOK7:
             End If
             If (DataVariables.PlayHandDirection = "U") Then
                 If (EastHighestRemainingDiamondValue = DataVariables.PlayHighestRemainingDiamondValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "d"
                         Exit Sub
@@ -1037,7 +1037,7 @@ SuitTrumpOK7:
             End If
             If (DataVariables.PlayHandDirection = "D") Then
                 If (EastLowestRemainingDiamondValue = DataVariables.PlayLowestRemainingDiamondValue) Then
-                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "W" Or PlayRound >= 5) Then
+                    If (DataVariables.PlayTrumpSuit <> "N" And NorthOutOfTrump = "Y" And SouthOutOfTrump = "Y" Or PlayRound >= 5) Then
                         Cnt = Cnt + 1
                         OnlySuit = "d"
                         Exit Sub
