@@ -44,8 +44,8 @@ Partial Module EastSharedCode
             ' Any direction other than "U" takes these downward offsets, while the suit scans
             ' below treat anything other than "D" as upward.
             If DataVariables.Jokers = "Y" Then
-                RelativeToJokerIndex = i
-                If RelativeToJokerIndex < 1 Then Exit Sub
+                RelativeToJokerIndex = i - 1
+                If RelativeToJokerIndex < 0 Then Exit Sub
             Else
                 ' Without jokers CheckCard 2 gives index 1, below the limit of 2, so nothing is
                 ' counted.
