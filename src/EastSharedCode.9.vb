@@ -102,7 +102,8 @@ Partial Module EastSharedCode
 							For Counter = DataVariables.EastSpadeEndAt To DataVariables.EastSpadeStartAt Step -1
 								If DataVariables.SortedEastHandValue(Counter) = DataVariables.EastSecondLowestRemainingSpadeValue Then
 									If DataVariables.EastHandDiscard(Counter) = "P" Then Exit Sub
-									If DataVariables.EastHandDiscard(Counter) = "P" Then
+									Counter = Counter - 1
+									If Counter < DataVariables.EastSpadeStartAt OrElse DataVariables.EastHandDiscard(Counter) = "P" Then
 										Exit Sub
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
@@ -179,7 +180,8 @@ Partial Module EastSharedCode
 							For Counter = DataVariables.EastHeartEndAt To DataVariables.EastHeartStartAt Step -1
 								If DataVariables.SortedEastHandValue(Counter) = DataVariables.EastSecondLowestRemainingHeartValue Then
 									If DataVariables.EastHandDiscard(Counter) = "P" Then Exit Sub
-									If DataVariables.EastHandDiscard(Counter) = "P" Then
+									Counter = Counter - 1
+									If Counter < DataVariables.EastHeartStartAt OrElse DataVariables.EastHandDiscard(Counter) = "P" Then
 										Exit Sub
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
@@ -259,7 +261,8 @@ Partial Module EastSharedCode
 							For Counter = DataVariables.EastClubEndAt To DataVariables.EastClubStartAt Step -1
 								If DataVariables.SortedEastHandValue(Counter) = DataVariables.EastSecondLowestRemainingClubValue Then
 									If DataVariables.EastHandDiscard(Counter) = "P" Then Exit Sub
-									If DataVariables.EastHandDiscard(Counter) = "P" Then
+									Counter = Counter - 1
+									If Counter < DataVariables.EastClubStartAt OrElse DataVariables.EastHandDiscard(Counter) = "P" Then
 										Exit Sub
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
@@ -340,7 +343,8 @@ Partial Module EastSharedCode
 							For Counter = DataVariables.EastDiamondEndAt To DataVariables.EastDiamondStartAt Step -1
 								If DataVariables.SortedEastHandValue(Counter) = DataVariables.EastSecondLowestRemainingDiamondValue Then
 									If DataVariables.EastHandDiscard(Counter) = "P" Then Exit Sub
-									If DataVariables.EastHandDiscard(Counter) = "P" Then
+									Counter = Counter - 1
+									If Counter < DataVariables.EastDiamondStartAt OrElse DataVariables.EastHandDiscard(Counter) = "P" Then
 										Exit Sub
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
