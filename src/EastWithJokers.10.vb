@@ -57,7 +57,7 @@ Partial Module EastWithJokers
 
                     If SelectedEastBid >= 7 Then
                         SelectedEastBid = 0
-                        Ans = "Y"
+                        Ans = ""
                         Return
                     End If
                     Ans = "Y"
@@ -592,10 +592,8 @@ WestBidCheck:
                     End If
                 End If
             Else
-                ' AdjustedBid has not been assigned on this path, so it is still 0 and ends up
-                ' equal to the score gap alone. Unlike the "No" case, the winning level adds
-                ' nothing here.
-                AdjustedBid = AdjustedBid + DealersAdjustedScore
+                ' Any other winning suit counts the level once.
+                AdjustedBid = WinningBidLevel + DealersAdjustedScore
                 If frmJ.WBB.Text = "North" And (TournamentRound >= 3 And AdjustedBid >= EastWestTournamentScore Or AdjustedBid > 10 And SelectedEastBid > 0) Then
                     SelectedEastBid = SelectedNorthBid + 1
                     If SelectedEastBid >= 7 Then
@@ -934,7 +932,7 @@ WestBidCheck:
                 End If
             End If
 
-            If SelectedNorthTrumpSuit = "N" Then
+            If SelectedEastTrumpSuit = "N" Then
                 Ans = "Y"
             ElseIf (CurrentDealer = 3 Or CurrentDealer = 0) And Trim(frmJ.WBB.Text) = "North" Then
                 If SelectedNorthTrumpSuit = "N" Then
