@@ -32,7 +32,8 @@ Partial Module EastWithJokers
                 ' If the card after the first position is an unplayed value-1 card, it replaces
                 ' the first position as the stored master. The scan then resumes after it.
                 If _
-                    SortedEastHandValue(CardPosition + 1) = 1 And
+                    (CardPosition + 1) <= EastDiamondEndAt AndAlso
+                    SortedEastHandValue(CardPosition + 1) = 1 AndAlso
                     EastHandDiscard(CardPosition + 1) <> "P" Then
                     StoreMasterSeed = CardPosition + 1
                     StoreMasterCard = CardPosition + 1
@@ -44,7 +45,8 @@ Partial Module EastWithJokers
                 StoreMasterSeed = CardPosition
                 StoreMasterCard = CardPosition
                 If _
-                    SortedEastHandValue(CardPosition + 1) = 1 And
+                    (CardPosition + 1) <= EastDiamondEndAt AndAlso
+                    SortedEastHandValue(CardPosition + 1) = 1 AndAlso
                     EastHandDiscard(CardPosition + 1) <> "P" Then
                     StoreMasterSeed = CardPosition + 1
                     StoreMasterCard = CardPosition + 1
@@ -84,10 +86,10 @@ Partial Module EastWithJokers
 
 CheckCard:
         If EastHandDiscard(CardPosition) = "P" Then GoTo NextCard
-        ' And binds tighter than Or. A card qualifies if it is higher than the winner, or if it is
-        ' a 0/1 card and the winner is above 1. Example: winner 10, card 1 qualifies. Winner 1,
-        ' card 0 does not.
-        If SortedEastHandValue(CardPosition) > WinningCardValue Or _
+        ' And binds tighter than Or. A card qualifies if it is higher than a winner that is not a
+        ' joker (0), or if it is a 0/1 card and the winner is above 1. Example: winner 10, card 1
+        ' qualifies. Winner 1, card 0 does not.
+        If (SortedEastHandValue(CardPosition) > WinningCardValue And WinningCardValue <> 0) Or _
         SortedEastHandValue(CardPosition) < 2 And WinningCardValue > 1 Then
             ' The first qualifying card and its value are kept once. StoreBigMasterCard and
             ' EastSesameSeed follow the latest qualifying card.
@@ -102,7 +104,7 @@ CheckCard:
                 If WinningCardValue > 1 Then GoTo ChooseCard
             End If
             GoTo NextCard
-        ElseIf SortedEastHandValue(CardPosition) > WinningCardValue Then
+        ElseIf SortedEastHandValue(CardPosition) > WinningCardValue And WinningCardValue <> 0 Then
             If StoreBigMasterCard <= StoreMasterCard Then
                 CardPosition = StoreMasterCard
             Else
@@ -270,15 +272,11 @@ ChooseCard:
             GoTo PlayCard
         End If
 
-' With nothing stored, the first unplayed diamond from the start of the range is played.
+' With nothing stored, the lowest diamond for direction D is played, keeping the ace and the jokers for last.
 NoWinner:
         If StoreMasterCard = -1 Then
-            CardPosition = EastDiamondStartAt
-            Do While EastHandDiscard(CardPosition) = "P"
-                CardPosition = CardPosition + 1
-                If CardPosition > EastDiamondEndAt Then Exit Do
-            Loop
-            GoTo PlayCard
+            EastDiamondPlayHighestExcludingJokers()
+            Exit Sub
         End If
         CardPosition = EastDiamondEndAt
 
@@ -366,7 +364,7 @@ NextLow:
 
 ' The suit range is reset before the result is recorded from the played suit and value.
 Finish:
-        ResetEastSuitRangeWithJokers("H")
+        ResetEastSuitRangeWithJokers("D")
         RecordEastResultsWithJokers(EastCardSuitPlayed, EastCardValuePlayed)
     End Sub
 
