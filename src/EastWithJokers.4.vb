@@ -23,11 +23,11 @@ Partial Module EastWithJokers
         ' selection rules after label 50 depend on it.
         HighestEastHeart = -1
         LowestCard = -1
-        ' Any other direction skips the beat-or-duck search and goes to the scan at label 110.
+        ' Direction U skips the beat-or-duck search and goes to the scan at label 110.
         If PlayHandDirection <> "U" Then
             If PlayTrumpSuit <> "H" Then
                 ' With another suit trump and the trick already trumped, the search is skipped and
-                ' label 70 plays the first unplayed heart.
+                ' label 70 plays the lowest heart.
                 If WasTrumped = "Y" Then GoTo 70
             End If
             PlayWhichEastCard = EastHeartStartAt
@@ -38,7 +38,7 @@ Partial Module EastWithJokers
                     CardFound = "Y"
                     CardFoundAt = CStr(PlayWhichEastCard)
                     LowestCard = PlayWhichEastCard
-                    If SortedEastHandValue(PlayWhichEastCard + 1) = 1 And EastHandDiscard(PlayWhichEastCard + 1) <> "P" Then
+                    If PlayWhichEastCard + 1 <= EastHeartEndAt AndAlso SortedEastHandValue(PlayWhichEastCard + 1) = 1 And EastHandDiscard(PlayWhichEastCard + 1) <> "P" Then
                         CardFoundAt = CStr(PlayWhichEastCard + 1)
                         LowestCard = PlayWhichEastCard + 1
                         PlayWhichEastCard = PlayWhichEastCard + 1
@@ -49,7 +49,7 @@ Partial Module EastWithJokers
                     CardFound = "Y"
                     CardFoundAt = CStr(PlayWhichEastCard)
                     LowestCard = PlayWhichEastCard
-                    If SortedEastHandValue(PlayWhichEastCard + 1) = 1 And EastHandDiscard(PlayWhichEastCard + 1) <> "P" Then
+                    If PlayWhichEastCard + 1 <= EastHeartEndAt AndAlso SortedEastHandValue(PlayWhichEastCard + 1) = 1 And EastHandDiscard(PlayWhichEastCard + 1) <> "P" Then
                         CardFoundAt = CStr(PlayWhichEastCard + 1)
                         LowestCard = PlayWhichEastCard + 1
                         PlayWhichEastCard = PlayWhichEastCard + 1
@@ -60,7 +60,7 @@ Partial Module EastWithJokers
             If PlayTrumpSuit = "H" Then
                 If EastHeartsAce = "Y" Then
                     ' A winning value of 0 is a joker; then no search is made and label 70 plays
-                    ' the first unplayed heart.
+                    ' the lowest heart.
                     If WinningCardValue <> 0 Then
                         If SortedEastHandValue(PlayWhichEastCard) = 0 And EastHandDiscard(PlayWhichEastCard + 1) <> "P" Then
                             ' Keeps the index inside East's heart range before stepping on.
@@ -294,12 +294,8 @@ Partial Module EastWithJokers
             End If
 
 70:         If LowestCard = -1 Then
-                PlayWhichEastCard = EastHeartStartAt
-75:             If EastHandDiscard(PlayWhichEastCard) = "P" Then
-                    PlayWhichEastCard = PlayWhichEastCard + 1
-                    If PlayWhichEastCard <= EastHeartEndAt Then GoTo 75
-                End If
-                GoTo 60
+                EastHeartPlayHighestExcludingJokers()
+                Exit Sub
             End If
 
             PlayWhichEastCard = EastHeartEndAt
