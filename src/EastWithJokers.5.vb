@@ -782,20 +782,22 @@ EDIDone:
                                             DeclarerRunInSequenceSuit2 = "H"
                                         End If
                                     Else
-                                        DeclarerRunInSequenceSuit1 = "C"
-                                        DeclarerRunInSequenceSuit2 = "H"
+                                        DeclarerRunInSequenceSuit1 = "D"
+                                        DeclarerRunInSequenceSuit2 = "C"
+                                        DeclarerRunInSequenceSuit3 = "H"
                                     End If
                                 End If
                             End If
 
                         Else
                             ' This is reached only when clubs have no winners. Diamonds are
-                            ' placed only if hearts left Suit1 blank.
+                            ' placed, and ranked against hearts when hearts hold winners.
                             If DeclarerCountDiamondWinners > 0 Then
-                                If DeclarerRunInSequenceSuit1 = "" Then
+                                If DeclarerRunInSequenceSuit2 = "" Then
                                     DeclarerRunInSequenceSuit1 = "D"
-                                    If DeclarerCountDiamondWinners > 0 Then
+                                    If DeclarerCountHeartWinners > 0 Then
                                         If DeclarerCountHeartWinners >= DeclarerCountDiamondWinners Then
+                                            DeclarerRunInSequenceSuit1 = "H"
                                             DeclarerRunInSequenceSuit2 = "D"
                                         Else
                                             DeclarerRunInSequenceSuit1 = "D"
@@ -824,6 +826,7 @@ EDIDone:
                                         DeclarerRunInSequenceSuit2 = "C"
                                     End If
                                 Else
+                                    DeclarerRunInSequenceSuit1 = "C"
                                     GoTo ESThree
                                 End If
                             Else
@@ -855,15 +858,20 @@ EDIDone:
                                             DeclarerRunInSequenceSuit1 = "C"
                                             DeclarerRunInSequenceSuit2 = "S"
                                         End If
+                                    Else
+                                        DeclarerRunInSequenceSuit1 = "D"
+                                        DeclarerRunInSequenceSuit2 = "C"
+                                        DeclarerRunInSequenceSuit3 = "S"
                                     End If
                                 End If
                             End If
                         Else
                             If DeclarerCountDiamondWinners > 0 Then
-                                If DeclarerRunInSequenceSuit1 = "" Then
+                                If DeclarerRunInSequenceSuit2 = "" Then
                                     DeclarerRunInSequenceSuit1 = "D"
-                                    If DeclarerCountDiamondWinners > 0 Then
+                                    If DeclarerCountSpadeWinners > 0 Then
                                         If DeclarerCountSpadeWinners >= DeclarerCountDiamondWinners Then
+                                            DeclarerRunInSequenceSuit1 = "S"
                                             DeclarerRunInSequenceSuit2 = "D"
                                         Else
                                             DeclarerRunInSequenceSuit1 = "D"
@@ -922,18 +930,20 @@ EDIDone:
                                             DeclarerRunInSequenceSuit2 = "H"
                                         End If
                                     Else
-                                        DeclarerRunInSequenceSuit1 = "S"
-                                        DeclarerRunInSequenceSuit2 = "H"
+                                        DeclarerRunInSequenceSuit1 = "D"
+                                        DeclarerRunInSequenceSuit2 = "S"
+                                        DeclarerRunInSequenceSuit3 = "H"
                                     End If
                                 End If
                             End If
 
                         Else
                             If DeclarerCountDiamondWinners > 0 Then
-                                If DeclarerRunInSequenceSuit1 = "" Then
+                                If DeclarerRunInSequenceSuit2 = "" Then
                                     DeclarerRunInSequenceSuit1 = "D"
-                                    If DeclarerCountDiamondWinners > 0 Then
+                                    If DeclarerCountHeartWinners > 0 Then
                                         If DeclarerCountHeartWinners >= DeclarerCountDiamondWinners Then
+                                            DeclarerRunInSequenceSuit1 = "H"
                                             DeclarerRunInSequenceSuit2 = "D"
                                         Else
                                             DeclarerRunInSequenceSuit1 = "D"
@@ -992,17 +1002,19 @@ EDIDone:
                                             DeclarerRunInSequenceSuit2 = "H"
                                         End If
                                     Else
-                                        DeclarerRunInSequenceSuit1 = "C"
-                                        DeclarerRunInSequenceSuit2 = "H"
+                                        DeclarerRunInSequenceSuit1 = "S"
+                                        DeclarerRunInSequenceSuit2 = "C"
+                                        DeclarerRunInSequenceSuit3 = "H"
                                     End If
                                 End If
                             End If
                         Else
                             If DeclarerCountSpadeWinners > 0 Then
-                                If DeclarerRunInSequenceSuit1 = "" Then
+                                If DeclarerRunInSequenceSuit2 = "" Then
                                     DeclarerRunInSequenceSuit1 = "S"
-                                    If DeclarerCountSpadeWinners > 0 Then
+                                    If DeclarerCountHeartWinners > 0 Then
                                         If DeclarerCountHeartWinners >= DeclarerCountSpadeWinners Then
+                                            DeclarerRunInSequenceSuit1 = "H"
                                             DeclarerRunInSequenceSuit2 = "S"
                                         Else
                                             DeclarerRunInSequenceSuit1 = "S"
