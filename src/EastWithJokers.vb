@@ -446,7 +446,7 @@ EastSpadesExitPlayingEndingValues:
                     ' TrumpIndex keeps the index as text, and CInt turns it back further down.
                     TrumpIndex = CStr(I)
                     FirstWinnerIndex = I
-                    If DataVariables.SortedEastHandValue(I + 1) = 1 And DataVariables.EastHandDiscard(I + 1) <> "P" Then
+                    If I + 1 <= DataVariables.EastClubEndAt AndAlso DataVariables.SortedEastHandValue(I + 1) = 1 And DataVariables.EastHandDiscard(I + 1) <> "P" Then
                         TrumpIndex = CStr(I + 1)
                         FirstWinnerIndex = I + 1
                         I = I + 1
@@ -459,7 +459,7 @@ EastSpadesExitPlayingEndingValues:
                     TrumpFound = "Y"
                     TrumpIndex = CStr(I)
                     FirstWinnerIndex = I
-                    If DataVariables.SortedEastHandValue(I + 1) = 1 And DataVariables.EastHandDiscard(I + 1) <> "P" Then
+                    If I + 1 <= DataVariables.EastClubEndAt AndAlso DataVariables.SortedEastHandValue(I + 1) = 1 And DataVariables.EastHandDiscard(I + 1) <> "P" Then
                         TrumpIndex = CStr(I + 1)
                         FirstWinnerIndex = I + 1
                         I = I + 1
@@ -690,14 +690,10 @@ EastClubsChooseWinner:
 ' Reached when a club cannot win, or when no winner was chosen above. At least one unplayed club
 ' must lie in the range, because this loop stops only at EastClubEndAt.
 EastClubsCannotWin:
-            'No card beats the fallen card, so play the first card left in the suit
+            'No card beats the fallen card, so play the lowest club for direction D, keeping the ace and the jokers for last
             If FirstWinnerIndex = -1 Then
-                I = DataVariables.EastClubStartAt
-                Do While DataVariables.EastHandDiscard(I) = "P"
-                    I = I + 1
-                    If I > DataVariables.EastClubEndAt Then Exit Do
-                Loop
-                GoTo EastClubsPlayCard
+                EastClubPlayHighestExcludingJokers()
+                Exit Sub
             End If
 
             ' Plays the last unplayed club, scanning from EastClubEndAt down to EastClubStartAt.
@@ -783,7 +779,7 @@ EastClubsLowerCard:
         Loop
 
 EastClubsExitPlaying:
-        ResetEastSuitRangeWithJokers("H")
+        ResetEastSuitRangeWithJokers("C")
         RecordEastResultsWithJokers(DataVariables.EastCardSuitPlayed, DataVariables.EastCardValuePlayed)
     End Sub
 
