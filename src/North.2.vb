@@ -880,14 +880,16 @@ ExitDiamondLoop:
                                         DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                     End If
                                 Else
-                                    DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                    DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                 End If
                             End If
                         Else
                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                Else
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                         If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -916,6 +918,7 @@ ExitDiamondLoop:
                                         DataVariables.DeclarerRunInSequenceSuit2 = "C"
                                     End If
                                 Else
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                 End If
                             Else          'C or D is not the first runinsequencesuit (which means S wins)
                                 ' Spades already hold Suit1. At least as many spade winners as
@@ -951,7 +954,10 @@ ExitDiamondLoop:
                                         DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                         DataVariables.DeclarerRunInSequenceSuit2 = "S"
                                     End If
-
+                                Else
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "S"
                                 End If
 
                             End If
@@ -959,6 +965,7 @@ ExitDiamondLoop:
                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                Else
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                         If DataVariables.DeclarerCountSpadeWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -978,7 +985,7 @@ ExitDiamondLoop:
                         If DataVariables.DeclarerCountHeartWinners > 0 Then DataVariables.DeclarerRunInSequenceSuit1 = "H"
                         If DataVariables.DeclarerCountSpadeWinners > 0 Then
                             If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
-                                DataVariables.DeclarerRunInSequenceSuit1 = "C"
+                                DataVariables.DeclarerRunInSequenceSuit1 = "S"
                                 If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                     If DataVariables.DeclarerCountSpadeWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                         DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -1023,8 +1030,9 @@ ExitDiamondLoop:
                                         DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                     End If
                                 Else
-                                    DataVariables.DeclarerRunInSequenceSuit1 = "S"
-                                    DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "S"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                 End If
 
                             End If
@@ -1032,6 +1040,7 @@ ExitDiamondLoop:
                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                Else
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                         If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -1099,8 +1108,9 @@ ExitDiamondLoop:
                                         DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                     End If
                                 Else
-                                    DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                    DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "S"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                 End If
 
                             End If
@@ -1108,6 +1118,7 @@ ExitDiamondLoop:
                             If DataVariables.DeclarerCountSpadeWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "S"
+                                Else
                                     If DataVariables.DeclarerCountSpadeWinners > 0 Then
                                         If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountSpadeWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "S"
@@ -1117,7 +1128,6 @@ ExitDiamondLoop:
                                         End If
                                     Else
                                     End If
-                                Else
                                 End If
                             Else
                             End If
