@@ -119,8 +119,11 @@ Partial Module North
                         End If
                         ' TotalPoints is not reset here, so the level is added to whatever earlier
                         ' steps left in it. For dealer 3 that is EastWestBoard + 3; for dealer 2
-                        ' it is the total from the first East/West block.
-                        TotalPoints = TotalPoints + LevelPoints
+                        ' with a non-negative East/West board, the first East/West block already
+                        ' counted the level, so it is not added again.
+                        If Not (CurrentDealer = 2 And EastWestBoard >= 0) Then
+                            TotalPoints = TotalPoints + LevelPoints
+                        End If
                         If TotalPoints >= 7 Then
                             If SouthNorthHasBump = "Y" Then
                                 Exit Sub
