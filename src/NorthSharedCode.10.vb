@@ -807,52 +807,38 @@ Partial Module NorthSharedCode
                 If DataVariables.PlayHandDirection = "U" Then
                     If DataVariables.NorthTotalSpadeCount > 0 Then
                         Ans = "S"
-                        If DataVariables.NorthHighestRemainingSpadeValue >= DataVariables.NorthHighestRemainingHeartValue _
+                        If DataVariables.NorthHighestRemainingSpadeValue < DataVariables.NorthHighestRemainingHeartValue _
                         And DataVariables.NorthTotalHeartCount > 0 Then
-                            Ans = "S"
-                        Else
                             Ans = "H"
                         End If
                         If Ans = "S" _
-                        And DataVariables.NorthHighestRemainingSpadeValue >= DataVariables.NorthHighestRemainingClubValue _
+                        And DataVariables.NorthHighestRemainingSpadeValue < DataVariables.NorthHighestRemainingClubValue _
                         And DataVariables.NorthTotalClubCount > 0 Then
-                            Ans = "S"
-                        Else
                             Ans = "C"
                         End If
                         If Ans = "H" _
-                        And DataVariables.NorthHighestRemainingHeartValue >= DataVariables.NorthHighestRemainingClubValue _
+                        And DataVariables.NorthHighestRemainingHeartValue < DataVariables.NorthHighestRemainingClubValue _
                         And DataVariables.NorthTotalClubCount > 0 Then
-                            Ans = "H"
-                        Else
                             Ans = "C"
                         End If
                         If Ans = "S" _
-                        And DataVariables.NorthHighestRemainingSpadeValue >= DataVariables.NorthHighestRemainingDiamondValue _
+                        And DataVariables.NorthHighestRemainingSpadeValue < DataVariables.NorthHighestRemainingDiamondValue _
                         And DataVariables.NorthTotalDiamondCount > 0 Then
-                            Ans = "S"
-                        Else
                             Ans = "D"
                         End If
                         If Ans = "H" _
-                        And DataVariables.NorthHighestRemainingHeartValue >= DataVariables.NorthHighestRemainingClubValue _
+                        And DataVariables.NorthHighestRemainingHeartValue < DataVariables.NorthHighestRemainingClubValue _
                         And DataVariables.NorthTotalClubCount > 0 Then
-                            Ans = "H"
-                        Else
                             Ans = "C"
                         End If
                         If Ans = "H" _
-                        And DataVariables.NorthHighestRemainingHeartValue >= DataVariables.NorthHighestRemainingDiamondValue _
+                        And DataVariables.NorthHighestRemainingHeartValue < DataVariables.NorthHighestRemainingDiamondValue _
                         And DataVariables.NorthTotalDiamondCount > 0 Then
-                            Ans = "H"
-                        Else
                             Ans = "D"
                         End If
                         If Ans = "C" _
-                        And DataVariables.NorthHighestRemainingClubValue >= DataVariables.NorthHighestRemainingDiamondValue _
+                        And DataVariables.NorthHighestRemainingClubValue < DataVariables.NorthHighestRemainingDiamondValue _
                         And DataVariables.NorthTotalDiamondCount > 0 Then
-                            Ans = "C"
-                        Else
                             Ans = "D"
                         End If
                     End If
