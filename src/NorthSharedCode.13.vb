@@ -1757,7 +1757,7 @@ Partial Module NorthSharedCode
                         If JackVoidCount = "" Then
                             If (JackDoubletonFlag = "Y") And (NorthTotalDiamondCount > 1) Then
                                 Call CheckGapCount("N", "D", NorthLowestRemainingDiamondValue, NorthSecondLowestRemainingDiamondValue, Answer)
-                                If GapCount = 1 Then Suit = "D" : Exit Sub
+                                If GapCount > 1 Then Suit = "D" : Exit Sub
                                 If NorthTotalDiamondCount >= 2 Then Suit = "d" : Exit Sub
                             End If
 
@@ -2064,9 +2064,9 @@ Partial Module NorthSharedCode
                             Exit Sub
                         End If
 
-                        ' Diamonds are led only when they are at least as long as clubs and their
-                        ' doubleton flag is ""; otherwise clubs are led.
-                        If (NorthTotalDiamondCount >= NorthTotalClubCount) And (JackDoubletonFlag = "") Then
+                        ' Diamonds are led when they are at least as long as clubs; otherwise
+                        ' clubs are led.
+                        If NorthTotalDiamondCount >= NorthTotalClubCount Then
                             Suit = "D" : Exit Sub
                         Else
                             Suit = "C" : Exit Sub
