@@ -21,24 +21,27 @@ Partial Module NorthSharedCode
         Dim GroupSuit3, GroupSuit4 As String
         GroupSuit3 = ""
         GroupSuit4 = ""
-        ' -1 marks a card that is not held, for a void or a singleton. Outside the diamond block,
-        ' NorthGapCount is only called when a suit has two or more cards. For voids and singletons
-        ' the group's gap therefore stays at 0 when the groups are compared.
+        ' -1 marks a card that is not held, for a void or a singleton. A singleton's gap is
+        ' measured by NorthGapCount; a void suit is returned as the weaker at once, or as group 4
+        ' gets a gap one above group 3's.
         Dim NorthGroup3Card1, NorthGroup3Card2, NorthGroup3Gap As Integer
         Dim NorthGroup4Card1, NorthGroup4Card2, NorthGroup4Gap As Integer
 
         If Suit1 <> "S" And Suit2 <> "S" Then GoTo AfterFindNorthSpades
 
-        ' GroupSuit3 is set even when spades are void. A non-empty GroupSuit3 is what later sends
-        ' hearts or clubs into group 4.
+        ' A non-empty GroupSuit3 is what later sends hearts or clubs into group 4.
         GroupSuit3 = "S"
         If DataVariables.NorthTotalSpadeCount = 0 Then
             NorthGroup3Card1 = -1
             NorthGroup3Card2 = -1
+            If Suit1 = "S" Then Weaker = Suit1 : Stronger = Suit2 Else Weaker = Suit2 : Stronger = Suit1
+            Exit Sub
         Else
             If DataVariables.NorthTotalSpadeCount = 1 Then
                 NorthGroup3Card1 = DataVariables.SortedNorthHandValue(SpadeStartAt)
                 NorthGroup3Card2 = -1
+                NorthGapCount("S", NorthGroup3Card1, NorthGroup3Card2)
+                NorthGroup3Gap = DataVariables.GapCount
             Else
                 ' D reads the suit downward from its end index, and any other value reads upward
                 ' from its start index. Two cards are taken only when the suit holds at least two,
@@ -65,24 +68,35 @@ AfterFindNorthSpades: If Suit1 <> "H" And Suit2 <> "H" Then GoTo AfterFindNorthH
             If Suit1 = "S" Or Suit2 = "S" Then
                 NorthGroup4Card1 = -1
                 NorthGroup4Card2 = -1
+                NorthGroup4Gap = NorthGroup3Gap + 1
+                GroupSuit4 = "H"
                 ' Void hearts with spades named complete the pair here. Group 4 holds -1 cards,
-                ' and its gap is never measured.
+                ' and its gap is set one above group 3's.
                 If DataVariables.PlayHandDirection = "D" Then GoTo TwoGroupsSpadesHeartsDown
                 GoTo TwoGroupsSpadesHeartsUp
             Else
+                GroupSuit3 = "H"
                 NorthGroup3Card1 = -1
                 NorthGroup3Card2 = -1
+                If Suit1 = "H" Then Weaker = Suit1 : Stronger = Suit2 Else Weaker = Suit2 : Stronger = Suit1
+                Exit Sub
             End If
         Else
             If DataVariables.NorthTotalHeartCount = 1 Then
                 If Suit1 = "S" Or Suit2 = "S" Then
+                    GroupSuit4 = "H"
                     NorthGroup4Card1 = DataVariables.SortedNorthHandValue(HeartStartAt)
                     NorthGroup4Card2 = -1
+                    NorthGapCount("H", NorthGroup4Card1, NorthGroup4Card2)
+                    NorthGroup4Gap = DataVariables.GapCount
                     If DataVariables.PlayHandDirection = "D" Then GoTo TwoGroupsSpadesHeartsDown
                     GoTo TwoGroupsSpadesHeartsUp
                 Else
+                    GroupSuit3 = "H"
                     NorthGroup3Card1 = DataVariables.SortedNorthHandValue(HeartStartAt)
                     NorthGroup3Card2 = -1
+                    NorthGapCount("H", NorthGroup3Card1, NorthGroup3Card2)
+                    NorthGroup3Gap = DataVariables.GapCount
                 End If
             Else
                 If DataVariables.PlayHandDirection = "D" Then
@@ -124,9 +138,11 @@ IgnoreHeart0:
 AfterFindNorthHearts: If Suit1 <> "C" And Suit2 <> "C" Then GoTo AfterFindNorthClubs
 
         If DataVariables.NorthTotalClubCount = 0 Then
+            GroupSuit4 = "C"
             If Suit1 = "S" Or Suit2 = "S" Then
                 NorthGroup4Card1 = -1
                 NorthGroup4Card2 = -1
+                NorthGroup4Gap = NorthGroup3Gap + 1
                 If DataVariables.PlayHandDirection = "D" Then GoTo TwoGroupsSpadesClubsDown
                 GoTo TwoGroupsSpadesClubsUp
             End If
@@ -134,18 +150,25 @@ AfterFindNorthHearts: If Suit1 <> "C" And Suit2 <> "C" Then GoTo AfterFindNorthC
             If Suit1 = "H" Or Suit2 = "H" Then
                 NorthGroup4Card1 = -1
                 NorthGroup4Card2 = -1
+                NorthGroup4Gap = NorthGroup3Gap + 1
                 If DataVariables.PlayHandDirection = "D" Then GoTo TwoGroupsHeartsClubsDown
                 GoTo TwoGroupsHeartsClubsUp
             End If
 
+            GroupSuit3 = "C"
             NorthGroup3Card1 = -1
             NorthGroup3Card2 = -1
+            If Suit1 = "C" Then Weaker = Suit1 : Stronger = Suit2 Else Weaker = Suit2 : Stronger = Suit1
+            Exit Sub
 
         Else
             If DataVariables.NorthTotalClubCount = 1 Then
+                GroupSuit4 = "C"
                 If Suit1 = "S" Or Suit2 = "S" Then
                     NorthGroup4Card1 = DataVariables.SortedNorthHandValue(ClubStartAt)
                     NorthGroup4Card2 = -1
+                    NorthGapCount("C", NorthGroup4Card1, NorthGroup4Card2)
+                    NorthGroup4Gap = DataVariables.GapCount
                     If DataVariables.PlayHandDirection = "D" Then GoTo TwoGroupsSpadesClubsDown
                     GoTo TwoGroupsSpadesClubsUp
                 End If
@@ -153,12 +176,17 @@ AfterFindNorthHearts: If Suit1 <> "C" And Suit2 <> "C" Then GoTo AfterFindNorthC
                 If Suit1 = "H" Or Suit2 = "H" Then
                     NorthGroup4Card1 = DataVariables.SortedNorthHandValue(ClubStartAt)
                     NorthGroup4Card2 = -1
+                    NorthGapCount("C", NorthGroup4Card1, NorthGroup4Card2)
+                    NorthGroup4Gap = DataVariables.GapCount
                     If DataVariables.PlayHandDirection = "D" Then GoTo TwoGroupsHeartsClubsDown
                     GoTo TwoGroupsHeartsClubsUp
                 End If
 
+                GroupSuit3 = "C"
                 NorthGroup3Card1 = DataVariables.SortedNorthHandValue(ClubStartAt)
                 NorthGroup3Card2 = -1
+                NorthGapCount("C", NorthGroup3Card1, NorthGroup3Card2)
+                NorthGroup3Gap = DataVariables.GapCount
 
             Else
                 If DataVariables.PlayHandDirection = "D" Then
@@ -223,14 +251,14 @@ AfterFindNorthClubs: GroupSuit4 = "D"
                 NorthGroup4Card1 = DataVariables.SortedNorthHandValue(DiamondStartAt)
                 NorthGroup4Card2 = -1
             Else
-                NorthGroup4Card1 = DataVariables.SortedNorthHandValue(DiamondStartAt)
-                NorthGroup4Card2 = DataVariables.SortedNorthHandValue(DiamondStartAt + 1)
+                NorthGroup4Card1 = DataVariables.SortedNorthHandValue(DiamondEndAt)
+                NorthGroup4Card2 = DataVariables.SortedNorthHandValue(DiamondEndAt - 1)
             End If
             NorthGapCount("D", NorthGroup4Card1, NorthGroup4Card2)
             NorthGroup4Gap = DataVariables.GapCount
             If GroupSuit3 = "S" Then GoTo TwoGroupsSpadesDiamondsDown
             If GroupSuit3 = "H" Then GoTo TwoGroupsHeartsDiamondsDown
-            GoTo TwoGroupsSpadesClubsDown
+            GoTo TwoGroupsClubsDiamondsDown
         Else
             If DataVariables.NorthTotalDiamondCount = 1 Then
                 NorthGroup4Card1 = DataVariables.SortedNorthHandValue(DiamondStartAt)
@@ -243,7 +271,7 @@ AfterFindNorthClubs: GroupSuit4 = "D"
             NorthGroup4Gap = DataVariables.GapCount
             If GroupSuit3 = "S" Then GoTo TwoGroupsSpadesDiamondsUp
             If GroupSuit3 = "H" Then GoTo TwoGroupsHeartsDiamondsUp
-            GoTo TwoGroupsSpadesClubsUp
+            GoTo TwoGroupsClubsDiamondsUp
         End If
 
 ' The smaller gap makes a suit stronger. On equal gaps the longer suit wins, and equal length
@@ -511,6 +539,58 @@ TwoGroupsHeartsDiamondsDown: If NorthGroup3Gap < NorthGroup4Gap Then
         End If
 
         Weaker = "H"
+        Stronger = "D"
+        If DataVariables.NorthDiamondsThree = "Y" And DataVariables.NorthTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+        Exit Sub
+
+TwoGroupsClubsDiamondsUp: If NorthGroup3Gap < NorthGroup4Gap Then
+            Weaker = GroupSuit4 ' storing suit not card
+            Stronger = GroupSuit3
+            If NorthGroup3Card1 = 3 And DataVariables.NorthTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+            Exit Sub
+        End If
+
+        If NorthGroup3Gap > NorthGroup4Gap Then
+            Stronger = GroupSuit4
+            Weaker = GroupSuit3
+            If NorthGroup4Card1 = 3 And DataVariables.NorthTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+            Exit Sub
+        End If
+
+        If DataVariables.NorthTotalClubCount >= DataVariables.NorthTotalDiamondCount Then
+            Weaker = "D"
+            Stronger = "C"
+            If DataVariables.NorthClubsQueen = "Y" And DataVariables.NorthTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+            Exit Sub
+        End If
+
+        Weaker = "C"
+        Stronger = "D"
+        If DataVariables.NorthDiamondsQueen = "Y" And DataVariables.NorthTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+        Exit Sub
+
+TwoGroupsClubsDiamondsDown: If NorthGroup3Gap < NorthGroup4Gap Then
+            Weaker = GroupSuit4 ' storing suit not card
+            Stronger = GroupSuit3
+            If NorthGroup3Card1 = 12 And DataVariables.NorthTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+            Exit Sub
+        End If
+
+        If NorthGroup3Gap > NorthGroup4Gap Then
+            Stronger = GroupSuit4
+            Weaker = GroupSuit3
+            If NorthGroup4Card1 = 12 And DataVariables.NorthTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
+            Exit Sub
+        End If
+
+        If DataVariables.NorthTotalClubCount >= DataVariables.NorthTotalDiamondCount Then
+            Weaker = "D"
+            Stronger = "C"
+            If DataVariables.NorthClubsThree = "Y" And DataVariables.NorthTotalClubCount >= 3 Then TertiaryControlSuit = "C"
+            Exit Sub
+        End If
+
+        Weaker = "C"
         Stronger = "D"
         If DataVariables.NorthDiamondsThree = "Y" And DataVariables.NorthTotalDiamondCount >= 3 Then TertiaryControlSuit = "D"
     End Sub
