@@ -1289,7 +1289,7 @@ NorthLbl14D:
     Else
         Call CheckGapCount("N", "D", DataVariables.SortedNorthHandValue(LookForHighCard), DataVariables.SortedNorthHandValue(SuitStart), DataVariables.Answer)
     End If
-    If DataVariables.GapCount > 1 Or SmallJokerCount > 1 Then
+    If DataVariables.GapCount > 1 Or SmallJokerCount >= 1 Then
         PlayThisCard = DataVariables.SortedNorthHandValue(SuitStart)
         Exit Sub
     Else
