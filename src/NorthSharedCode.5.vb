@@ -101,13 +101,13 @@ PutInAceHearts:
                     ' In "U" ordering a suit only counts if North holds the top remaining card. If
                     ' not, the suit adds nothing and scanning moves on to the next suit.
                     If PlayHighestRemainingSpadeValue <> NorthHighestRemainingSpadeValue Then GoTo CheckHearts
-                    If (PlayRemainingSpadesCount - 1) = (NorthTotalSpadeCount - 1) Then
-                        SouthSpades = PlayRemainingSpadesCount
+                    If (PlayRemainingSpadesCount - 1) = NorthTotalSpadeCount Then
+                        SouthSpades = NorthTotalSpadeCount
                         GoTo CheckHearts
                     End If
                     If PlaySecondHighestRemainingSpadeValue <> NorthSecondHighestRemainingSpadeValue Then GoTo CheckHearts
-                    If (PlayRemainingSpadesCount - 2) = (NorthTotalSpadeCount - 2) Then
-                        SouthSpades = PlayRemainingSpadesCount
+                    If (PlayRemainingSpadesCount - 2) = NorthTotalSpadeCount Then
+                        SouthSpades = NorthTotalSpadeCount
                         GoTo CheckHearts
                     End If
                     GoTo CheckHearts
@@ -115,13 +115,13 @@ PutInAceHearts:
                 ' In the other ordering the lowest, then second-lowest, remaining values stand for
                 ' the top cards, so North must match those instead.
                 If PlayLowestRemainingSpadeValue <> NorthLowestRemainingSpadeValue Then GoTo CheckHearts
-                If (PlayRemainingSpadesCount - 1) = (NorthTotalSpadeCount - 1) Then
-                    SouthSpades = PlayRemainingSpadesCount
+                If (PlayRemainingSpadesCount - 1) = NorthTotalSpadeCount Then
+                    SouthSpades = NorthTotalSpadeCount
                     GoTo CheckHearts
                 End If
                 If PlaySecondLowestRemainingSpadeValue <> NorthSecondLowestRemainingSpadeValue Then GoTo CheckHearts
-                If (PlayRemainingSpadesCount - 2) = (NorthTotalSpadeCount - 2) Then
-                    SouthSpades = PlayRemainingSpadesCount
+                If (PlayRemainingSpadesCount - 2) = NorthTotalSpadeCount Then
+                    SouthSpades = NorthTotalSpadeCount
                     GoTo CheckHearts
                 End If
             End If
@@ -137,25 +137,25 @@ CheckHearts:
             Else
                 If PlayHandDirection = "U" Then
                     If PlayHighestRemainingHeartValue <> NorthHighestRemainingHeartValue Then GoTo CheckClubs
-                    If (PlayRemainingHeartsCount - 1) = (NorthTotalHeartCount - 1) Then
-                        SouthSpades = SouthSpades + PlayRemainingHeartsCount
+                    If (PlayRemainingHeartsCount - 1) = NorthTotalHeartCount Then
+                        SouthSpades = SouthSpades + NorthTotalHeartCount
                         GoTo CheckClubs
                     End If
                     If PlaySecondHighestRemainingHeartValue <> NorthSecondHighestRemainingHeartValue Then GoTo CheckClubs
-                    If (PlayRemainingHeartsCount - 2) = (NorthTotalHeartCount - 2) Then
-                        SouthSpades = SouthSpades + PlayRemainingHeartsCount
+                    If (PlayRemainingHeartsCount - 2) = NorthTotalHeartCount Then
+                        SouthSpades = SouthSpades + NorthTotalHeartCount
                         GoTo CheckClubs
                     End If
                     GoTo CheckClubs
                 End If
                 If PlayLowestRemainingHeartValue <> NorthLowestRemainingHeartValue Then GoTo CheckClubs
-                If (PlayRemainingHeartsCount - 1) = (NorthTotalHeartCount - 1) Then
-                    SouthSpades = SouthSpades + PlayRemainingHeartsCount
+                If (PlayRemainingHeartsCount - 1) = NorthTotalHeartCount Then
+                    SouthSpades = SouthSpades + NorthTotalHeartCount
                     GoTo CheckClubs
                 End If
                 If PlaySecondLowestRemainingHeartValue <> NorthSecondLowestRemainingHeartValue Then GoTo CheckClubs
-                If (PlayRemainingHeartsCount - 2) = (NorthTotalHeartCount - 2) Then
-                    SouthSpades = SouthSpades + PlayRemainingHeartsCount
+                If (PlayRemainingHeartsCount - 2) = NorthTotalHeartCount Then
+                    SouthSpades = SouthSpades + NorthTotalHeartCount
                     GoTo CheckClubs
                 End If
             End If
@@ -172,25 +172,25 @@ CheckClubs:
             Else
                 If PlayHandDirection = "U" Then
                     If PlayHighestRemainingClubValue <> NorthHighestRemainingClubValue Then GoTo CheckDiamonds
-                    If (PlayRemainingClubsCount - 1) = (NorthTotalClubCount - 1) Then
-                        SouthSpades = SouthSpades + PlayRemainingClubsCount
+                    If (PlayRemainingClubsCount - 1) = NorthTotalClubCount Then
+                        SouthSpades = SouthSpades + NorthTotalClubCount
                         GoTo CheckDiamonds
                     End If
                     If PlaySecondHighestRemainingClubValue <> NorthSecondHighestRemainingClubValue Then GoTo CheckDiamonds
-                    If (PlayRemainingClubsCount - 2) = (NorthTotalClubCount - 2) Then
-                        SouthSpades = SouthSpades + PlayRemainingClubsCount
+                    If (PlayRemainingClubsCount - 2) = NorthTotalClubCount Then
+                        SouthSpades = SouthSpades + NorthTotalClubCount
                         GoTo CheckDiamonds
                     End If
                     GoTo CheckDiamonds
                 End If
                 If PlayLowestRemainingClubValue <> NorthLowestRemainingClubValue Then GoTo CheckDiamonds
-                If (PlayRemainingClubsCount - 1) = (NorthTotalClubCount - 1) Then
-                    SouthSpades = SouthSpades + PlayRemainingClubsCount
+                If (PlayRemainingClubsCount - 1) = NorthTotalClubCount Then
+                    SouthSpades = SouthSpades + NorthTotalClubCount
                     GoTo CheckDiamonds
                 End If
                 If PlaySecondLowestRemainingClubValue <> NorthSecondLowestRemainingClubValue Then GoTo CheckDiamonds
-                If (PlayRemainingClubsCount - 2) = (NorthTotalClubCount - 2) Then
-                    SouthSpades = SouthSpades + PlayRemainingClubsCount
+                If (PlayRemainingClubsCount - 2) = NorthTotalClubCount Then
+                    SouthSpades = SouthSpades + NorthTotalClubCount
                     GoTo CheckDiamonds
                 End If
             End If
@@ -206,25 +206,25 @@ CheckDiamonds:
             Else
                 If PlayHandDirection = "U" Then
                     If PlayHighestRemainingDiamondValue <> NorthHighestRemainingDiamondValue Then GoTo CountWinners
-                    If (PlayRemainingDiamondsCount - 1) = (NorthTotalDiamondCount - 1) Then
-                        SouthSpades = SouthSpades + PlayRemainingDiamondsCount
+                    If (PlayRemainingDiamondsCount - 1) = NorthTotalDiamondCount Then
+                        SouthSpades = SouthSpades + NorthTotalDiamondCount
                         GoTo CountWinners
                     End If
                     If PlaySecondHighestRemainingDiamondValue <> NorthSecondHighestRemainingDiamondValue Then GoTo CountWinners
-                    If (PlayRemainingDiamondsCount - 2) = (NorthTotalDiamondCount - 2) Then
-                        SouthSpades = SouthSpades + PlayRemainingDiamondsCount
+                    If (PlayRemainingDiamondsCount - 2) = NorthTotalDiamondCount Then
+                        SouthSpades = SouthSpades + NorthTotalDiamondCount
                         GoTo CountWinners
                     End If
                     GoTo CountWinners
                 End If
                 If PlayLowestRemainingDiamondValue <> NorthLowestRemainingDiamondValue Then GoTo CountWinners
-                If (PlayRemainingDiamondsCount - 1) = (NorthTotalDiamondCount - 1) Then
-                    SouthSpades = SouthSpades + PlayRemainingDiamondsCount
+                If (PlayRemainingDiamondsCount - 1) = NorthTotalDiamondCount Then
+                    SouthSpades = SouthSpades + NorthTotalDiamondCount
                     GoTo CountWinners
                 End If
                 If PlaySecondLowestRemainingDiamondValue <> NorthSecondLowestRemainingDiamondValue Then GoTo CountWinners
-                If (PlayRemainingDiamondsCount - 2) = (NorthTotalDiamondCount - 2) Then
-                    SouthSpades = SouthSpades + PlayRemainingDiamondsCount
+                If (PlayRemainingDiamondsCount - 2) = NorthTotalDiamondCount Then
+                    SouthSpades = SouthSpades + NorthTotalDiamondCount
                     GoTo CountWinners
                 End If
             End If
