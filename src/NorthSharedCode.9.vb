@@ -92,20 +92,19 @@ Partial Module NorthSharedCode
                                 Exit Sub
                             End If
 
-                            ' The range starts and ends at NorthSpadeEndAt, so only that one
-                            ' position is tested. If it does not hold the second-lowest remaining
-                            ' spade, SkipSuit stays "".
-                            For J = DataVariables.NorthSpadeEndAt To DataVariables.NorthSpadeEndAt Step -1
+                            ' The range runs from NorthSpadeEndAt back to NorthSpadeStartAt. If no
+                            ' position holds the second-lowest remaining spade, SkipSuit stays "".
+                            For J = DataVariables.NorthSpadeEndAt To DataVariables.NorthSpadeStartAt Step -1
                                 If DataVariables.SortedNorthHandValue(J) = DataVariables.NorthSecondLowestRemainingSpadeValue Then
                                     If DataVariables.NorthHandDiscard(J) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.NorthHandDiscard(J) = "P" Then
+                                    If DataVariables.NorthHandDiscard(J - 1) = "P" Then
                                         Exit Sub
                                     End If
-                                    ' The value passed as north's card is the one that just
-                                    ' matched NorthSecondLowestRemainingSpadeValue.
-                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J)
+                                    ' The value passed as north's card is the next higher card,
+                                    ' one position before the match.
+                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         SharedCodeWithJokers.CheckGapCountWithJokers("N", "S", DataVariables.NorthSecondLowestRemainingSpadeValue, MyCardsValue, DataVariables.Answer)
                                     Else
@@ -186,17 +185,17 @@ Partial Module NorthSharedCode
                                 Exit Sub
                             End If
 
-                            ' Only the heart at NorthHeartEndAt is tested against the
-                            ' second-lowest remaining heart.
-                            For J = DataVariables.NorthHeartEndAt To DataVariables.NorthHeartEndAt Step -1
+                            ' Hearts from NorthHeartEndAt back to NorthHeartStartAt are tested
+                            ' against the second-lowest remaining heart.
+                            For J = DataVariables.NorthHeartEndAt To DataVariables.NorthHeartStartAt Step -1
                                 If DataVariables.SortedNorthHandValue(J) = DataVariables.NorthSecondLowestRemainingHeartValue Then
                                     If DataVariables.NorthHandDiscard(J) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.NorthHandDiscard(J) = "P" Then
+                                    If DataVariables.NorthHandDiscard(J - 1) = "P" Then
                                         Exit Sub
                                     End If
-                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J)
+                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         SharedCodeWithJokers.CheckGapCountWithJokers("N", "H", DataVariables.NorthSecondLowestRemainingHeartValue, MyCardsValue, DataVariables.Answer)
                                     Else
@@ -273,17 +272,17 @@ Partial Module NorthSharedCode
                                 Exit Sub
                             End If
 
-                            ' Only the club at NorthClubEndAt is tested against the second-lowest
-                            ' remaining club.
-                            For J = DataVariables.NorthClubEndAt To DataVariables.NorthClubEndAt Step -1
+                            ' Clubs from NorthClubEndAt back to NorthClubStartAt are tested against
+                            ' the second-lowest remaining club.
+                            For J = DataVariables.NorthClubEndAt To DataVariables.NorthClubStartAt Step -1
                                 If DataVariables.SortedNorthHandValue(J) = DataVariables.NorthSecondLowestRemainingClubValue Then
                                     If DataVariables.NorthHandDiscard(J) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.NorthHandDiscard(J) = "P" Then
+                                    If DataVariables.NorthHandDiscard(J - 1) = "P" Then
                                         Exit Sub
                                     End If
-                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J)
+                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         SharedCodeWithJokers.CheckGapCountWithJokers("N", "C", DataVariables.NorthSecondLowestRemainingClubValue, MyCardsValue, DataVariables.Answer)
                                     Else
@@ -360,17 +359,17 @@ Partial Module NorthSharedCode
                                 Exit Sub
                             End If
 
-                            ' Only the diamond at NorthDiamondEndAt is tested against the
-                            ' second-lowest remaining diamond.
-                            For J = DataVariables.NorthDiamondEndAt To DataVariables.NorthDiamondEndAt Step -1
+                            ' Diamonds from NorthDiamondEndAt back to NorthDiamondStartAt are
+                            ' tested against the second-lowest remaining diamond.
+                            For J = DataVariables.NorthDiamondEndAt To DataVariables.NorthDiamondStartAt Step -1
                                 If DataVariables.SortedNorthHandValue(J) = DataVariables.NorthSecondLowestRemainingDiamondValue Then
                                     If DataVariables.NorthHandDiscard(J) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.NorthHandDiscard(J) = "P" Then
+                                    If DataVariables.NorthHandDiscard(J - 1) = "P" Then
                                         Exit Sub
                                     End If
-                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J)
+                                    Dim MyCardsValue As Integer = DataVariables.SortedNorthHandValue(J - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         SharedCodeWithJokers.CheckGapCountWithJokers("N", "D", DataVariables.NorthSecondLowestRemainingDiamondValue, MyCardsValue, DataVariables.Answer)
                                     Else
