@@ -586,7 +586,7 @@ label1:
                         Ans = ""
                     End If
                 Else
-                    tmpNorthSouthLevel = tmpNorthSouthLevel + tmpTournamentLevel
+                    tmpNorthSouthLevel = DataVariables.WinningBidLevel + tmpTournamentLevel
                     If DataVariables.frmJ.WBB.Text = "East" And ((DataVariables.TournamentRound >= 3 And tmpNorthSouthLevel >= DataVariables.NorthSouthTournamentScore) Or (tmpNorthSouthLevel > 10 And DataVariables.SelectedNorthBid > 0)) Then  'you can make it so stay away from it.
                         DataVariables.SelectedNorthBid = DataVariables.SelectedEastBid + 1
                         If DataVariables.SelectedNorthBid >= 7 Then
