@@ -105,13 +105,14 @@ Partial Module NorthWithJokers
             Next
         Else
             'IF the hand is going down. all the above conditions must be met
-            For sc = NorthSpadeEndAt To NorthSpadeEndAt Step -1
+            For sc = NorthSpadeEndAt To NorthSpadeStartAt Step -1
                 ' SkipSuit is set only when the card at this position is North's second-lowest
-                ' remaining, is not yet played, and GapCount comes back as 1.
+                ' remaining, it and the card one position before it are not yet played, and GapCount
+                ' between the two comes back as 1.
                 If SortedNorthHandValue(sc) = NorthSecondLowestRemainingSpadeValue Then
                     If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    scv = SortedNorthHandValue(sc)
+                    If sc - 1 < NorthSpadeStartAt OrElse NorthHandDiscard(sc - 1) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
+                    scv = SortedNorthHandValue(sc - 1)
                     CheckGapCountWithJokers("N", "S", NorthSecondLowestRemainingSpadeValue, scv, Answer)
                     If GapCount = 1 Then
                         SkipSuit = "Y"
@@ -191,11 +192,11 @@ NorthCheckHearts: ' ============================================================
             Next
         Else
             'IF the hand is going down. all the above conditions must be met
-            For sc = NorthHeartEndAt To NorthHeartEndAt Step -1
+            For sc = NorthHeartEndAt To NorthHeartStartAt Step -1
                 If SortedNorthHandValue(sc) = NorthSecondLowestRemainingHeartValue Then
                     If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    scv = SortedNorthHandValue(sc)
+                    If sc - 1 < NorthHeartStartAt OrElse NorthHandDiscard(sc - 1) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
+                    scv = SortedNorthHandValue(sc - 1)
                     CheckGapCountWithJokers("N", "H", NorthSecondLowestRemainingHeartValue, scv, Answer)
                     If GapCount = 1 Then
                         SkipSuit = "Y"
@@ -273,11 +274,11 @@ NorthCheckClubs: ' =============================================================
             Next
         Else
             'IF the hand is going down. all the above conditions must be met
-            For sc = NorthClubEndAt To NorthClubEndAt Step -1
+            For sc = NorthClubEndAt To NorthClubStartAt Step -1
                 If SortedNorthHandValue(sc) = NorthSecondLowestRemainingClubValue Then
                     If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    scv = SortedNorthHandValue(sc)
+                    If sc - 1 < NorthClubStartAt OrElse NorthHandDiscard(sc - 1) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
+                    scv = SortedNorthHandValue(sc - 1)
                     CheckGapCountWithJokers("N", "C", NorthSecondLowestRemainingClubValue, scv, Answer)
                     If GapCount = 1 Then
                         SkipSuit = "Y"
@@ -357,11 +358,11 @@ NorthCheckDiamonds: ' ==========================================================
             Next
         Else
             'IF the hand is going down. all the above conditions must be met
-            For sc = NorthDiamondEndAt To NorthDiamondEndAt Step -1
+            For sc = NorthDiamondEndAt To NorthDiamondStartAt Step -1
                 If SortedNorthHandValue(sc) = NorthSecondLowestRemainingDiamondValue Then
                     If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    If NorthHandDiscard(sc) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
-                    scv = SortedNorthHandValue(sc)
+                    If sc - 1 < NorthDiamondStartAt OrElse NorthHandDiscard(sc - 1) = "P" Then Exit Sub 'Check again to make sure it is being played, in case the computer play back at this procedure
+                    scv = SortedNorthHandValue(sc - 1)
                     CheckGapCountWithJokers("N", "D", NorthSecondLowestRemainingDiamondValue, scv, Answer)
                     If GapCount = 1 Then
                         SkipSuit = "Y"
