@@ -52,7 +52,7 @@ CheckforShortCard:
                 BackDoorCard = "Y"
                 BackDoorAt = CStr(CardToPlay)
                 LastDiamondAt = CardToPlay
-                If SortedNorthHandValue(CardToPlay + 1) = 1 And NorthHandDiscard(CardToPlay + 1) <> "P" Then
+                If CardToPlay + 1 <= NorthDiamondEndAt AndAlso SortedNorthHandValue(CardToPlay + 1) = 1 AndAlso NorthHandDiscard(CardToPlay + 1) <> "P" Then
                     BackDoorAt = CStr(CardToPlay + 1)
                     LastDiamondAt = CardToPlay + 1
                     CardToPlay = CardToPlay + 1
@@ -63,7 +63,7 @@ CheckforShortCard:
                 BackDoorCard = "Y"
                 BackDoorAt = CStr(CardToPlay)
                 LastDiamondAt = CardToPlay
-                If SortedNorthHandValue(CardToPlay + 1) = 1 And NorthHandDiscard(CardToPlay + 1) <> "P" Then
+                If CardToPlay + 1 <= NorthDiamondEndAt AndAlso SortedNorthHandValue(CardToPlay + 1) = 1 AndAlso NorthHandDiscard(CardToPlay + 1) <> "P" Then
                     BackDoorAt = CStr(CardToPlay + 1)
                     LastDiamondAt = CardToPlay + 1
                     CardToPlay = CardToPlay + 1
@@ -100,8 +100,8 @@ CheckforShortCard:
 CheckCardForTakeOutTheFallenCard:
         If NorthHandDiscard(CardToPlay) = "P" Then GoTo KeepCardingForDiamonds
         ' Values 0 and 1 outrank every value above 1, and otherwise a higher value wins. For
-        ' example, a 1 beats a winning 12, and a 13 beats a 12.
-        If SortedNorthHandValue(CardToPlay) > WinningCardValue Or (SortedNorthHandValue(CardToPlay) < 2 And WinningCardValue > 1) Then
+        ' example, a 1 beats a winning 12, and a 13 beats a 12. No card beats a winning joker (0).
+        If (SortedNorthHandValue(CardToPlay) > WinningCardValue And WinningCardValue <> 0) Or (SortedNorthHandValue(CardToPlay) < 2 And WinningCardValue > 1) Then
             ' Only the first beating card is kept here, so a joker or ace fallback set earlier is
             ' not overwritten.
             If LastDiamondAt = -1 Then
@@ -116,7 +116,7 @@ CheckCardForTakeOutTheFallenCard:
                 If WinningCardValue > 1 Then GoTo BeforeAddingInLastLongestDiamondNow
             End If
             GoTo KeepCardingForDiamonds
-        ElseIf SortedNorthHandValue(CardToPlay) > WinningCardValue Then
+        ElseIf SortedNorthHandValue(CardToPlay) > WinningCardValue And WinningCardValue <> 0 Then
             If BackDoorLongestDiamondAt <= LastDiamondAt Then
                 CardToPlay = LastDiamondAt
             Else
@@ -314,16 +314,11 @@ BeforeAddingInLastLongestDiamondNow:
         End If
 
 NoWinningDiamondFound:
-        ' Nothing was set aside, so the first unplayed diamond from the start of the range is
-        ' played.
+        ' Nothing was set aside, so the lowest diamond for direction "D" is played, keeping the
+        ' ace and the jokers for last.
         If LastDiamondAt = -1 Then
-            CardToPlay = NorthDiamondStartAt
-            Do While NorthHandDiscard(CardToPlay) = "P"
-                CardToPlay = CardToPlay + 1
-                If CardToPlay > NorthDiamondEndAt Then Exit Do
-            Loop
-            GoTo PlayTheCardWithJokers
-
+            NorthDiamondPlayHighestExcludingJokers()
+            Exit Sub
         End If
 
         CardToPlay = NorthDiamondEndAt
@@ -418,7 +413,7 @@ FinishOut:
 
         ' Every path that plays a card ends here, which keeps the range reset and result recording
         ' after the card is marked played.
-        SimulationOnlyNow = "H"
+        SimulationOnlyNow = "D"
         ResetNorthSuitRangeWithJokers(SimulationOnlyNow)
 
         RecordNorthResultsWithJokers(NorthCardSuitPlayed, NorthCardValuePlayed)
