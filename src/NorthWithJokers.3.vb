@@ -31,7 +31,7 @@ Partial Module NorthWithJokers
         End If
 
         ' When spades are not trump and the trick was trumped, this jumps to the block that plays
-        ' the first unplayed spade from NorthSpadeStartAt.
+        ' the lowest spade.
         If PlayTrumpSuit <> "S" Then
             If WasTrumped = "Y" Then
                 GoTo NorthHasBigJoker
@@ -46,7 +46,7 @@ Partial Module NorthWithJokers
                 FoundLowerCard = NBiggestSpadeInList
                 ' If the slot after the joker holds an unplayed card of value 1, that card becomes
                 ' the starting candidate instead of the joker.
-                If SortedNorthHandValue(NBiggestSpadeInList + 1) = 1 And NorthHandDiscard(NBiggestSpadeInList + 1) <> "P" Then
+                If NBiggestSpadeInList + 1 <= NorthSpadeEndAt AndAlso SortedNorthHandValue(NBiggestSpadeInList + 1) = 1 AndAlso NorthHandDiscard(NBiggestSpadeInList + 1) <> "P" Then
                     StartAt = CStr(NBiggestSpadeInList + 1)
                     FoundLowerCard = NBiggestSpadeInList + 1
                     NBiggestSpadeInList = NBiggestSpadeInList + 1
@@ -57,7 +57,7 @@ Partial Module NorthWithJokers
                 CardHigherExists = "Y"
                 StartAt = NBiggestSpadeInList
                 FoundLowerCard = NBiggestSpadeInList
-                If SortedNorthHandValue(NBiggestSpadeInList + 1) = 1 And NorthHandDiscard(NBiggestSpadeInList + 1) <> "P" Then
+                If NBiggestSpadeInList + 1 <= NorthSpadeEndAt AndAlso SortedNorthHandValue(NBiggestSpadeInList + 1) = 1 AndAlso NorthHandDiscard(NBiggestSpadeInList + 1) <> "P" Then
                     StartAt = CStr(NBiggestSpadeInList + 1)
                     FoundLowerCard = NBiggestSpadeInList + 1
                     NBiggestSpadeInList = NBiggestSpadeInList + 1
@@ -89,8 +89,8 @@ Partial Module NorthWithJokers
                     FoundLowerCard = NBiggestSpadeInList
                     GoTo ContinueLookForLowerSpadeInNorthHand 'On 6/7/2012
                 Else
-                    ' When WinningCardValue is 0, FoundLowerCard is still -1, so the first
-                    ' unplayed spade from the start is played.
+                    ' When WinningCardValue is 0, FoundLowerCard is still -1, so the lowest spade
+                    ' is played.
                     GoTo NorthHasBigJoker
                 End If
             End If
@@ -299,14 +299,11 @@ ReadyToPlayAnyRemainingSpadeAvailableInHand:
 ' Reached when nothing beats the winner, or by the jumps above.
 NorthHasBigJoker:
 
-        ' With no candidate, this plays the first unplayed slot from NorthSpadeStartAt.
+        ' With no candidate, this plays the lowest spade for direction "D", keeping the ace and the
+        ' jokers for last.
         If FoundLowerCard = -1 Then
-            For NBiggestSpadeInList = NorthSpadeStartAt To NorthSpadeEndAt
-                If NorthHandDiscard(NBiggestSpadeInList) <> "P" Then
-                    GoTo NorthSpadeReadyToBePlayed
-                End If
-            Next
-            GoTo NorthSpadeReadyToBePlayed
+            NorthSpadePlayHighestExcludingJokers()
+            Exit Sub
         End If
 
         For NBiggestSpadeInList = NorthSpadeEndAt To NorthSpadeStartAt Step -1
@@ -395,7 +392,7 @@ NorthBigSpadeReadyForProcessing:
 
 EndLookForTheCardInNorthHand:
         ' Every play, from any exit, passes through here before North's result is recorded.
-        ResetNorthSuitRangeWithJokers("H")
+        ResetNorthSuitRangeWithJokers("S")
 
         ' Uses the suit and value stored just before the jump here.
         RecordNorthResultsWithJokers(NorthCardSuitPlayed, NorthCardValuePlayed)
