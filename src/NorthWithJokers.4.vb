@@ -39,7 +39,7 @@ Partial Module NorthWithJokers
                 NorthCanBeatTrump = "Y"
                 NorthCanBeatNonTrump = NorthHeartPosition
                 NorthHighStartHeartPosition = NorthHeartPosition
-                If SortedNorthHandValue(NorthHeartPosition + 1) = 1 And NorthHandDiscard(NorthHeartPosition + 1) <> "P" Then
+                If NorthHeartPosition + 1 <= NorthHeartEndAt AndAlso (SortedNorthHandValue(NorthHeartPosition + 1) = 1 And NorthHandDiscard(NorthHeartPosition + 1) <> "P") Then
                     NorthCanBeatNonTrump = NorthHeartPosition + 1
                     NorthHighStartHeartPosition = NorthHeartPosition + 1
                     NorthHeartPosition = NorthHeartPosition + 1
@@ -51,7 +51,7 @@ Partial Module NorthWithJokers
                 NorthCanBeatTrump = "Y"
                 NorthCanBeatNonTrump = NorthHeartPosition
                 NorthHighStartHeartPosition = NorthHeartPosition
-                If SortedNorthHandValue(NorthHeartPosition + 1) = 1 And NorthHandDiscard(NorthHeartPosition + 1) <> "P" Then
+                If NorthHeartPosition + 1 <= NorthHeartEndAt AndAlso (SortedNorthHandValue(NorthHeartPosition + 1) = 1 And NorthHandDiscard(NorthHeartPosition + 1) <> "P") Then
                     NorthCanBeatNonTrump = NorthHeartPosition + 1
                     NorthHighStartHeartPosition = NorthHeartPosition + 1
                     NorthHeartPosition = NorthHeartPosition + 1
@@ -309,15 +309,11 @@ NorthHeartsBeatTheFallenCardWithJokers_Keepgoing:
         End If
 
 NorthHeartsBeatTheFallenCardWithJokers_LostTrump: 'Lost over trump and no good wins in hand
-        ' With no winner recorded, the first unplayed slot from the start of the heart range is
-        ' played.
+        ' With no winner recorded, the lowest heart is thrown. Only direction "D" gets here, where
+        ' that is the first unplayed heart below the ace, as in NorthPlayFrom's low play.
         If NorthHighStartHeartPosition = -1 Then
-            NorthHeartPosition = NorthHeartStartAt
-            While NorthHandDiscard(NorthHeartPosition) = "P"
-                NorthHeartPosition = NorthHeartPosition + 1
-                If NorthHeartPosition > NorthHeartEndAt Then Exit While
-            End While
-            GoTo NorthHeartsBeatTheFallenCardWithJokersLeadLead
+            NorthHeartPlayHighestExcludingJokers()
+            Exit Sub
         End If
         NorthHeartPosition = NorthHeartEndAt
 NorthHeartsBeatTheFallenCardWithJokersCheckCards:
