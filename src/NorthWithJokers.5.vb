@@ -770,15 +770,17 @@ noMoreNorthDiamondWinners:
                                         DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                     End If
                                 Else
-                                    DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                    DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                 End If
                             End If
                         ElseIf (DataVariables.DeclarerCountDiamondWinners > 0) Then
-                            If (DataVariables.DeclarerRunInSequenceSuit1 = "") Then
+                            If (DataVariables.DeclarerRunInSequenceSuit2 = "") Then
                                 DataVariables.DeclarerRunInSequenceSuit1 = "D"
-                                If (DataVariables.DeclarerCountDiamondWinners > 0) Then
+                                If (DataVariables.DeclarerCountHeartWinners > 0) Then
                                     If (DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners) Then
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "H"
                                         DataVariables.DeclarerRunInSequenceSuit2 = "D"
                                     Else
                                         DataVariables.DeclarerRunInSequenceSuit1 = "D"
@@ -796,6 +798,7 @@ noMoreNorthDiamondWinners:
                         End If
                         If (DataVariables.DeclarerCountClubWinners > 0) Then
                             If (DataVariables.DeclarerRunInSequenceSuit1 = "") Then
+                                DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                 If (DataVariables.DeclarerCountDiamondWinners > 0) Then
                                     If (DataVariables.DeclarerCountClubWinners >= DataVariables.DeclarerCountDiamondWinners) Then
                                         DataVariables.DeclarerRunInSequenceSuit1 = "C"
@@ -833,13 +836,18 @@ noMoreNorthDiamondWinners:
                                         DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                         DataVariables.DeclarerRunInSequenceSuit2 = "S"
                                     End If
+                                Else
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "S"
                                 End If
                             End If
                         ElseIf (DataVariables.DeclarerCountDiamondWinners > 0) Then
-                            If (DataVariables.DeclarerRunInSequenceSuit1 = "") Then
+                            If (DataVariables.DeclarerRunInSequenceSuit2 = "") Then
                                 DataVariables.DeclarerRunInSequenceSuit1 = "D"
-                                If (DataVariables.DeclarerCountDiamondWinners > 0) Then
+                                If (DataVariables.DeclarerCountSpadeWinners > 0) Then
                                     If (DataVariables.DeclarerCountSpadeWinners >= DataVariables.DeclarerCountDiamondWinners) Then
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "S"
                                         DataVariables.DeclarerRunInSequenceSuit2 = "D"
                                     Else
                                         DataVariables.DeclarerRunInSequenceSuit1 = "D"
@@ -894,15 +902,17 @@ noMoreNorthDiamondWinners:
                                         DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                     End If
                                 Else
-                                    DataVariables.DeclarerRunInSequenceSuit1 = "S"
-                                    DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "S"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                 End If
                             End If
                         ElseIf (DataVariables.DeclarerCountDiamondWinners > 0) Then
-                            If (DataVariables.DeclarerRunInSequenceSuit1 = "") Then
+                            If (DataVariables.DeclarerRunInSequenceSuit2 = "") Then
                                 DataVariables.DeclarerRunInSequenceSuit1 = "D"
-                                If (DataVariables.DeclarerCountDiamondWinners > 0) Then
+                                If (DataVariables.DeclarerCountHeartWinners > 0) Then
                                     If (DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners) Then
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "H"
                                         DataVariables.DeclarerRunInSequenceSuit2 = "D"
                                     Else
                                         DataVariables.DeclarerRunInSequenceSuit1 = "D"
@@ -957,15 +967,17 @@ noMoreNorthDiamondWinners:
                                         DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                     End If
                                 Else
-                                    DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                    DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "S"
+                                    DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                    DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                 End If
                             End If
                         ElseIf (DataVariables.DeclarerCountSpadeWinners > 0) Then
-                            If (DataVariables.DeclarerRunInSequenceSuit1 = "") Then
+                            If (DataVariables.DeclarerRunInSequenceSuit2 = "") Then
                                 DataVariables.DeclarerRunInSequenceSuit1 = "S"
-                                If (DataVariables.DeclarerCountSpadeWinners > 0) Then
+                                If (DataVariables.DeclarerCountHeartWinners > 0) Then
                                     If (DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountSpadeWinners) Then
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "H"
                                         DataVariables.DeclarerRunInSequenceSuit2 = "S"
                                     Else
                                         DataVariables.DeclarerRunInSequenceSuit1 = "S"
