@@ -474,10 +474,10 @@ LabelL:
                 End If
             End If
 
-            ' Same Ace rule as the second-highest play: an Ace reached after one skip is passed
-            ' over while more than 2 spades remain.
+            ' Unlike the second-highest play, an Ace reached after one skip is the second lowest
+            ' here and is played, since passing over it would reach a higher card.
             If SpadesPlayedCount = 1 And DataVariables.SortedNorthHandValue(I) = 1 And DataVariables.NorthTotalSpadeCount > 2 Then
-                GoTo LabelK
+                GoTo LabelI
             End If
 
 LabelI:
