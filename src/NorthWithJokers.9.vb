@@ -340,9 +340,9 @@ Partial Module NorthWithJokers
                         m += 1
                     Else
                         If NorthTotalDiamondCount = 0 Then
-                            If v = -1 Then v = m
                             If SpadeOrTrumpIsEstablished = "" Then
                                 If PlayTrumpSuit = "D" Then
+                                    If v = -1 Then v = m
                                     SpadeOrTrumpIsEstablished = "Y"
                                     NorthHighestRemainingTrumpValue = 0
                                     NorthLowestRemainingTrumpValue = 0
