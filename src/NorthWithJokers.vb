@@ -284,7 +284,7 @@ SpadesToBeCheckedFinished:
                     BigJokerInHand = "Y"
                     PointerBigJokerInHand = H
                     Pointer = H
-                    If DataVariables.SortedNorthHandValue(H + 1) = 1 And DataVariables.NorthHandDiscard(H + 1) <> "P" Then
+                    If H + 1 <= DataVariables.NorthClubEndAt AndAlso DataVariables.SortedNorthHandValue(H + 1) = 1 And DataVariables.NorthHandDiscard(H + 1) <> "P" Then
                         PointerBigJokerInHand = H + 1
                         Pointer = H + 1
                         H = H + 1
@@ -295,7 +295,7 @@ SpadesToBeCheckedFinished:
                     BigJokerInHand = "Y"
                     PointerBigJokerInHand = H
                     Pointer = H
-                    If DataVariables.SortedNorthHandValue(H + 1) = 1 And DataVariables.NorthHandDiscard(H + 1) <> "P" Then
+                    If H + 1 <= DataVariables.NorthClubEndAt AndAlso DataVariables.SortedNorthHandValue(H + 1) = 1 And DataVariables.NorthHandDiscard(H + 1) <> "P" Then
                         PointerBigJokerInHand = H + 1
                         Pointer = H + 1
                         H = H + 1
@@ -480,20 +480,13 @@ LowestNumericCard:
 
             End If
 
-' Pointer = -1 means nothing was preselected, so the first unplayed club from the start of the
-' range is played. Otherwise the range is walked down from NorthClubEndAt and the first unplayed
-' card found is played.
+' Pointer = -1 means nothing was preselected, so the lowest club for direction "D" is played,
+' keeping the ace and the jokers for last. Otherwise the range is walked down from NorthClubEndAt
+' and the first unplayed card found is played.
 ToBeTrumped:
             If Pointer = -1 Then
-                H = DataVariables.NorthClubStartAt
-FindNext:
-                If DataVariables.NorthHandDiscard(H) = "P" Then
-                    H = H + 1
-                    If H <= DataVariables.NorthClubEndAt Then GoTo FindNext
-                End If
-
-                GoTo High_Ranking_Card
-
+                NorthClubPlayHighestExcludingJokers()
+                Exit Sub
             End If
 
             H = DataVariables.NorthClubEndAt
@@ -576,7 +569,7 @@ BelowAllCardsChecked:
 
 ClubsWithJockersToBeCheckedFinished:
 
-        ResetNorthSuitRangeWithJokers("H")
+        ResetNorthSuitRangeWithJokers("C")
         RecordNorthResultsWithJokers(DataVariables.NorthCardSuitPlayed, DataVariables.NorthCardValuePlayed)
 
     End Sub
