@@ -51,6 +51,19 @@ Partial Module SharedCode
             DataVariables.DeclarerSecondLeadSuit = CardSuitPlayed
         End If
 
+        If ((DataVariables.WinningBidder <> "E") And (DataVariables.PlayLead = "E") And (CardSuitPlayedBy = "E") And (DataVariables.EastFirstLead <> "") And (DataVariables.EastSecondLead = "")) Then
+            DataVariables.EastSecondLead = CardSuitPlayed
+        End If
+        If ((DataVariables.WinningBidder <> "W") And (DataVariables.PlayLead = "W") And (CardSuitPlayedBy = "W") And (DataVariables.WestFirstLead <> "") And (DataVariables.WestSecondLead = "")) Then
+            DataVariables.WestSecondLead = CardSuitPlayed
+        End If
+        If ((DataVariables.WinningBidder <> "S") And (DataVariables.PlayLead = "S") And (CardSuitPlayedBy = "S") And (DataVariables.SouthFirstLead <> "") And (DataVariables.SouthSecondLead = "")) Then
+            DataVariables.SouthSecondLead = CardSuitPlayed
+        End If
+        If ((DataVariables.WinningBidder <> "N") And (DataVariables.PlayLead = "N") And (CardSuitPlayedBy = "N") And (DataVariables.NorthFirstLead <> "") And (DataVariables.NorthSecondLead = "")) Then
+            DataVariables.NorthSecondLead = CardSuitPlayed
+        End If
+
         ' For any seat other than the winning bidder, its first lead is recorded once. The
         ' empty-string test stops later leads from overwriting it. The winning bidder's leads go
         ' to the Declarer fields above instead.
@@ -68,19 +81,6 @@ Partial Module SharedCode
         ' Same first-lead rule for South.
         If ((DataVariables.WinningBidder <> "S") And (DataVariables.PlayLead = "S") And (CardSuitPlayedBy = "S") And (DataVariables.SouthFirstLead = "")) Then
             DataVariables.SouthFirstLead = CardSuitPlayed
-        End If
-
-        If ((DataVariables.WinningBidder <> "E") And (DataVariables.PlayLead = "E") And (CardSuitPlayedBy = "E") And (DataVariables.EastFirstLead <> "") And (DataVariables.EastSecondLead = "")) Then
-            DataVariables.EastSecondLead = CardSuitPlayed
-        End If
-        If ((DataVariables.WinningBidder <> "W") And (DataVariables.PlayLead = "W") And (CardSuitPlayedBy = "W") And (DataVariables.WestFirstLead <> "") And (DataVariables.WestSecondLead = "")) Then
-            DataVariables.WestSecondLead = CardSuitPlayed
-        End If
-        If ((DataVariables.WinningBidder <> "S") And (DataVariables.PlayLead = "S") And (CardSuitPlayedBy = "S") And (DataVariables.SouthFirstLead <> "") And (DataVariables.SouthSecondLead = "")) Then
-            DataVariables.SouthSecondLead = CardSuitPlayed
-        End If
-        If ((DataVariables.WinningBidder <> "N") And (DataVariables.PlayLead = "N") And (CardSuitPlayedBy = "N") And (DataVariables.NorthFirstLead <> "") And (DataVariables.NorthSecondLead = "")) Then
-            DataVariables.NorthSecondLead = CardSuitPlayed
         End If
 
         ' A card the declarer (North here) plays off the led suit, while another seat leads,
@@ -102,8 +102,7 @@ Partial Module SharedCode
                 If (CardSuitPlayed = "D") Then
                     DataVariables.DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If (DataVariables.DeclarerSecondDiscardSuit = "") Then
+            ElseIf (DataVariables.DeclarerSecondDiscardSuit = "") Then
                 DataVariables.DeclarerSecondDiscardSuit = CardSuitPlayed
                 If (CardSuitPlayed = "S") Then
                     DataVariables.DeclarerDiscardedSpades = "Y"
@@ -135,8 +134,7 @@ Partial Module SharedCode
                 If (CardSuitPlayed = "D") Then
                     DataVariables.DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If (DataVariables.DeclarerSecondDiscardSuit = "") Then
+            ElseIf (DataVariables.DeclarerSecondDiscardSuit = "") Then
                 DataVariables.DeclarerSecondDiscardSuit = CardSuitPlayed
                 If (CardSuitPlayed = "S") Then
                     DataVariables.DeclarerDiscardedSpades = "Y"
@@ -168,8 +166,7 @@ Partial Module SharedCode
                 If (CardSuitPlayed = "D") Then
                     DataVariables.DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If (DataVariables.DeclarerSecondDiscardSuit = "") Then
+            ElseIf (DataVariables.DeclarerSecondDiscardSuit = "") Then
                 DataVariables.DeclarerSecondDiscardSuit = CardSuitPlayed
                 If (CardSuitPlayed = "S") Then
                     DataVariables.DeclarerDiscardedSpades = "Y"
@@ -201,8 +198,7 @@ Partial Module SharedCode
                 If (CardSuitPlayed = "D") Then
                     DataVariables.DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If (DataVariables.DeclarerSecondDiscardSuit = "") Then
+            ElseIf (DataVariables.DeclarerSecondDiscardSuit = "") Then
                 DataVariables.DeclarerSecondDiscardSuit = CardSuitPlayed
                 If (CardSuitPlayed = "S") Then
                     DataVariables.DeclarerDiscardedSpades = "Y"
@@ -2139,17 +2135,17 @@ Partial Module SharedCode
                         intReset = intReset + 1
                     Loop
                     intReset = intReset + 1
-                    If (intReset > 13) Then
+                    If (intReset > 12) Then
                         DataVariables.DeclarerSecondHighestRemainingHeartValue = -1
                     Else
-                        Do While intReset <= 13
+                        Do While intReset <= 12
                             If (DataVariables.DeclarerHeartsStatus(intReset) = "P") Then
                             Else
-                                DataVariables.DeclarerSecondHighestRemainingHeartValue = intReset
+                                DataVariables.DeclarerSecondHighestRemainingHeartValue = intReset + 1
                                 Exit Do
                             End If
                             intReset = intReset + 1
-                            If (intReset > 13) Then
+                            If (intReset > 12) Then
                                 DataVariables.DeclarerSecondHighestRemainingHeartValue = -1
                                 Exit Do
                             End If
@@ -2201,17 +2197,17 @@ Partial Module SharedCode
                         intReset = intReset + 1
                     Loop
                     intReset = intReset + 1
-                    If (intReset > 13) Then
+                    If (intReset > 12) Then
                         DataVariables.DeclarerSecondHighestRemainingClubValue = -1
                     Else
-                        Do While intReset <= 13
+                        Do While intReset <= 12
                             If (DataVariables.DeclarerClubsStatus(intReset) = "P") Then
                             Else
-                                DataVariables.DeclarerSecondHighestRemainingClubValue = intReset
+                                DataVariables.DeclarerSecondHighestRemainingClubValue = intReset + 1
                                 Exit Do
                             End If
                             intReset = intReset + 1
-                            If (intReset > 13) Then
+                            If (intReset > 12) Then
                                 DataVariables.DeclarerSecondHighestRemainingClubValue = -1
                                 Exit Do
                             End If
@@ -2262,17 +2258,17 @@ Partial Module SharedCode
                         intReset = intReset + 1
                     Loop
                     intReset = intReset + 1
-                    If (intReset > 13) Then
+                    If (intReset > 12) Then
                         DataVariables.DeclarerSecondHighestRemainingDiamondValue = -1
                     Else
-                        Do While intReset <= 13
+                        Do While intReset <= 12
                             If (DataVariables.DeclarerDiamondsStatus(intReset) = "P") Then
                             Else
-                                DataVariables.DeclarerSecondHighestRemainingDiamondValue = intReset
+                                DataVariables.DeclarerSecondHighestRemainingDiamondValue = intReset + 1
                                 Exit Do
                             End If
                             intReset = intReset + 1
-                            If (intReset > 13) Then
+                            If (intReset > 12) Then
                                 DataVariables.DeclarerSecondHighestRemainingDiamondValue = -1
                                 Exit Do
                             End If
@@ -2323,17 +2319,17 @@ Partial Module SharedCode
                         intReset = intReset + 1
                     Loop
                     intReset = intReset + 1
-                    If (intReset > 13) Then
+                    If (intReset > 12) Then
                         DataVariables.DeclarerSecondHighestRemainingSpadeValue = -1
                     Else
-                        Do While intReset <= 13
+                        Do While intReset <= 12
                             If (DataVariables.DeclarerSpadesStatus(intReset) = "P") Then
                             Else
-                                DataVariables.DeclarerSecondHighestRemainingSpadeValue = intReset
+                                DataVariables.DeclarerSecondHighestRemainingSpadeValue = intReset + 1
                                 Exit Do
                             End If
                             intReset = intReset + 1
-                            If (intReset > 13) Then
+                            If (intReset > 12) Then
                                 DataVariables.DeclarerSecondHighestRemainingSpadeValue = -1
                                 Exit Do
                             End If
