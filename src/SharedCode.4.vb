@@ -81,8 +81,8 @@ Partial Module SharedCode
 
         End If
 
-        ' Under "D", HiPnl gets the better card and LoTheirCard the worse one. Under "U", HiPnl is
-        ' always MyCard and LoTheirCard is always TheirCard, whichever card wins.
+        ' Under "D", HiPnl gets the better card and LoTheirCard the worse one. Under "U", HiPnl
+        ' gets the lower number and LoTheirCard the higher, whichever card wins.
         If MyCard < TheirCard Then
             If PlayHandDirection = "D" Then
                 If MyCard = 1 Then
@@ -122,8 +122,8 @@ Partial Module SharedCode
                 End If
             ElseIf PlayHandDirection = "U" Then
                 TheirCardBetter = "Y"
-                HiPnl = MyCard
-                LoTheirCard = TheirCard
+                HiPnl = TheirCard
+                LoTheirCard = MyCard
             Else
 
             End If
@@ -143,7 +143,7 @@ GoOn1:
         End If
 
         ' When LoTheirCard is 12 the upward range is empty, so only slot 0 is checked.
-        If HiCard = 13 Then
+        If HiCard = 13 And HiPnl <> 1 Then
             If PlaySpadesStatus(0) <> "P" Then
                 GapCount = GapCount + 1
             End If
@@ -653,18 +653,17 @@ FillDiamonds3:
         GoTo AllDone
 
 
-' Under "U", the cards are adjacent when MyCard is one below TheirCard, for example 5 against 6.
-' That clears Ans even though the branch above set "Y", and the gap ends at 1.
+' Under "U", the cards are adjacent when one is one below the other, for example 5 against 6.
+' Ans keeps what the branch above left in it, and the gap ends at 1.
 GoOn5:
 
         If HiPnl + 1 <> LoTheirCard Then
         Else
-            Ans = ""
             GoTo AllDone
         End If
 
-        ' The "U" scan starts at MyCard itself and stops below TheirCard. For 3 against 7 it
-        ' checks slots 3 to 6. The body always runs once, so 9 against 4 checks only slot 9.
+        ' The "U" scan starts at the lower number itself and stops below the higher. For 3
+        ' against 7 it checks slots 3 to 6, and 7 against 3 checks the same slots.
         HiCard = HiPnl
         LoMyCard = LoTheirCard
 
