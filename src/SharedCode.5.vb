@@ -74,8 +74,8 @@ Partial Module SharedCode
             End If
 
             ' After this block, in "D" LowCard always holds the better card and HighCard the
-            ' other, whatever their numbers. In "U" LowCard is always MyCard and HighCard always
-            ' TheirCard.
+            ' other, whatever their numbers. In "U" LowCard always holds the lower number and
+            ' HighCard the higher.
             If MyCard < TheirCard Then
                 If PlayHandDirection = "D" Then
                     If MyCard = 1 Then
@@ -115,8 +115,8 @@ Partial Module SharedCode
 
                 If PlayHandDirection = "U" Then
                     TheirCardBetter = "Y"
-                    LowCard = MyCard
-                    HighCard = TheirCard
+                    LowCard = TheirCard
+                    HighCard = MyCard
                 Else
                 End If
             End If
@@ -132,7 +132,7 @@ nxtvariable:
             If Suit <> "S" Then
             Else
                 ' When HighCard is 12, only index 0 remains past it, so the scan finishes there.
-                If ThisGap = 13 Then
+                If ThisGap = 13 AndAlso MyCard <> 1 AndAlso TheirCard <> 1 Then
                     If PlaySpadesStatus(0) <> "P" Then
                         GapCount = GapCount + 1
                     End If
@@ -561,7 +561,7 @@ lastcheck:
         Else
 ' The loop starts at LowCard itself and stops before HighCard, and it checks at least one index
 ' even when LowCard is above HighCard. For example, "U" with MyCard 3 and TheirCard 7 checks
-' indices 3, 4, 5 and 6. MyCard 7 and TheirCard 3 checks only index 7.
+' indices 3, 4, 5 and 6. MyCard 7 and TheirCard 3 checks the same indices.
 lastspades:
             If PlaySpadesStatus(LCard) = "P" Then
                 GoTo spadesnextone
