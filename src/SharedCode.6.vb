@@ -117,8 +117,8 @@ Partial Module SharedCode
                 End If
             ElseIf PlayHandDirection = "U" Then
                 TheirCardBetter = "Y"
-                CardRank = MyCard
-                CardRank2 = TheirCard
+                CardRank = TheirCard
+                CardRank2 = MyCard
             Else
             End If
         End If
@@ -136,7 +136,7 @@ Partial Module SharedCode
 
         ' If the lower card is 12, no rank lies between it and 13, so only slot 0 is checked.
         If Suit = "S" Then
-            If TempCardRank = 13 Then
+            If TempCardRank = 13 AndAlso MyCard <> 1 AndAlso TheirCard <> 1 Then
                 If DeclarerSpadesStatus(0) <> "P" Then
                     GapCount = GapCount + 1
                 End If
@@ -625,12 +625,11 @@ checks:
         ' A Suit other than S, H, C or D arrives here with only the base count.
         GoTo Finish
 
-' In "U", a pair of adjacent ranks clears Ans and leaves GapCount at 0, which Finish then raises
-' to 1.
+' In "U", a pair of adjacent ranks keeps Ans as set above and leaves GapCount at 0, which Finish
+' then raises to 1.
 GapCheck:
         'GAP
         If CardRank + 1 = CardRank2 Then
-            Ans = ""
         Else
             TempCardRank = CardRank
             TempCardRank2 = CardRank2
