@@ -123,10 +123,14 @@ Partial Module SharedCode
 						' LeadCardSuitPlayed is overwritten here. Every later check in this call
 						' then treats this card's suit as the lead: discards, following suit,
 						' lead-suit aces and declarer tracking.
+						VLeadCardSuitPLayedCardValue = EastCardValuePlayed
+						VLeadCardSuitPLayedValue = EastCardSuitPlayed
 						LeadCardValuePlayed = EastCardValuePlayed
 						LeadCardSuitPlayed = EastCardSuitPlayed
 						WinningHand = "E"
 					Else
+						VLeadCardSuitPLayedCardValue = SouthCardValuePlayed
+						VLeadCardSuitPLayedValue = SouthCardSuitPlayed
 						LeadCardValuePlayed = SouthCardValuePlayed
 						LeadCardSuitPlayed = SouthCardSuitPlayed
 						WinningHand = "S"
@@ -139,10 +143,14 @@ Partial Module SharedCode
 			If PlayLead = "E" Then
 				If LeadCardSuitPlayed = "A" Or LeadCardSuitPlayed = "B" Or LeadCardSuitPlayed = "" Then
 					If SouthCardSuitPlayed <> "A" And SouthCardSuitPlayed <> "B" Then
+						VLeadCardSuitPLayedCardValue = SouthCardValuePlayed
+						VLeadCardSuitPLayedValue = SouthCardSuitPlayed
 						LeadCardValuePlayed = SouthCardValuePlayed
 						LeadCardSuitPlayed = SouthCardSuitPlayed
 						WinningHand = "S"
 					Else
+						VLeadCardSuitPLayedCardValue = WestCardValuePlayed
+						VLeadCardSuitPLayedValue = WestCardSuitPlayed
 						LeadCardValuePlayed = WestCardValuePlayed
 						LeadCardSuitPlayed = WestCardSuitPlayed
 						WinningHand = "W"
@@ -161,6 +169,8 @@ Partial Module SharedCode
 						LeadCardSuitPlayed = WestCardSuitPlayed
 						WinningHand = "W"
 					Else
+						VLeadCardSuitPLayedCardValue = NorthCardValuePlayed
+						VLeadCardSuitPLayedValue = NorthCardSuitPlayed
 						LeadCardValuePlayed = NorthCardValuePlayed
 						LeadCardSuitPlayed = NorthCardSuitPlayed
 						WinningHand = "N"
@@ -173,10 +183,14 @@ Partial Module SharedCode
 			If PlayLead = "W" Then
 				If LeadCardSuitPlayed = "A" Or LeadCardSuitPlayed = "B" Or LeadCardSuitPlayed = "" Then
 					If NorthCardSuitPlayed <> "A" And NorthCardSuitPlayed <> "B" Then
+						VLeadCardSuitPLayedCardValue = NorthCardValuePlayed
+						VLeadCardSuitPLayedValue = NorthCardSuitPlayed
 						LeadCardValuePlayed = NorthCardValuePlayed
 						LeadCardSuitPlayed = NorthCardSuitPlayed
 						WinningHand = "N"
 					Else
+						VLeadCardSuitPLayedCardValue = EastCardValuePlayed
+						VLeadCardSuitPLayedValue = EastCardSuitPlayed
 						LeadCardValuePlayed = EastCardValuePlayed
 						LeadCardSuitPlayed = EastCardSuitPlayed
 						WinningHand = "E"
