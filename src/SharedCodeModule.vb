@@ -74,10 +74,6 @@ Partial Module SharedCode
             LastEastPlayLead = LeadCardSuitPlayed
         Else
         End If
-        SouthCardSuitPlayed = ""
-        NorthCardSuitPlayed = ""
-        WestCardSuitPlayed = ""
-        EastCardSuitPlayed = ""
         SouthLastSuitPlayed = SouthCardSuitPlayed
         SouthLastCardValuePlayed = SouthCardValuePlayed
         NorthLastSuitPlayed = NorthCardSuitPlayed
@@ -86,6 +82,10 @@ Partial Module SharedCode
         EastLastCardValuePlayed = EastCardValuePlayed
         WestLastSuitPlayed = WestCardSuitPlayed
         WestLastCardValuePlayed = WestCardValuePlayed
+        SouthCardSuitPlayed = ""
+        NorthCardSuitPlayed = ""
+        WestCardSuitPlayed = ""
+        EastCardSuitPlayed = ""
         ' The trick winner leads next. This must come after PlayLead has been copied into
         ' LastPlayLeader and the per-seat lead fields, because those read the old leader.
         PlayLead = WinningHand
@@ -355,7 +355,7 @@ Partial Module SharedCode
             End If
 
             frmPlayTable.Refresh()
-            GoTo ReturnandPlay
+            GoTo EndGameCheck
 EndGameCheck:
             ' If a 13-trick deal also ended the game, "BOSTON !!!" is shown and the method exits.
             ' Otherwise a 13-trick deal gets "NICE !!". FlashCount is reset first because Timer10
