@@ -46,6 +46,19 @@ Partial Module SharedCodewithJokers
             DeclarerSecondLeadSuit = CardSuitPlayed
         End If
 
+        If WinningBidder <> "E" And PlayLead = "E" And CardSuitPlayedBy = "E" And EastFirstLead <> "" And EastSecondLead = "" Then
+            EastSecondLead = CardSuitPlayed
+        End If
+        If WinningBidder <> "W" And PlayLead = "W" And CardSuitPlayedBy = "W" And WestFirstLead <> "" And WestSecondLead = "" Then
+            WestSecondLead = CardSuitPlayed
+        End If
+        If WinningBidder <> "S" And PlayLead = "S" And CardSuitPlayedBy = "S" And SouthFirstLead <> "" And SouthSecondLead = "" Then
+            SouthSecondLead = CardSuitPlayed
+        End If
+        If WinningBidder <> "N" And PlayLead = "N" And CardSuitPlayedBy = "N" And NorthFirstLead <> "" And NorthSecondLead = "" Then
+            NorthSecondLead = CardSuitPlayed
+        End If
+
         ' When a defender leads, this keeps the first suit that seat leads. The empty-string guard
         ' stops later leads from replacing it.
         If WinningBidder <> "E" And PlayLead = "E" And CardSuitPlayedBy = "E" And EastFirstLead = "" Then
@@ -59,19 +72,6 @@ Partial Module SharedCodewithJokers
         End If
         If WinningBidder <> "S" And PlayLead = "S" And CardSuitPlayedBy = "S" And SouthFirstLead = "" Then
             SouthFirstLead = CardSuitPlayed
-        End If
-
-        If WinningBidder <> "E" And PlayLead = "E" And CardSuitPlayedBy = "E" And EastFirstLead <> "" And EastSecondLead = "" Then
-            EastSecondLead = CardSuitPlayed
-        End If
-        If WinningBidder <> "W" And PlayLead = "W" And CardSuitPlayedBy = "W" And WestFirstLead <> "" And WestSecondLead = "" Then
-            WestSecondLead = CardSuitPlayed
-        End If
-        If WinningBidder <> "S" And PlayLead = "S" And CardSuitPlayedBy = "S" And SouthFirstLead <> "" And SouthSecondLead = "" Then
-            SouthSecondLead = CardSuitPlayed
-        End If
-        If WinningBidder <> "N" And PlayLead = "N" And CardSuitPlayedBy = "N" And NorthFirstLead <> "" And NorthSecondLead = "" Then
-            NorthSecondLead = CardSuitPlayed
         End If
 
         ' Declarer discards while not leading. Any card off the led suit counts here, a trump
@@ -91,8 +91,7 @@ Partial Module SharedCodewithJokers
                 If CardSuitPlayed = "D" Then
                     DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If DeclarerSecondDiscardSuit = "" Then
+            ElseIf DeclarerSecondDiscardSuit = "" Then
                 DeclarerSecondDiscardSuit = CardSuitPlayed
                 If CardSuitPlayed = "S" Then
                     DeclarerDiscardedSpades = "Y"
@@ -124,8 +123,7 @@ Partial Module SharedCodewithJokers
                 If CardSuitPlayed = "D" Then
                     DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If DeclarerSecondDiscardSuit = "" Then
+            ElseIf DeclarerSecondDiscardSuit = "" Then
                 DeclarerSecondDiscardSuit = CardSuitPlayed
                 If CardSuitPlayed = "S" Then
                     DeclarerDiscardedSpades = "Y"
@@ -157,8 +155,7 @@ Partial Module SharedCodewithJokers
                 If CardSuitPlayed = "D" Then
                     DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If DeclarerSecondDiscardSuit = "" Then
+            ElseIf DeclarerSecondDiscardSuit = "" Then
                 DeclarerSecondDiscardSuit = CardSuitPlayed
                 If CardSuitPlayed = "S" Then
                     DeclarerDiscardedSpades = "Y"
@@ -190,8 +187,7 @@ Partial Module SharedCodewithJokers
                 If CardSuitPlayed = "D" Then
                     DeclarerDiscardedDiamonds = "Y"
                 End If
-            End If
-            If DeclarerSecondDiscardSuit = "" Then
+            ElseIf DeclarerSecondDiscardSuit = "" Then
                 DeclarerSecondDiscardSuit = CardSuitPlayed
                 If CardSuitPlayed = "S" Then
                     DeclarerDiscardedSpades = "Y"
@@ -1013,6 +1009,7 @@ SpadesSecond:
                                 PlayHeartsStatus(0) = "P"
                                 DeclarerHeartsStatus(0) = "P"
                             End If
+                            If Not CardValuePlayed = 0 Then GoTo HeartsValue
                             GoTo HeartsRemaining
                         End If
                     End If
