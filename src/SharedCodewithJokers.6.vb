@@ -199,13 +199,16 @@ Partial Module SharedCodewithJokers
             End If
         End If
 
-        ' In either direction, our 13 against their 1 is a gap of one in their favour.
+        ' Our 13 against their 1 is in their favour. Outside "U" the gap is one; under "U" it is
+        ' counted below.
         If MyCard = 13 Then  '** In this case, we should da gap check without a Joker! 1-13
             If TheirCard = 1 Then
-                GapCount = 1
                 Ans = ""
                 TheirCardBetter = "Y"
-                GoTo ExitSub
+                If PlayHandDirection <> "U" Then
+                    GapCount = 1
+                    GoTo ExitSub
+                End If
             End If
         End If
 
@@ -321,10 +324,17 @@ Partial Module SharedCodewithJokers
                     ' This branch also takes equal cards, and their joker (TheirCard 0) against
                     ' our card above 1.
                     If PlayHandDirection = "U" Then
-                        TheirCardBetter = ""
-                        Constant14 = MyCard
-                        StartGapSearch = TheirCard
-                        Ans = "Y"
+                        If TheirCard = 0 Then
+                            TheirCardBetter = "Y"
+                            Constant14 = TheirCard
+                            StartGapSearch = MyCard
+                            Ans = ""
+                        Else
+                            TheirCardBetter = ""
+                            Constant14 = MyCard
+                            StartGapSearch = TheirCard
+                            Ans = "Y"
+                        End If
                     End If
                     If PlayHandDirection = "D" Then
                         TheirCardBetter = "Y"
@@ -494,10 +504,14 @@ Trying3:
                             Loop
                         End If
                         ' Cards one rank apart leave no room between them, so the count is set to
-                        ' exactly one and Ans is cleared, whatever was counted before.
+                        ' exactly one, whatever was counted before, and Ans follows TheirCardBetter.
                         If Constant14 - StartGapSearch = 1 Then
                             GapCount = 1
-                            Ans = ""
+                            If TheirCardBetter = "" Then
+                                Ans = "Y"
+                            Else
+                                Ans = ""
+                            End If
                             Exit Sub
                         End If
 
@@ -655,7 +669,11 @@ TryHearts:
                         End If
                         If Constant14 - StartGapSearch = 1 Then
                             GapCount = 1
-                            Ans = ""
+                            If TheirCardBetter = "" Then
+                                Ans = "Y"
+                            Else
+                                Ans = ""
+                            End If
                             Exit Sub
                         End If
 
@@ -805,7 +823,11 @@ TryClubs:
                         End If
                         If Constant14 - StartGapSearch = 1 Then
                             GapCount = 1
-                            Ans = ""
+                            If TheirCardBetter = "" Then
+                                Ans = "Y"
+                            Else
+                                Ans = ""
+                            End If
                             Exit Sub
                         End If
 
@@ -957,7 +979,11 @@ TryDiamonds:
 
                         If Constant14 - StartGapSearch = 1 Then
                             GapCount = 1
-                            Ans = ""
+                            If TheirCardBetter = "" Then
+                                Ans = "Y"
+                            Else
+                                Ans = ""
+                            End If
                             Exit Sub
                         End If
                         Do
