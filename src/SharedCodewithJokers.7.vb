@@ -166,14 +166,15 @@ Partial Module SharedCodewithJokers
                 End If
             End If
         End If
-        ' 13 against their 1 always loses with a gap of 1.
+        ' 13 against their 1 always loses. Outside "U" the gap is 1; under "U" it is counted below.
         If MyCard = 13 Then
             If TheirCard = 1 Then
-                GapCount = 1
-
                 Ans = ""
                 TheirCardBetter = "Y"
-                GoTo ST_Done
+                If PlayHandDirection <> "U" Then
+                    GapCount = 1
+                    GoTo ST_Done
+                End If
             End If
         End If
         ' My joker against a suit card wins.
@@ -253,6 +254,10 @@ Partial Module SharedCodewithJokers
                     TempMyCard = MyCard
                     TempTheirCard = TheirCard
                     Ans = "Y"
+                    If TheirCard = 1 Then
+                        TheirCardBetter = "Y"
+                        Ans = ""
+                    End If
                 End If
             End If
         Else
@@ -424,10 +429,14 @@ ST_SpadesLoop:
                 End If
             Loop
         End If
-        ' Adjacent ranks, such as 9 over 8, always give a gap of 1 and clear Ans.
+        ' Adjacent ranks, such as 9 over 8, always give a gap of 1, and Ans follows TheirCardBetter.
         If TempMyCard - TempTheirCard = 1 Then
             GapCount = 1
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
         ' This is the walk from TempTheirCard + 1 up to and including TempMyCard. Example: 5
@@ -444,7 +453,7 @@ ST_SpadesLoop:
             If TheirCardBetter = "" Then
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo ST_Done
         End If
         I = I + 1
         If I < 14 Then
@@ -590,7 +599,11 @@ ST_HeartsLoop:
         End If
         If TempMyCard - TempTheirCard = 1 Then
             GapCount = 1
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
         If PlayHeartsStatus(I) = "P" Then
@@ -601,7 +614,7 @@ ST_HeartsLoop:
             If TheirCardBetter = "" Then
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo ST_Done
         End If
         I = I + 1
         If I < 14 Then
@@ -745,7 +758,11 @@ ST_CardsLoop:
         End If
         If TempMyCard - TempTheirCard = 1 Then
             GapCount = 1
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
         If PlayClubsStatus(I) = "P" Then
@@ -756,7 +773,7 @@ ST_CardsLoop:
             If TheirCardBetter = "" Then
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo ST_Done
         End If
         I = I + 1
         If I < 14 Then
@@ -900,7 +917,11 @@ ST_DiamondsLoop:
         End If
         If TempMyCard - TempTheirCard = 1 Then
             GapCount = 1
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
         If PlayDiamondsStatus(I) = "P" Then
@@ -911,7 +932,7 @@ ST_DiamondsLoop:
             If TheirCardBetter = "" Then
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo ST_Done
         End If
         I = I + 1
         If I < 14 Then
