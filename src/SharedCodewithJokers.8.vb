@@ -125,14 +125,17 @@ Partial Module SharedCodewithJokers
                 End If
             End If
         End If
-        ' A 13 against a 1 is one gap with their card better.
+        ' A 13 against a 1 has their card better. Outside "U" it is one gap; under "U" it is
+        ' counted by the upward walk.
         If MyCard = 13 Then
             If TheirCard = 1 Then
                 'We have our low card entered means we have a gap break
-                GapCount = 1
                 Ans = ""
                 TheirCardBetter = "Y"
-                GoTo LastHeartCheck
+                If PlayHandDirection <> "U" Then
+                    GapCount = 1
+                    GoTo LastHeartCheck
+                End If
             End If
         End If
         If MyCard = 0 And TheirCard <> 0 Then
@@ -190,12 +193,12 @@ Partial Module SharedCodewithJokers
                 Ans = "Y"
             End If
             ' "U" with MyCard at or above TheirCard goes straight to the upward walk. It walks
-            ' from MyCard toward TheirCard.
+            ' from TheirCard toward MyCard.
             If PlayHandDirection = "U" Then
                 'We have our low card entered means we have a gap break
                 TheirCardBetter = "Y"
-                TempMyCard = MyCard
-                TempTheirCard = TheirCard
+                TempMyCard = TheirCard
+                TempTheirCard = MyCard
                 GoTo SafetyCheck
             End If
         End If
@@ -213,6 +216,10 @@ Partial Module SharedCodewithJokers
                 TempMyCard = MyCard
                 TempTheirCard = TheirCard
                 Ans = "Y"
+                If TheirCard = 1 Then
+                    TheirCardBetter = "Y"
+                    Ans = ""
+                End If
             Else
                 'TheirCard and my card compare are equal so we are done
             End If
@@ -377,7 +384,7 @@ TryThisSuit:
             If MyCard = 13 Then
                 GapCount = GapCount + 1
                 If GapCount > 1 Then
-                    Ans = "Y"
+                    Ans = ""
                 End If
                 Exit Sub
             End If
@@ -388,7 +395,7 @@ TryThisSuit:
                 counter = counter - 1
                 If counter = MyCard Then
                     If GapCount > 1 Then
-                        Ans = "Y"
+                        Ans = ""
                     End If
                     Exit Sub
                 End If
@@ -421,9 +428,13 @@ TryThisSuit:
         ElseIf TempMyCard - TempTheirCard = 1 Then
             'We have listed each card so we have gap
             GapCount = 1
-            ' Adjacent temps mean exactly one gap and no flag. With TempMyCard 6 and TempTheirCard
-            ' 5 there is nothing between them.
-            Ans = ""
+            ' Adjacent temps mean exactly one gap, and Ans follows TheirCardBetter. With TempMyCard
+            ' 6 and TempTheirCard 5 there is nothing between them.
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
 
@@ -450,7 +461,7 @@ ContinueWithLoop:
                 'then no matter what their card is there is a gap
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo LastHeartCheck
         Else
             counter = counter + 1
             ' Positions wrap from 13 back to 0. A walk that starts above TempMyCard passes through
@@ -622,7 +633,11 @@ TryThisSuitHearts:
         ElseIf TempMyCard - TempTheirCard = 1 Then
             'We have listed each card so we have gap
             GapCount = 1
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
 
@@ -645,7 +660,7 @@ ContinueWithLoopHearts:
                 'then no matter what their card is there is a gap
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo LastHeartCheck
         Else
             counter = counter + 1
             If counter > 13 Then
@@ -813,7 +828,11 @@ TryThisSuitClubs:
         ElseIf TempMyCard - TempTheirCard = 1 Then
             'We have listed each card so we have gap
             GapCount = 1
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
 
@@ -836,7 +855,7 @@ ContinueWithLoopClubs:
                 'then no matter what their card is there is a gap
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo LastHeartCheck
         Else
             counter = counter + 1
             If counter > 13 Then
@@ -1004,13 +1023,20 @@ TryThisSuitDiamond:
         ElseIf TempMyCard - TempTheirCard = 1 Then
             'We have listed each card so we have gap
             GapCount = 1
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             Exit Sub
         End If
 
 
-        ' Only the declarer's own diamond status stops a position counting here.
-        If DeclarerDiamondsStatus(counter) = "P" Then
+        ' A position marked "P" in either the play or the declarer diamond array is skipped.
+        If PlayDiamondsStatus(counter) = "P" Then
+            'we have a card so start over
+            GoTo ContinueWithLoopDiamonds
+        ElseIf DeclarerDiamondsStatus(counter) = "P" Then
             'This card is a card so keep going and add 1 to gap
             GoTo ContinueWithLoopDiamonds
         End If
@@ -1025,7 +1051,7 @@ ContinueWithLoopDiamonds:
                 'then no matter what their card is there is a gap
                 Ans = "Y"
             End If
-            Exit Sub
+            GoTo LastHeartCheck
         Else
             counter = counter + 1
             If counter > 13 Then
@@ -1037,16 +1063,20 @@ ContinueWithLoopDiamonds:
 
 DoneWithLoop:
         ' In "U" a MyCard directly below TheirCard leaves nothing between them, so there is no gap
-        ' to count.
+        ' to count, and Ans follows TheirCardBetter.
         If TempMyCard + 1 = TempTheirCard Then
-            Ans = ""
+            If TheirCardBetter = "" Then
+                Ans = "Y"
+            Else
+                Ans = ""
+            End If
             'There is no gap so exit out
             GoTo LastHeartCheck
         End If
         counter = TempMyCard
         ' For a zero start the walk begins at 1. For hearts, clubs and diamonds a "P" at position
-        ' 1 adds a gap and is stepped past. StopCard 13 then limits the walk to positions up to
-        ' 12. Spades keeps StopCard at TempTheirCard.
+        ' 1 adds a gap and is stepped past. StopCard is then TempTheirCard, as it is for
+        ' spades.
         If counter = 0 Then
             counter = counter + 1
             If Suit <> "S" Then
@@ -1064,30 +1094,30 @@ DoneWithLoop:
                     If DeclarerHeartsStatus(counter) = "P" Then
                         GapCount = GapCount + 1
                         counter = counter + 1
-                        StopCard = 13
+                        StopCard = TempTheirCard
                         GoTo CheckThisSuitHearts
                     Else
-                        StopCard = 13
+                        StopCard = TempTheirCard
                         GoTo CheckThisSuitHearts
                     End If
                 ElseIf Suit = "C" Then
                     If DeclarerClubsStatus(counter) = "P" Then
                         GapCount = GapCount + 1
                         counter = counter + 1
-                        StopCard = 13
+                        StopCard = TempTheirCard
                         GoTo CheckThisSuitClubs
                     Else
-                        StopCard = 13
+                        StopCard = TempTheirCard
                         GoTo CheckThisSuitClubs
                     End If
                 ElseIf Suit = "D" Then
                     If DeclarerDiamondsStatus(counter) = "P" Then
                         GapCount = GapCount + 1
                         counter = counter + 1
-                        StopCard = 13
+                        StopCard = TempTheirCard
                         GoTo CheckThisSuitDiamonds
                     Else
-                        StopCard = 13
+                        StopCard = TempTheirCard
                         GoTo CheckThisSuitDiamonds
                     End If
                 End If
@@ -1179,7 +1209,7 @@ CheckTheSuitDiamonds:
 LastHeartCheck:
         ' Only paths that reach this label get the floor of one. The Exit Sub returns above skip
         ' it. "D" with MyCard 5 and TheirCard 3, and positions 4 and 5 both "P", returns GapCount
-        ' 0 with Ans "Y".
+        ' 1 with Ans "Y".
         If GapCount = 0 Then
             'We have no gaps we must have one
             GapCount = 1
