@@ -358,7 +358,7 @@ EastWestBidderWon:
                 End If
             End If
             frmJ.Refresh()
-            Exit Sub
+            GoTo Checkpoint
 Checkpoint:
 
             ' A game-ending hand with a Boston shows BOSTON, and a Boston that does not end
