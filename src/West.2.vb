@@ -641,8 +641,9 @@ Partial Module West
                                             DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                         End If
                                     Else
-                                        DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                        DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                        DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                        DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                     End If
                                 End If
                             End If
@@ -650,6 +651,7 @@ Partial Module West
                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                Else
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                         If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -660,7 +662,6 @@ Partial Module West
                                     Else
                                         'Run in Sequence = Nothing
                                     End If
-                                Else
                                 End If
                             End If
                         End If
@@ -683,6 +684,7 @@ Partial Module West
                                         DataVariables.DeclarerRunInSequenceSuit2 = "C"
                                     End If
                                 Else
+                                    DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                 End If
                             Else
                                 ' Spades hold slot 1 and stay first when their count is at least
@@ -717,6 +719,9 @@ Partial Module West
                                             DataVariables.DeclarerRunInSequenceSuit2 = "S"
                                         End If
                                     Else
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                        DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                        DataVariables.DeclarerRunInSequenceSuit3 = "S"
                                     End If
                                 End If
                             End If
@@ -724,6 +729,7 @@ Partial Module West
                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                Else
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                         If DataVariables.DeclarerCountSpadeWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -788,8 +794,9 @@ Partial Module West
                                             DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                         End If
                                     Else
-                                        DataVariables.DeclarerRunInSequenceSuit1 = "S"
-                                        DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                        DataVariables.DeclarerRunInSequenceSuit2 = "S"
+                                        DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                     End If
                                 End If
                             End If
@@ -797,6 +804,7 @@ Partial Module West
                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                Else
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                         If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -861,8 +869,9 @@ Partial Module West
                                             DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                         End If
                                     Else
-                                        DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                        DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "S"
+                                        DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                        DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                     End If
                                 End If
                             End If
@@ -870,6 +879,7 @@ Partial Module West
                             If DataVariables.DeclarerCountSpadeWinners > 0 Then
                                 If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "S"
+                                Else
                                     If DataVariables.DeclarerCountSpadeWinners > 0 Then
                                         If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountSpadeWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit2 = "S"
