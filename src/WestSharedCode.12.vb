@@ -2145,7 +2145,7 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
                                         If PartnerSmallDiamondHold1 = "" Then
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 SafeTempDirection = "W"
@@ -2785,7 +2785,7 @@ Partial Module WestSharedCode
                                             SafeTempDirection = "W"
                                             SafeTempSuit = "S"
                                             CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
-                                            If DataVariables.GapCount = 1 Then
+                                            If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
                                                 Exit Sub
                                             End If
@@ -2798,10 +2798,9 @@ Partial Module WestSharedCode
                                             Suit = "s"
                                             Exit Sub
                                         End If
-                                        ' Diamonds are led only when they are at least as long as
-                                        ' clubs and West does not also hold the second-lowest
-                                        ' diamond. Otherwise clubs are led.
-                                        If DataVariables.WestTotalDiamondCount >= DataVariables.WestTotalClubCount And PartnerSmallDiamondHold2 = "" Then
+                                        ' Diamonds are led when they are at least as long as clubs.
+                                        ' Otherwise clubs are led.
+                                        If DataVariables.WestTotalDiamondCount >= DataVariables.WestTotalClubCount Then
                                             Suit = "D"
                                             Exit Sub
                                         Else
