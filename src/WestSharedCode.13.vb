@@ -22,15 +22,17 @@ Partial Module WestSharedCode
 
         If Suit1 = "S" Or Suit2 = "S" Then
             SuitAnchor = "S"
-            ' With fewer than two spades no gap is computed, so AnchorGap keeps its starting value
-            ' of 0. A short anchor therefore counts as the smallest possible gap in the
-            ' comparisons below.
+            ' A spade void is the weaker suit at once; a singleton is measured by WestGapCount.
             If DataVariables.WestTotalSpadeCount = 0 Then
                 SuitAnchorCard1 = -1
                 SuitAnchorCard2 = -1
+                If Suit1 = "S" Then Weaker = Suit1 : Stronger = Suit2 Else Weaker = Suit2 : Stronger = Suit1
+                Exit Sub
             ElseIf DataVariables.WestTotalSpadeCount = 1 Then
                 SuitAnchorCard1 = DataVariables.SortedWestHandValue(SpadeStartAt)
                 SuitAnchorCard2 = -1
+                WestGapCount("S", SuitAnchorCard1, SuitAnchorCard2)
+                AnchorGap = DataVariables.GapCount
             Else
                 ' "D" takes the top two cards from the end of the suit's range, and any other
                 ' direction takes them from the start. The same direction must be used in
@@ -54,32 +56,43 @@ Partial Module WestSharedCode
         End If
         If Suit1 = "H" Or Suit2 = "H" Then
             If DataVariables.WestTotalHeartCount = 0 Then
-                ' No hearts against spades leaves PotentialStrongerGap at 0 and both challenger
-                ' cards at -1. The comparison then runs without a heart gap.
+                ' No hearts against spades sets the heart gap one above the spade gap, so hearts
+                ' come out weaker.
                 If Suit1 = "S" Or Suit2 = "S" Then
+                    PotentialStronger = "H"
                     PotentialStrongerCardV1 = -1
                     PotentialStrongerCardV2 = -1
+                    PotentialStrongerGap = AnchorGap + 1
                     If DataVariables.PlayHandDirection = "D" Then
                         GoTo SpadeHeartEnd
                     Else
                         GoTo SpadeHeart
                     End If
                 Else
+                    SuitAnchor = "H"
                     SuitAnchorCard1 = -1
                     SuitAnchorCard2 = -1
+                    If Suit1 = "H" Then Weaker = Suit1 : Stronger = Suit2 Else Weaker = Suit2 : Stronger = Suit1
+                    Exit Sub
                 End If
             ElseIf DataVariables.WestTotalHeartCount = 1 Then
                 If Suit1 = "S" Or Suit2 = "S" Then
+                    PotentialStronger = "H"
                     PotentialStrongerCardV1 = DataVariables.SortedWestHandValue(HeartStartAt)
                     PotentialStrongerCardV2 = -1
+                    WestGapCount("H", PotentialStrongerCardV1, PotentialStrongerCardV2)
+                    PotentialStrongerGap = DataVariables.GapCount
                     If DataVariables.PlayHandDirection = "D" Then
                         GoTo SpadeHeartEnd
                     Else
                         GoTo SpadeHeart
                     End If
                 Else
+                    SuitAnchor = "H"
                     SuitAnchorCard1 = DataVariables.SortedWestHandValue(HeartStartAt)
                     SuitAnchorCard2 = -1
+                    WestGapCount("H", SuitAnchorCard1, SuitAnchorCard2)
+                    AnchorGap = DataVariables.GapCount
                 End If
             Else
                 ' With two or more hearts, hearts is the challenger if spades already anchors.
@@ -125,45 +138,61 @@ SkipHeart:
         If Suit1 = "C" Or Suit2 = "C" Then
             If DataVariables.WestTotalClubCount = 0 Then
                 If Suit1 = "S" Or Suit2 = "S" Then
+                    PotentialStronger = "C"
                     PotentialStrongerCardV1 = -1
                     PotentialStrongerCardV2 = -1
+                    PotentialStrongerGap = AnchorGap + 1
                     If DataVariables.PlayHandDirection = "D" Then
                         GoTo SpadeClubEnd
                     Else
                         GoTo SpadeClub
                     End If
                 ElseIf Suit1 = "H" Or Suit2 = "H" Then
+                    PotentialStronger = "C"
                     PotentialStrongerCardV1 = -1
                     PotentialStrongerCardV2 = -1
+                    PotentialStrongerGap = AnchorGap + 1
                     If DataVariables.PlayHandDirection = "D" Then
                         GoTo HeartClubEnd
                     Else
                         GoTo HeartClub
                     End If
                 Else
+                    SuitAnchor = "C"
                     SuitAnchorCard1 = -1
                     SuitAnchorCard2 = -1
+                    If Suit1 = "C" Then Weaker = Suit1 : Stronger = Suit2 Else Weaker = Suit2 : Stronger = Suit1
+                    Exit Sub
                 End If
             ElseIf DataVariables.WestTotalClubCount = 1 Then
                 If Suit1 = "S" Or Suit2 = "S" Then
+                    PotentialStronger = "C"
                     PotentialStrongerCardV1 = DataVariables.SortedWestHandValue(ClubStartAt)
                     PotentialStrongerCardV2 = -1
+                    WestGapCount("C", PotentialStrongerCardV1, PotentialStrongerCardV2)
+                    PotentialStrongerGap = DataVariables.GapCount
                     If DataVariables.PlayHandDirection = "D" Then
                         GoTo SpadeClubEnd
                     Else
                         GoTo SpadeClub
                     End If
                 ElseIf Suit1 = "H" Or Suit2 = "H" Then
+                    PotentialStronger = "C"
                     PotentialStrongerCardV1 = DataVariables.SortedWestHandValue(ClubStartAt)
                     PotentialStrongerCardV2 = -1
+                    WestGapCount("C", PotentialStrongerCardV1, PotentialStrongerCardV2)
+                    PotentialStrongerGap = DataVariables.GapCount
                     If DataVariables.PlayHandDirection = "D" Then
                         GoTo HeartClubEnd
                     Else
                         GoTo HeartClub
                     End If
                 Else
+                    SuitAnchor = "C"
                     SuitAnchorCard1 = DataVariables.SortedWestHandValue(ClubStartAt)
                     SuitAnchorCard2 = -1
+                    WestGapCount("C", SuitAnchorCard1, SuitAnchorCard2)
+                    AnchorGap = DataVariables.GapCount
                 End If
             Else
                 If DataVariables.PlayHandDirection = "D" Then
@@ -227,15 +256,15 @@ SkipClub:
             End If
         End If
 
-        ' In every direction diamonds are read from the start of their range. Only the choice of
-        ' comparison block depends on "D".
+        ' In "D" diamonds are read from the end of their range, and in any other direction from
+        ' the start, as for the other suits.
         If DataVariables.PlayHandDirection = "D" Then
             If DataVariables.WestTotalDiamondCount = 1 Then
                 PotentialStrongerCardV1 = DataVariables.SortedWestHandValue(DiamondStartAt)
                 PotentialStrongerCardV2 = -1
             Else
-                PotentialStrongerCardV1 = DataVariables.SortedWestHandValue(DiamondStartAt)
-                PotentialStrongerCardV2 = DataVariables.SortedWestHandValue(DiamondStartAt + 1)
+                PotentialStrongerCardV1 = DataVariables.SortedWestHandValue(DiamondEndAt)
+                PotentialStrongerCardV2 = DataVariables.SortedWestHandValue(DiamondEndAt - 1)
 
             End If
             WestGapCount("D", PotentialStrongerCardV1, PotentialStrongerCardV2)
@@ -245,7 +274,7 @@ SkipClub:
             ElseIf SuitAnchor = "H" Then
                 GoTo HeartDiamondEnd
             Else
-                GoTo SpadeClubEnd
+                GoTo ClubDiamondEnd
             End If
         Else
             If DataVariables.WestTotalDiamondCount = 1 Then
@@ -262,7 +291,7 @@ SkipClub:
             ElseIf SuitAnchor = "H" Then
                 GoTo HeartDiamond
             Else
-                GoTo SpadeClub
+                GoTo ClubDiamond
             End If
         End If
 
@@ -581,6 +610,68 @@ HeartDiamondEnd:
             End If
         Else
             Weaker = "H"
+            Stronger = "D"
+            If DataVariables.WestDiamondsThree = "Y" And DataVariables.WestTotalDiamondCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "D"
+            End If
+        End If
+        Exit Sub
+ClubDiamond:
+        If AnchorGap < PotentialStrongerGap Then
+            Weaker = PotentialStronger
+            Stronger = SuitAnchor
+            If SuitAnchorCard1 = 3 And DataVariables.WestTotalClubCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "C"
+            End If
+            Exit Sub
+        End If
+        If AnchorGap > PotentialStrongerGap Then
+            Stronger = PotentialStronger
+            Weaker = SuitAnchor
+            If PotentialStrongerCardV1 = 3 And DataVariables.WestTotalDiamondCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "D"
+            End If
+            Exit Sub
+        End If
+        If DataVariables.WestTotalClubCount >= DataVariables.WestTotalDiamondCount Then
+            Weaker = "D"
+            Stronger = "C"
+            If DataVariables.WestClubsQueen = "Y" And DataVariables.WestTotalClubCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "C"
+            End If
+        Else
+            Weaker = "C"
+            Stronger = "D"
+            If DataVariables.WestDiamondsQueen = "Y" And DataVariables.WestTotalDiamondCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "D"
+            End If
+        End If
+        Exit Sub
+ClubDiamondEnd:
+        If AnchorGap < PotentialStrongerGap Then
+            Weaker = PotentialStronger
+            Stronger = SuitAnchor
+            If SuitAnchorCard1 = 12 And DataVariables.WestTotalClubCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "C"
+            End If
+            Exit Sub
+        End If
+        If AnchorGap > PotentialStrongerGap Then
+            Stronger = PotentialStronger
+            Weaker = SuitAnchor
+            If PotentialStrongerCardV1 = 12 And DataVariables.WestTotalDiamondCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "D"
+            End If
+            Exit Sub
+        End If
+        If DataVariables.WestTotalClubCount >= DataVariables.WestTotalDiamondCount Then
+            Weaker = "D"
+            Stronger = "C"
+            If DataVariables.WestClubsThree = "Y" And DataVariables.WestTotalClubCount >= 3 Then '2nd Pnt
+                TertiaryControlSuit = "C"
+            End If
+        Else
+            Weaker = "C"
             Stronger = "D"
             If DataVariables.WestDiamondsThree = "Y" And DataVariables.WestTotalDiamondCount >= 3 Then '2nd Pnt
                 TertiaryControlSuit = "D"
