@@ -359,6 +359,7 @@ DiamondsPlayed:
             If EastHandDiscard(i) = "P" Then
             Else
                 If EastTotalSpadeCount = 1 Then
+                    PlayFirstOrSecond = ""
                     CardFound = True
                 ElseIf SortedEastHandValue(EastSpadeStartAt) = 1 And Not EastHandDiscard(EastSpadeStartAt) = "P" Then
                     PlayFirstOrSecond = ""
