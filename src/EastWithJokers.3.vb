@@ -39,7 +39,7 @@ Partial Module EastWithJokers
                     AvailableBigJoker = "Y"
                     HoldBigJokerAt = CStr(CardFoundAt)
                     LowHand = CardFoundAt
-                    If DataVariables.SortedEastHandValue(CardFoundAt + 1) = 1 And DataVariables.EastHandDiscard(CardFoundAt + 1) <> "P" Then 'big joker with ace
+                    If CardFoundAt + 1 <= DataVariables.EastSpadeEndAt AndAlso DataVariables.SortedEastHandValue(CardFoundAt + 1) = 1 And DataVariables.EastHandDiscard(CardFoundAt + 1) <> "P" Then 'big joker with ace
                         HoldBigJokerAt = CStr(CardFoundAt + 1)
                         LowHand = CardFoundAt + 1
                         CardFoundAt = CardFoundAt + 1
@@ -49,7 +49,7 @@ Partial Module EastWithJokers
                     AvailableBigJoker = "Y"
                     HoldBigJokerAt = CStr(CardFoundAt)
                     LowHand = CardFoundAt
-                    If DataVariables.SortedEastHandValue(CardFoundAt + 1) = 1 And DataVariables.EastHandDiscard(CardFoundAt + 1) <> "P" Then 'small joker with ace
+                    If CardFoundAt + 1 <= DataVariables.EastSpadeEndAt AndAlso DataVariables.SortedEastHandValue(CardFoundAt + 1) = 1 And DataVariables.EastHandDiscard(CardFoundAt + 1) <> "P" Then 'small joker with ace
                         HoldBigJokerAt = CStr(CardFoundAt + 1)
                         LowHand = CardFoundAt + 1
                         CardFoundAt = CardFoundAt + 1
@@ -265,13 +265,10 @@ EastSpadesChecked:
                 GoTo EastSpadeFound
             End If
 NoEastSpadeBeats:
-            ' With no candidate at all, the first unplayed spade from EastSpadeStartAt is played.
+            ' With no candidate at all, the lowest spade for direction D is played, keeping the ace and the jokers for last.
             If LowHand = -1 Then
-                For CardFoundAt = DataVariables.EastSpadeStartAt To DataVariables.EastSpadeEndAt ' search top down for something to play
-                    If DataVariables.EastHandDiscard(CardFoundAt) = "P" Then Continue For
-                    GoTo EastSpadeFound
-                Next
-                GoTo EastSpadeFound
+                EastSpadePlayHighestExcludingJokers()
+                Exit Sub
             End If
             ' Otherwise the first unplayed spade from EastSpadeEndAt downward is played.
             CardFoundAt = DataVariables.EastSpadeEndAt 'search bottom up
@@ -347,11 +344,11 @@ NoEastSpadeBeats:
             Loop While CardFoundAt >= DataVariables.EastSpadeStartAt
             DoFallenSpadeStoryEast = "Y"
         Loop
-' After a card is played, the East suit range is reset to hearts and the played suit and value are
+' After a card is played, the East spade range is reset and the played suit and value are
 ' recorded. The suit and value come from EastCardSuitPlayed and EastCardValuePlayed, which are set
 ' just before every jump here.
 SetSortingToHearts:
-        ResetEastSuitRangeWithJokers("H")
+        ResetEastSuitRangeWithJokers("S")
         RecordEastResultsWithJokers(DataVariables.EastCardSuitPlayed, DataVariables.EastCardValuePlayed)
     End Sub
 
