@@ -715,37 +715,37 @@ CheckA:
                 Ans = "S"
                 If DataVariables.WestHighestRemainingSpadeValue >= DataVariables.WestHighestRemainingHeartValue And DataVariables.WestTotalHeartCount > 0 Then
                     Ans = "S"
-                Else
+                ElseIf DataVariables.WestTotalHeartCount > 0 Then
                     Ans = "H"
                 End If
                 If Ans = "S" And DataVariables.WestHighestRemainingSpadeValue >= DataVariables.WestHighestRemainingClubValue And DataVariables.WestTotalClubCount > 0 Then
                     Ans = "S"
-                Else
+                ElseIf Ans = "S" And DataVariables.WestTotalClubCount > 0 Then
                     Ans = "C"
                 End If
                 If Ans = "H" And DataVariables.WestHighestRemainingHeartValue >= DataVariables.WestHighestRemainingClubValue And DataVariables.WestTotalClubCount > 0 Then
                     Ans = "H"
-                Else
+                ElseIf Ans = "H" And DataVariables.WestTotalClubCount > 0 Then
                     Ans = "C"
                 End If
                 If Ans = "S" And DataVariables.WestHighestRemainingSpadeValue >= DataVariables.WestHighestRemainingDiamondValue And DataVariables.WestTotalDiamondCount > 0 Then
                     Ans = "S"
-                Else
+                ElseIf Ans = "S" And DataVariables.WestTotalDiamondCount > 0 Then
                     Ans = "D"
                 End If
                 If Ans = "H" And DataVariables.WestHighestRemainingHeartValue >= DataVariables.WestHighestRemainingClubValue And DataVariables.WestTotalClubCount > 0 Then
                     Ans = "H"
-                Else
+                ElseIf Ans = "H" And DataVariables.WestTotalClubCount > 0 Then
                     Ans = "C"
                 End If
                 If Ans = "H" And DataVariables.WestHighestRemainingHeartValue >= DataVariables.WestHighestRemainingDiamondValue And DataVariables.WestTotalDiamondCount > 0 Then
                     Ans = "H"
-                Else
+                ElseIf Ans = "H" And DataVariables.WestTotalDiamondCount > 0 Then
                     Ans = "D"
                 End If
                 If Ans = "C" And DataVariables.WestHighestRemainingClubValue >= DataVariables.WestHighestRemainingDiamondValue And DataVariables.WestTotalDiamondCount > 0 Then
                     Ans = "C"
-                Else
+                ElseIf Ans = "C" And DataVariables.WestTotalDiamondCount > 0 Then
                     Ans = "D"
                 End If
             End If
