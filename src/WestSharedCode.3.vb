@@ -340,15 +340,15 @@ GuessWinsExit:
 					If PlayHighestRemainingSpadeValue <> WestHighestRemainingSpadeValue Then
 						GoTo TestHearts
 					End If
-					If PlayRemainingSpadesCount - 1 = WestTotalSpadeCount - 1 Then
-						SpadeWins = PlayRemainingSpadesCount
+					If PlayRemainingSpadesCount - 1 = WestTotalSpadeCount Then
+						SpadeWins = WestTotalSpadeCount
 						GoTo TestHearts
 					End If
 					If PlaySecondHighestRemainingSpadeValue <> WestSecondHighestRemainingSpadeValue Then
 						GoTo TestHearts
 					End If
-					If PlayRemainingSpadesCount - 2 = WestTotalSpadeCount - 2 Then
-						SpadeWins = PlayRemainingSpadesCount
+					If PlayRemainingSpadesCount - 2 = WestTotalSpadeCount Then
+						SpadeWins = WestTotalSpadeCount
 						GoTo TestHearts
 					End If
 					GoTo TestHearts
@@ -356,14 +356,14 @@ GuessWinsExit:
 				If PlayLowestRemainingSpadeValue <> WestLowestRemainingSpadeValue Then
 					GoTo TestHearts
 				End If
-				If PlayRemainingSpadesCount - 1 = WestTotalSpadeCount - 1 Then
-					SpadeWins = PlayRemainingSpadesCount
+				If PlayRemainingSpadesCount - 1 = WestTotalSpadeCount Then
+					SpadeWins = WestTotalSpadeCount
 				Else
 					If PlaySecondLowestRemainingSpadeValue <> WestSecondLowestRemainingSpadeValue Then
 						GoTo TestHearts
 					End If
-					If PlayRemainingSpadesCount - 2 = WestTotalSpadeCount - 2 Then
-						SpadeWins = PlayRemainingSpadesCount
+					If PlayRemainingSpadesCount - 2 = WestTotalSpadeCount Then
+						SpadeWins = WestTotalSpadeCount
 					End If
 				End If
 			End If
@@ -388,15 +388,15 @@ TestHearts:
 					If PlayHighestRemainingHeartValue <> WestHighestRemainingHeartValue Then
 						GoTo TestClubs
 					End If
-					If PlayRemainingHeartsCount - 1 = WestTotalHeartCount - 1 Then
-						SpadeWins = SpadeWins + PlayRemainingHeartsCount
+					If PlayRemainingHeartsCount - 1 = WestTotalHeartCount Then
+						SpadeWins = SpadeWins + WestTotalHeartCount
 						GoTo TestClubs
 					End If
 					If PlaySecondHighestRemainingHeartValue <> WestSecondHighestRemainingHeartValue Then
 						GoTo TestClubs
 					End If
-					If PlayRemainingHeartsCount - 2 = WestTotalHeartCount - 2 Then
-						SpadeWins = SpadeWins + PlayRemainingHeartsCount
+					If PlayRemainingHeartsCount - 2 = WestTotalHeartCount Then
+						SpadeWins = SpadeWins + WestTotalHeartCount
 						GoTo TestClubs
 					End If
 					GoTo TestClubs
@@ -404,14 +404,14 @@ TestHearts:
 				If PlayLowestRemainingHeartValue <> WestLowestRemainingHeartValue Then
 					GoTo TestClubs
 				End If
-				If PlayRemainingHeartsCount - 1 = WestTotalHeartCount - 1 Then
-					SpadeWins = SpadeWins + PlayRemainingHeartsCount
+				If PlayRemainingHeartsCount - 1 = WestTotalHeartCount Then
+					SpadeWins = SpadeWins + WestTotalHeartCount
 				Else
 					If PlaySecondLowestRemainingHeartValue <> WestSecondLowestRemainingHeartValue Then
 						GoTo TestClubs
 					End If
-					If PlayRemainingHeartsCount - 2 = WestTotalHeartCount - 2 Then
-						SpadeWins = SpadeWins + PlayRemainingHeartsCount
+					If PlayRemainingHeartsCount - 2 = WestTotalHeartCount Then
+						SpadeWins = SpadeWins + WestTotalHeartCount
 					End If
 				End If
 			End If
@@ -433,15 +433,15 @@ TestClubs:
 					If PlayHighestRemainingClubValue <> WestHighestRemainingClubValue Then
 						GoTo TestDiamonds
 					End If
-					If PlayRemainingClubsCount - 1 = WestTotalClubCount - 1 Then
-						SpadeWins = SpadeWins + PlayRemainingClubsCount
+					If PlayRemainingClubsCount - 1 = WestTotalClubCount Then
+						SpadeWins = SpadeWins + WestTotalClubCount
 						GoTo TestDiamonds
 					End If
 					If PlaySecondHighestRemainingClubValue <> WestSecondHighestRemainingClubValue Then
 						GoTo TestDiamonds
 					End If
-					If PlayRemainingClubsCount - 2 = WestTotalClubCount - 2 Then
-						SpadeWins = SpadeWins + PlayRemainingClubsCount
+					If PlayRemainingClubsCount - 2 = WestTotalClubCount Then
+						SpadeWins = SpadeWins + WestTotalClubCount
 						GoTo TestDiamonds
 					End If
 					GoTo TestDiamonds
@@ -449,14 +449,14 @@ TestClubs:
 				If PlayLowestRemainingClubValue <> WestLowestRemainingClubValue Then
 					GoTo TestDiamonds
 				End If
-				If PlayRemainingClubsCount - 1 = WestTotalClubCount - 1 Then
-					SpadeWins = SpadeWins + PlayRemainingClubsCount
+				If PlayRemainingClubsCount - 1 = WestTotalClubCount Then
+					SpadeWins = SpadeWins + WestTotalClubCount
 				Else
 					If PlaySecondLowestRemainingClubValue <> WestSecondLowestRemainingClubValue Then
 						GoTo TestDiamonds
 					End If
-					If PlayRemainingClubsCount - 2 = WestTotalClubCount - 2 Then
-						SpadeWins = SpadeWins + PlayRemainingClubsCount
+					If PlayRemainingClubsCount - 2 = WestTotalClubCount Then
+						SpadeWins = SpadeWins + WestTotalClubCount
 					End If
 				End If
 			End If
@@ -478,15 +478,15 @@ TestDiamonds:
 					If PlayHighestRemainingDiamondValue <> WestHighestRemainingDiamondValue Then
 						GoTo GuessWinsExit2
 					End If
-					If PlayRemainingDiamondsCount - 1 = WestTotalDiamondCount - 1 Then
-						SpadeWins = SpadeWins + PlayRemainingDiamondsCount
+					If PlayRemainingDiamondsCount - 1 = WestTotalDiamondCount Then
+						SpadeWins = SpadeWins + WestTotalDiamondCount
 						GoTo GuessWinsExit2
 					End If
 					If PlaySecondHighestRemainingDiamondValue <> WestSecondHighestRemainingDiamondValue Then
 						GoTo GuessWinsExit2
 					End If
-					If PlayRemainingDiamondsCount - 2 = WestTotalDiamondCount - 2 Then
-						SpadeWins = SpadeWins + PlayRemainingDiamondsCount
+					If PlayRemainingDiamondsCount - 2 = WestTotalDiamondCount Then
+						SpadeWins = SpadeWins + WestTotalDiamondCount
 						GoTo GuessWinsExit2
 					End If
 					GoTo GuessWinsExit2
@@ -494,14 +494,14 @@ TestDiamonds:
 				If PlayLowestRemainingDiamondValue <> WestLowestRemainingDiamondValue Then
 					GoTo GuessWinsExit2
 				End If
-				If PlayRemainingDiamondsCount - 1 = WestTotalDiamondCount - 1 Then
-					SpadeWins = SpadeWins + PlayRemainingDiamondsCount
+				If PlayRemainingDiamondsCount - 1 = WestTotalDiamondCount Then
+					SpadeWins = SpadeWins + WestTotalDiamondCount
 				Else
 					If PlaySecondLowestRemainingDiamondValue <> WestSecondLowestRemainingDiamondValue Then
 						GoTo GuessWinsExit2
 					End If
-					If PlayRemainingDiamondsCount - 2 = WestTotalDiamondCount - 2 Then
-						SpadeWins = SpadeWins + PlayRemainingDiamondsCount
+					If PlayRemainingDiamondsCount - 2 = WestTotalDiamondCount Then
+						SpadeWins = SpadeWins + WestTotalDiamondCount
 					End If
 				End If
 			End If
