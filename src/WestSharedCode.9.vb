@@ -119,10 +119,10 @@ HaveSecondSpade:
                                     If DataVariables.WestHandDiscard(I) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.WestHandDiscard(I) = "P" Then 'Must have waited until discarding this suit
+                                    If DataVariables.WestHandDiscard(I - 1) = "P" Then 'Must have waited until discarding this suit
                                         Exit Sub
                                     End If
-                                    TempValue = DataVariables.SortedWestHandValue(I)
+                                    TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         LHO = "W" : MyHand = "S"
                                         CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingSpadeValue, TempValue, DataVariables.Answer)
@@ -216,10 +216,10 @@ HaveSecondHeart:
                                     If DataVariables.WestHandDiscard(I) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.WestHandDiscard(I) = "P" Then 'Must have waited until discarding this suit
+                                    If DataVariables.WestHandDiscard(I - 1) = "P" Then 'Must have waited until discarding this suit
                                         Exit Sub
                                     End If
-                                    TempValue = DataVariables.SortedWestHandValue(I)
+                                    TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         LHO = "W" : MyHand = "H"
                                         CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingHeartValue, TempValue, DataVariables.Answer)
@@ -305,10 +305,10 @@ HaveSecondClub:
                                     If DataVariables.WestHandDiscard(I) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.WestHandDiscard(I) = "P" Then 'Must have waited until discarding this suit
+                                    If DataVariables.WestHandDiscard(I - 1) = "P" Then 'Must have waited until discarding this suit
                                         Exit Sub
                                     End If
-                                    TempValue = DataVariables.SortedWestHandValue(I)
+                                    TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         LHO = "W" : MyHand = "C"
                                         CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingClubValue, TempValue, DataVariables.Answer)
@@ -394,10 +394,10 @@ HaveSecondDiamond:
                                     If DataVariables.WestHandDiscard(I) = "P" Then
                                         Exit Sub
                                     End If
-                                    If DataVariables.WestHandDiscard(I) = "P" Then 'Must have waited until discarding this suit
+                                    If DataVariables.WestHandDiscard(I - 1) = "P" Then 'Must have waited until discarding this suit
                                         Exit Sub
                                     End If
-                                    TempValue = DataVariables.SortedWestHandValue(I)
+                                    TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
                                         LHO = "W" : MyHand = "D"
                                         CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingDiamondValue, TempValue, DataVariables.Answer)
