@@ -23,6 +23,7 @@ Partial Module EastWithJokers
                 ' With a single spade left nothing is passed over. A joker is flagged here, and
                 ' any other card reaches PlayCard through the checks below.
                 If EastTotalSpadeCount = 1 Then
+                    PlayFirstOrSecond = ""
                     If SortedEastHandValue(IndexFirst) = 0 Then
                         If Not EastHandDiscard(IndexFirst) = "P" Then
                             ' A value of 0 with joker value 1 is the big joker, and 2 is the small
@@ -77,10 +78,10 @@ Partial Module EastWithJokers
                     End If
                 End If
 
-                ' Once a card has been passed over, a value 1 is held back while more than two
-                ' spades remain, and the walk goes on down.
+                ' Once a card has been passed over, a value 1 is the second lowest and is played,
+                ' since passing over it would reach a joker.
                 If FoundFlag = 1 And SortedEastHandValue(IndexFirst) = 1 And EastTotalSpadeCount > 2 Then
-                    GoTo NextCard
+                    GoTo PlayCard
                 End If
 
 PlayCard:

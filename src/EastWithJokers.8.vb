@@ -8,6 +8,7 @@ Partial Module EastWithJokers
             If DataVariables.EastHandDiscard(index) = "P" Then GoTo cont1
             ' With one diamond left, the first unplayed card reached is played.
             If DataVariables.EastTotalDiamondCount = 1 Then
+                DataVariables.PlayFirstOrSecond = ""
                 If DataVariables.SortedEastHandValue(index) = 0 Then
                     If DataVariables.EastHandDiscard(index) <> "P" Then
                         If DataVariables.SortedEastHandJokerValue(index) = 1 Then
