@@ -162,8 +162,9 @@ Partial Module NorthSharedCode
                     GoTo NorthNTJumpPoint1
                 End If
             End If
+            GoTo NorthNTJumpPoint1
         End If
-        ' The ace block has either jumped to hearts on a break or fallen through to this test.
+        ' The ace block always jumps on to hearts, so this test is reached only without the ace.
         ' With the ace missing, this test is where a "U" run starts from the king.
         If HandDirection = "U" Then
             ' The king starts this run but does not itself score, so every card counted here is
@@ -428,6 +429,7 @@ NorthNTJumpPoint1:
                     GoTo NorthNTJumpPoint2
                 End If
             End If
+            GoTo NorthNTJumpPoint2
         End If
         ' Same king-led "U" run as in spades: K-Q-J of hearts gives 2, and a missing king leaves
         ' KeepHearts at 0.
@@ -682,6 +684,7 @@ NorthNTJumpPoint2:
                     GoTo NorthNTJumpPoint3
                 End If
             End If
+            GoTo NorthNTJumpPoint3
         End If
         ' Same king-led "U" run as in spades. The king itself is not added to KeepClubs.
         If HandDirection = "U" Then
@@ -913,6 +916,7 @@ NorthNTJumpPoint3:
                 Else : Exit Sub
                 End If
             End If
+            Exit Sub
         End If
         If HandDirection = "U" Then
             ' With the diamond ace missing, K-Q-J gives 2 in "U". A missing king exits with

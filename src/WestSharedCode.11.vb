@@ -154,9 +154,10 @@ Partial Module WestSharedCode
                     GoTo Label2
                 End If
             End If
+            GoTo Label2
         End If
 
-        ' Reached with no ace held, or after an ace run that had no gap. The king only opens this
+        ' Reached with no ace held. The king only opens this
         ' run and is not counted itself; each held card from the queen down adds 1. Example: K Q J
         ' with no ace gives 2, and K with no queen gives 0.
         If HandDirection = "U" Then
@@ -423,6 +424,7 @@ Label2:
                     GoTo Label3
                 End If
             End If
+            GoTo Label3
         End If
         ' No-ace downward run for hearts; the king is not counted. Example: K Q J 10 gives 3.
         If HandDirection = "U" Then
@@ -685,6 +687,7 @@ Label3:
                     GoTo Label4
                 End If
             End If
+            GoTo Label4
         End If
 
         ' No-ace downward run for clubs; the king is not counted. Example: K Q gives 1.
@@ -950,6 +953,7 @@ Label4:
                     Exit Sub
                 End If
             End If
+            Exit Sub
         End If
 
         ' No-ace downward run for diamonds; the king is not counted. Example: K Q J 10 9 gives 4.
