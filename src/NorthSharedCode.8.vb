@@ -26,8 +26,8 @@ Partial Module NorthSharedCode
             End If
         Else
             If DataVariables.Jokers = "Y" Then
-                CardAboveWinner = WinningCard
-                If CardAboveWinner < 1 Then Exit Sub
+                CardAboveWinner = WinningCard - 1
+                If CardAboveWinner < 0 Then Exit Sub
             Else
                 CardAboveWinner = WinningCard - 1
                 If CardAboveWinner < 2 Then Exit Sub

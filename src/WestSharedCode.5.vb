@@ -44,9 +44,9 @@ Partial Module WestSharedCode
 
         Else
             If DataVariables.Jokers = "Y" Then
-                TempDirectionalCheckCard = OriginalCheckCard   ' correction 06 25 2016
+                TempDirectionalCheckCard = OriginalCheckCard - 1   ' correction 06 25 2016
                 ' With jokers, a CheckCard of 0 or less ends here with zero winners.
-                If TempDirectionalCheckCard < 1 Then
+                If TempDirectionalCheckCard < 0 Then
                     Return
                 End If
             Else
