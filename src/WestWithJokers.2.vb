@@ -35,7 +35,7 @@ Partial Module WestWithJokers
                     WestDiamondFindMatch = WestDiamondCardNumber
                     ' If the next card has value 1 and is still unplayed, the preset moves down to
                     ' it.
-                    If DataVariables.SortedWestHandValue(WestDiamondCardNumber+1) = 1 And Not DataVariables.WestHandDiscard(WestDiamondCardNumber+1) = "P" Then
+                    If WestDiamondCardNumber+1 <= DataVariables.WestDiamondEndAt AndAlso DataVariables.SortedWestHandValue(WestDiamondCardNumber+1) = 1 And Not DataVariables.WestHandDiscard(WestDiamondCardNumber+1) = "P" Then
                         WestDiamondMaxCard = WestDiamondCardNumber+1
                         WestDiamondFindMatch = WestDiamondCardNumber+1
                         WestDiamondCardNumber += 1
@@ -45,7 +45,7 @@ Partial Module WestWithJokers
                     WestDiamondGoDown = "Y"
                     WestDiamondMaxCard = WestDiamondCardNumber
                     WestDiamondFindMatch = WestDiamondCardNumber
-                    If DataVariables.SortedWestHandValue(WestDiamondCardNumber+1) = 1 And Not DataVariables.WestHandDiscard(WestDiamondCardNumber+1) = "P" Then
+                    If WestDiamondCardNumber+1 <= DataVariables.WestDiamondEndAt AndAlso DataVariables.SortedWestHandValue(WestDiamondCardNumber+1) = 1 And Not DataVariables.WestHandDiscard(WestDiamondCardNumber+1) = "P" Then
                         WestDiamondMaxCard = WestDiamondCardNumber+1
                         WestDiamondFindMatch = WestDiamondCardNumber+1
                         WestDiamondCardNumber += 1
@@ -82,7 +82,7 @@ Partial Module WestWithJokers
             TestWestDiamondsCardValues:
             If DataVariables.WestHandDiscard(WestDiamondCardNumber) = "P" Then
                 GoTo NextWestDiamondsCase
-            ElseIf DataVariables.SortedWestHandValue(WestDiamondCardNumber) > DataVariables.WinningCardValue Or (DataVariables.SortedWestHandValue(WestDiamondCardNumber) < 2 And DataVariables.WinningCardValue > 1) Then
+            ElseIf (DataVariables.SortedWestHandValue(WestDiamondCardNumber) > DataVariables.WinningCardValue And DataVariables.WinningCardValue <> 0) Or (DataVariables.SortedWestHandValue(WestDiamondCardNumber) < 2 And DataVariables.WinningCardValue > 1) Then
                 If WestDiamondFindMatch = -1 Then 
                     WestDiamondFindMatch = WestDiamondCardNumber
                     WestDiamondFindMatchValue = DataVariables.SortedWestHandValue(WestDiamondCardNumber)
@@ -95,7 +95,7 @@ Partial Module WestWithJokers
                     If DataVariables.WinningCardValue > 1 Then GoTo FoundWestHighMatchDiamond
                 End IF
                 GoTo NextWestDiamondsCase ' try to find a higher card
-            ElseIf DataVariables.SortedWestHandValue(WestDiamondCardNumber) > DataVariables.WinningCardValue Then
+            ElseIf DataVariables.SortedWestHandValue(WestDiamondCardNumber) > DataVariables.WinningCardValue And DataVariables.WinningCardValue <> 0 Then
                 If WestDiamondLastMatch <= WestDiamondFindMatch Then
                     WestDiamondCardNumber = WestDiamondFindMatch
                 Else
@@ -270,15 +270,11 @@ Partial Module WestWithJokers
             ' at this point all dummy/declarer low diamond cards are played, start from the bottom again.
             StartTheWestDiamondsFallenCardPlay:
 
-            ' With no winning candidate, the first unplayed card from WestDiamondStartAt upward is
-            ' played.
+            ' With no winning candidate, the lowest diamond for direction "D" is played, keeping
+            ' the ace and the jokers for last.
             If WestDiamondFindMatch = -1 Then
-                WestDiamondCardNumber = DataVariables.WestDiamondStartAt
-                Do Until Not DataVariables.WestHandDiscard(WestDiamondCardNumber) = "P"
-                    WestDiamondCardNumber += 1
-                    If WestDiamondCardNumber > DataVariables.WestDiamondEndAt Then Exit Do
-                Loop
-                GoTo UseWestDiamond
+                WestDiamondPlayHighestExcludingJokers()
+                Exit Sub
             End If
             ' This scans down from WestDiamondEndAt and plays the first unplayed card it meets.
             WestDiamondCardNumber = DataVariables.WestDiamondEndAt
@@ -371,7 +367,7 @@ Partial Module WestWithJokers
         WestDiamondPlayed:
         ' Every card played by the paths above reaches these two calls, and the recording uses the
         ' suit and value just stored.
-        ResetWestSuitRangeWithJokers("H")
+        ResetWestSuitRangeWithJokers("D")
         RecordWestResultsWithJokers(DataVariables.WestCardSuitPlayed, DataVariables.WestCardValuePlayed)
     End Sub
 End Module

@@ -38,7 +38,7 @@ Partial Module WestWithJokers
                     intSecondSuitIndex = intSuitIndex
                     ' This reads the slot after intSuitIndex, so the hand arrays need an entry
                     ' there.
-                    If SortedWestHandValue(intSuitIndex + 1) = 1 And WestHandDiscard(intSuitIndex + 1) <> "P" Then
+                    If intSuitIndex + 1 <= WestSpadeEndAt AndAlso SortedWestHandValue(intSuitIndex + 1) = 1 And WestHandDiscard(intSuitIndex + 1) <> "P" Then
                         strVariableHolder = CStr(intSuitIndex + 1)
                         intSecondSuitIndex = intSuitIndex + 1
                         intSuitIndex = intSuitIndex + 1
@@ -48,7 +48,7 @@ Partial Module WestWithJokers
                     strSuit = "Y"
                     strVariableHolder = CStr(intSuitIndex)
                     intSecondSuitIndex = intSuitIndex
-                    If SortedWestHandValue(intSuitIndex + 1) = 1 And WestHandDiscard(intSuitIndex + 1) <> "P" Then
+                    If intSuitIndex + 1 <= WestSpadeEndAt AndAlso SortedWestHandValue(intSuitIndex + 1) = 1 And WestHandDiscard(intSuitIndex + 1) <> "P" Then
                         strVariableHolder = CStr(intSuitIndex + 1)
                         intSecondSuitIndex = intSuitIndex + 1
                         intSuitIndex = intSuitIndex + 1
@@ -73,7 +73,7 @@ Partial Module WestWithJokers
                         GoTo 20
                     Else
                         ' A winning value of 0 is not contested with the ace, and West plays
-                        ' the first unplayed spade at label 6 instead.
+                        ' the lowest spade at label 6 instead.
                         GoTo 6
                     End If
                 End If
@@ -272,15 +272,9 @@ Partial Module WestWithJokers
             ' test to see if last played spade
             If intSecondSuitIndex = -1 Then
                 ' intSecondSuitIndex is still -1 on both jumps to label 6, so this branch
-                ' plays the first unplayed spade from WestSpadeStartAt.
-                intSuitIndex = WestSpadeStartAt
-                Do While WestHandDiscard(intSuitIndex) = "P"
-                    intSuitIndex = intSuitIndex + 1
-                    If intSuitIndex > WestSpadeEndAt Then
-                        GoTo 10
-                    End If
-                Loop
-                GoTo 10
+                ' plays the lowest spade for direction "D", keeping the ace and the jokers for last.
+                WestSpadePlayHighestExcludingJokers()
+                Exit Sub
             End If
             ' start at top of suit
 7:              intSuitIndex = WestSpadeEndAt
@@ -362,7 +356,7 @@ Partial Module WestWithJokers
             GoTo 12
         End If
         GoTo 11
-30:         strStop = "H"
+30:         strStop = "S"
         ' All play paths end here, so the suit range reset and the result record run once per
         ' card played.
         Call ResetWestSuitRangeWithJokers(strStop)

@@ -38,7 +38,7 @@ Partial Module WestWithJokers
                     ' only when no other candidate index was set.
                     foundCount = PlayCard
                     SecondCardFound = PlayCard
-                    If DataVariables.SortedWestHandValue(PlayCard + 1%) = 1 And DataVariables.WestHandDiscard(PlayCard + 1%) <> "P" Then
+                    If PlayCard + 1% <= DataVariables.WestHeartEndAt AndAlso DataVariables.SortedWestHandValue(PlayCard + 1%) = 1 And DataVariables.WestHandDiscard(PlayCard + 1%) <> "P" Then
                         foundCount = PlayCard + 1%
                         SecondCardFound = PlayCard + 1%
                         PlayCard = PlayCard + 1%
@@ -48,7 +48,7 @@ Partial Module WestWithJokers
                     BeatSelectedCardFoundBigJoker = "Y"
                     foundCount = PlayCard
                     SecondCardFound = PlayCard
-                    If DataVariables.SortedWestHandValue(PlayCard + 1%) = 1 And DataVariables.WestHandDiscard(PlayCard + 1%) <> "P" Then
+                    If PlayCard + 1% <= DataVariables.WestHeartEndAt AndAlso DataVariables.SortedWestHandValue(PlayCard + 1%) = 1 And DataVariables.WestHandDiscard(PlayCard + 1%) <> "P" Then
                         foundCount = PlayCard + 1%
                         SecondCardFound = PlayCard + 1%
                         PlayCard = PlayCard + 1%
@@ -279,20 +279,11 @@ FindOtherCards:
             End If
             ' No cards higher to play so start with lowest to get rid of
 PlayLowestCard:
-            ' No candidate was found, so the first unplayed slot from WestHeartStartAt is played.
+            ' No candidate was found, so the lowest heart for direction "D" is played, keeping the
+            ' ace and the jokers for last.
             If SecondCardFound = -1 Then
-                PlayCard = DataVariables.WestHeartStartAt
-                Do
-                    If (DataVariables.WestHandDiscard(PlayCard) = "P") Then
-                        PlayCard = PlayCard + 1%
-                    Else
-                        Exit Do
-                    End If
-                    If (PlayCard > DataVariables.WestHeartEndAt) Then
-                        Exit Do
-                    End If
-                Loop
-                GoTo FoundLowCard
+                WestHeartPlayHighestExcludingJokers()
+                Exit Sub
             End If
             ' Walks back from WestHeartEndAt and plays the first unplayed slot it meets, which is
             ' the last one in the range.

@@ -434,7 +434,7 @@ NextSpade:
         'N.B. No jokers on clubs and West is compelled to play its lowest card
         If DataVariables.PlayTrumpSuit <> "C" Then
             ' When clubs are not trumps and the trick has been trumped, no club is compared with
-            ' WinningCardValue; NoCentreCardInRange then plays the first unplayed club.
+            ' WinningCardValue; NoCentreCardInRange then plays the lowest club.
             If DataVariables.WasTrumped = "Y" Then GoTo NoCentreCardInRange
         End If
 
@@ -452,7 +452,7 @@ NextSpade:
 
                 ' An unplayed value-1 card right after the start becomes the fallback instead, and
                 ' the scan then starts past it as well.
-                If DataVariables.SortedWestHandValue(I + 1) = 1 And DataVariables.WestHandDiscard(I + 1) <> "P" Then
+                If I + 1 <= DataVariables.WestClubEndAt AndAlso DataVariables.SortedWestHandValue(I + 1) = 1 And DataVariables.WestHandDiscard(I + 1) <> "P" Then
                     StoreBetweenCountString = I + 1
                     NotUsedJokerCardRangeCount = I + 1
                     I = I + 1
@@ -466,7 +466,7 @@ NextSpade:
 
                 NotUsedJokerCardRangeCount = I
 
-                If DataVariables.SortedWestHandValue(I + 1) = 1 And DataVariables.WestHandDiscard(I + 1) <> "P" Then
+                If I + 1 <= DataVariables.WestClubEndAt AndAlso DataVariables.SortedWestHandValue(I + 1) = 1 And DataVariables.WestHandDiscard(I + 1) <> "P" Then
                     StoreBetweenCountString = I + 1
                     NotUsedJokerCardRangeCount = I + 1
                     I = I + 1
@@ -746,19 +746,11 @@ CrossOvertoWestClubsBeatThe_Fall2:
 
 NoCentreCardInRange:
 
-        ' Reached here with NotUsedJokerCardRangeCount still -1; plays the first unplayed club
-        ' counting up from WestClubStartAt.
+        ' Reached here with NotUsedJokerCardRangeCount still -1; plays the lowest club for
+        ' direction "D", keeping the ace and the jokers for last.
         If NotUsedJokerCardRangeCount = -1 Then
-            I = DataVariables.WestClubStartAt
-PlayTheLowestWestTrumpCard:
-            If DataVariables.WestHandDiscard(I) = "P" Then
-                I = I + 1
-                If I <= DataVariables.WestClubEndAt Then
-                    GoTo PlayTheLowestWestTrumpCard
-                End If
-            End If
-
-            GoTo NextWestClubCardBeatsCross_1VerifyShared
+            WestClubPlayHighestExcludingJokers()
+            Exit Sub
         End If
 
         I = DataVariables.WestClubEndAt
@@ -878,7 +870,7 @@ SkipHigherClubCard:
 
 SkipViewRanges:
 
-        ResetWestSuitRangeWithJokers("H")
+        ResetWestSuitRangeWithJokers("C")
 
         ' Records the card just stored in WestCardSuitPlayed and WestCardValuePlayed, so this must
         ' stay after the play.
