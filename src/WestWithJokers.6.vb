@@ -903,21 +903,21 @@ LabelDiamondHold:
                                             DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                         End If
                                     Else
-                                        ' When diamonds have more winners than clubs on this path,
-                                        ' diamonds get no slot.
-                                        DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                        DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                        DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                        DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                     End If
                                 End If
                             End If
                         Else
-                            ' No club winners here. Diamonds are only placed when hearts left
-                            ' Suit1 blank.
+                            ' No club winners here. Diamonds are placed, and ranked against
+                            ' hearts when hearts hold winners.
                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
-                                If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
+                                If DataVariables.DeclarerRunInSequenceSuit2 = "" Then
                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
-                                    If DataVariables.DeclarerCountDiamondWinners > 0 Then
+                                    If DataVariables.DeclarerCountHeartWinners > 0 Then
                                         If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners Then
+                                            DataVariables.DeclarerRunInSequenceSuit1 = "H"
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
                                         Else
                                             DataVariables.DeclarerRunInSequenceSuit1 = "D"
@@ -949,7 +949,7 @@ LabelDiamondHold:
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                         ' With no spade winners, clubs and diamonds are placed
                                         ' together, larger count first and a tie going to clubs.
-                                        ' With no diamond winners, nothing is placed on this path.
+                                        ' With no diamond winners, clubs are placed alone.
                                         If DataVariables.DeclarerCountClubWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                             DataVariables.DeclarerRunInSequenceSuit2 = "D"
@@ -958,7 +958,7 @@ LabelDiamondHold:
                                             DataVariables.DeclarerRunInSequenceSuit2 = "C"
                                         End If
                                     Else
-                                        'Do nothing
+                                        DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                     End If
                                 Else
                                     ' Spades keep Suit1 when they have at least as many winners as
@@ -977,8 +977,8 @@ LabelDiamondHold:
                                             DataVariables.DeclarerRunInSequenceSuit2 = "C"
                                         End If
                                     Else
-                                        ' When diamonds have more winners than clubs, nothing is
-                                        ' written here and spades stay alone in Suit1.
+                                        ' Clubs have more winners than spades here, so spades move
+                                        ' to the last filled slot.
                                         If DataVariables.DeclarerCountClubWinners >= DataVariables.DeclarerCountDiamondWinners Then
                                             If DataVariables.DeclarerCountDiamondWinners > 0 Then
                                                 If DataVariables.DeclarerCountClubWinners >= DataVariables.DeclarerCountDiamondWinners Then
@@ -994,17 +994,22 @@ LabelDiamondHold:
                                                 DataVariables.DeclarerRunInSequenceSuit1 = "C"
                                                 DataVariables.DeclarerRunInSequenceSuit2 = "S"
                                             End If
+                                        Else
+                                            DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                            DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                            DataVariables.DeclarerRunInSequenceSuit3 = "S"
                                         End If
                                     End If
                                 End If
                             Else
-                                ' No club winners here. Diamonds are only placed when spades left
-                                ' Suit1 blank.
+                                ' No club winners here. Diamonds are placed, and ranked against
+                                ' spades when spades hold winners.
                                 If DataVariables.DeclarerCountDiamondWinners > 0 Then
-                                    If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
+                                    If DataVariables.DeclarerRunInSequenceSuit2 = "" Then
                                         DataVariables.DeclarerRunInSequenceSuit1 = "D"
-                                        If DataVariables.DeclarerCountDiamondWinners > 0 Then
+                                        If DataVariables.DeclarerCountSpadeWinners > 0 Then
                                             If DataVariables.DeclarerCountSpadeWinners >= DataVariables.DeclarerCountDiamondWinners Then
+                                                DataVariables.DeclarerRunInSequenceSuit1 = "S"
                                                 DataVariables.DeclarerRunInSequenceSuit2 = "D"
                                             Else
                                                 DataVariables.DeclarerRunInSequenceSuit1 = "D"
@@ -1077,19 +1082,21 @@ LabelDiamondHold:
                                                     DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                                 End If
                                             Else
-                                                DataVariables.DeclarerRunInSequenceSuit1 = "S"
-                                                DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                                DataVariables.DeclarerRunInSequenceSuit1 = "D"
+                                                DataVariables.DeclarerRunInSequenceSuit2 = "S"
+                                                DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                             End If
                                         End If
                                     End If
                                 Else
-                                    ' No spade winners here. Diamonds are only placed when hearts
-                                    ' left Suit1 blank.
+                                    ' No spade winners here. Diamonds are placed, and ranked against
+                                    ' hearts when hearts hold winners.
                                     If DataVariables.DeclarerCountDiamondWinners > 0 Then
-                                        If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
+                                        If DataVariables.DeclarerRunInSequenceSuit2 = "" Then
                                             DataVariables.DeclarerRunInSequenceSuit1 = "D"
-                                            If DataVariables.DeclarerCountDiamondWinners > 0 Then
+                                            If DataVariables.DeclarerCountHeartWinners > 0 Then
                                                 If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountDiamondWinners Then
+                                                    DataVariables.DeclarerRunInSequenceSuit1 = "H"
                                                     DataVariables.DeclarerRunInSequenceSuit2 = "D"
                                                 Else
                                                     DataVariables.DeclarerRunInSequenceSuit1 = "D"
@@ -1145,10 +1152,8 @@ LabelDiamondHold:
                                                     DataVariables.DeclarerRunInSequenceSuit2 = "C"
                                                 End If
                                             Else
-                                                ' Clubs have more winners than hearts here, so clubs
-                                                ' lead and hearts move to the last filled slot. When
-                                                ' spades outnumber clubs, spades get no slot on this
-                                                ' path.
+                                                ' Clubs have more winners than hearts here, so hearts
+                                                ' move to the last filled slot.
                                                 If DataVariables.DeclarerCountClubWinners >= DataVariables.DeclarerCountSpadeWinners Then
                                                     If DataVariables.DeclarerCountSpadeWinners > 0 Then
                                                         If DataVariables.DeclarerCountClubWinners >= DataVariables.DeclarerCountSpadeWinners Then
@@ -1165,19 +1170,21 @@ LabelDiamondHold:
                                                         DataVariables.DeclarerRunInSequenceSuit2 = "H"
                                                     End If
                                                 Else
-                                                    DataVariables.DeclarerRunInSequenceSuit1 = "C"
-                                                    DataVariables.DeclarerRunInSequenceSuit2 = "H"
+                                                    DataVariables.DeclarerRunInSequenceSuit1 = "S"
+                                                    DataVariables.DeclarerRunInSequenceSuit2 = "C"
+                                                    DataVariables.DeclarerRunInSequenceSuit3 = "H"
                                                 End If
                                             End If
                                         End If
                                     Else
-                                        ' No club winners here. Spades are only placed when hearts
-                                        ' left Suit1 blank.
+                                        ' No club winners here. Spades are placed, and ranked against
+                                        ' hearts when hearts hold winners.
                                         If DataVariables.DeclarerCountSpadeWinners > 0 Then
-                                            If DataVariables.DeclarerRunInSequenceSuit1 = "" Then
+                                            If DataVariables.DeclarerRunInSequenceSuit2 = "" Then
                                                 DataVariables.DeclarerRunInSequenceSuit1 = "S"
-                                                If DataVariables.DeclarerCountSpadeWinners > 0 Then
+                                                If DataVariables.DeclarerCountHeartWinners > 0 Then
                                                     If DataVariables.DeclarerCountHeartWinners >= DataVariables.DeclarerCountSpadeWinners Then
+                                                        DataVariables.DeclarerRunInSequenceSuit1 = "H"
                                                         DataVariables.DeclarerRunInSequenceSuit2 = "S"
                                                     Else
                                                         DataVariables.DeclarerRunInSequenceSuit1 = "S"
