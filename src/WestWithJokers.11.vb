@@ -604,7 +604,7 @@ Partial Module WestWithJokers
                 End If
             Else
 
-                AveBid = AveBid + TheDiff
+                AveBid = WinningBidLevel + TheDiff
                 If frmJ.WBB.Text = "South" And (TournamentRound >= 3 And AveBid >= EastWestTournamentScore Or (AveBid > 10 And SelectedWestBid > 0)) Then
                     If WestHandJokerCount = 2 And CardCount(0) >= 1 And SelectedSouthTrumpSuit <> "N" And WinningBidLevel >= 5 Then
                         Ans = ""
@@ -654,7 +654,7 @@ Partial Module WestWithJokers
             ' The empty ElseIf sends dealer 1 or 2 with South winning down to the South evaluation
             ' below. Dealer 1 with North winning jumps to label 205, which repeats the South logic
             ' with North's values, so a change to one should be made to the other.
-            If SelectedSouthTrumpSuit = "N" Then
+            If SelectedWestTrumpSuit = "N" Then
                 Ans = "Y"
                 Exit Sub
             ElseIf (CurrentDealer = 1 Or CurrentDealer = 2) And Trim(frmJ.WBB.Text) = "South" Then
