@@ -118,6 +118,38 @@ Public Class BiddingTests
     End Sub
 
     <Fact>
+    Public Sub NorthDealingCountsTheWinningLevelOnce()
+        InFreshFolder()
+        Dim Table = MainTable()
+        Table.Show()
+        Application.DoEvents()
+        ' North holds only middle cards: 7 5 3 8 of spades, 9 7 5 of hearts, 8 6 3 of clubs,
+        ' 9 7 5 of diamonds.
+        SortedNorthHandSuit = Split("S S S H H H C C C D D D")
+        SortedNorthHandValue = {8, 10, 12, 6, 8, 10, 7, 9, 12, 6, 8, 10}
+        Jokers = "N"
+        PlayHalfBid = "N"
+        SouthNorthBoard = 0
+        SouthNorthHasBump = ""
+        EastWestHasBump = ""
+        SelectedSouthBid = 0
+
+        ' North deals; West holds 4 spades with East/West 1 up: 1 + 4 is short of 7, so North passes.
+        CurrentDealer = 2
+        EastWestBoard = 1
+        SelectedWestBid = "4"
+        SelectedWestTrumpSuit = "S"
+        WinningBidLevel = 4
+        WinningSuit = "Spades"
+        Table.WBB.Text = "West"
+        North.NorthP()
+        Assert.Equal("Pass Pass", Shows(Table.NB, Table.NHD, Table.NS))
+        Assert.Equal("West", Table.WBB.Text)
+        Assert.Equal(4, WinningBidLevel)
+        CloseMainTable()
+    End Sub
+
+    <Fact>
     Public Sub JokersTableSeatsBidOnAPresetDealAndTheWinnerDeclares()
         InFreshFolder()
         Reloading = ""

@@ -293,4 +293,68 @@ Public Class PlayTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ATrumpJokerAloneIsPlayedAsTheTrumpNotTheAceOfTheNextSuit()
+        Dim Table = StartJokersTable(1)
+        Try
+            DealAndBid(Table, 6, 4, "C", "D")
+            Table.Timer1.Enabled = False
+            ' Clubs trump downtown, a 9 winning: West, North and East hold the 9 of spades, the 8
+            ' of hearts, the big joker as their only club, and the ace and 6 of diamonds.
+            SortedWestHandSuit = Split("S H C D D") : SortedWestHandValue = {6, 7, 0, 1, 9} : SortedWestHandJokerValue = {0, 0, 1, 0, 0}
+            SortedNorthHandSuit = Split("S H C D D") : SortedNorthHandValue = {6, 7, 0, 1, 9} : SortedNorthHandJokerValue = {0, 0, 1, 0, 0}
+            SortedEastHandSuit = Split("S H C D D") : SortedEastHandValue = {6, 7, 0, 1, 9} : SortedEastHandJokerValue = {0, 0, 1, 0, 0}
+            ReDim Preserve SortedWestHandSuit(17), SortedWestHandValue(17), SortedWestHandJokerValue(17)
+            ReDim Preserve SortedNorthHandSuit(17), SortedNorthHandValue(17), SortedNorthHandJokerValue(17)
+            ReDim Preserve SortedEastHandSuit(17), SortedEastHandValue(17), SortedEastHandJokerValue(17)
+            WestHandDiscard = New String(17) {} : NorthHandDiscard = New String(17) {} : EastHandDiscard = New String(17) {}
+            WestSpadeStartAt = 0 : WestSpadeEndAt = 0 : WestHeartStartAt = 1 : WestHeartEndAt = 1
+            NorthSpadeStartAt = 0 : NorthSpadeEndAt = 0 : NorthHeartStartAt = 1 : NorthHeartEndAt = 1
+            EastSpadeStartAt = 0 : EastSpadeEndAt = 0 : EastHeartStartAt = 1 : EastHeartEndAt = 1
+            WestClubStartAt = 2 : WestClubEndAt = 2 : WestTotalClubCount = 1 : WestBigJoker = "Y" : WestClubsAce = ""
+            NorthClubStartAt = 2 : NorthClubEndAt = 2 : NorthTotalClubCount = 1 : NorthBigJoker = "Y" : NorthClubsAce = ""
+            EastClubStartAt = 2 : EastClubEndAt = 2 : EastTotalClubCount = 1 : EastBigJoker = "Y" : EastClubsAce = ""
+            WestDiamondStartAt = 3 : WestDiamondEndAt = 4 : NorthDiamondStartAt = 3 : NorthDiamondEndAt = 4 : EastDiamondStartAt = 3 : EastDiamondEndAt = 4
+            PlayTrumpSuit = "C" : PlayHandDirection = "D" : WasTrumped = "" : WinningCardValue = 6 : PlayLead = "S"
+            WestClubsBeatTheFallenCardWithJokers()
+            NorthClubsBeatTheFallenCardWithJokers()
+            EastClubsBeatTheFallenCardWithJokers()
+            Assert.Equal("C0 C0 C0", WestCardSuitPlayed & WestCardValuePlayed & " " & NorthCardSuitPlayed & NorthCardValuePlayed & " " & EastCardSuitPlayed & EastCardValuePlayed)
+        Finally
+            StopTable(Table.Timer1, Table.Timer2)
+            Table.Close()
+            CloseMainTable()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AJokerLedNoTrumpTrickGoesToTheBestCardOfTheSuitThatFollows()
+        ' North leads the big joker at no trump uptown; East, South and West follow with the 10,
+        ' king and 6 of spades, and the king takes the trick.
+        Jokers = "Y" : PlayTrumpSuit = "N" : PlayHandDirection = "U" : PlayTrumpAcePlayedThisRound = ""
+        PlayLead = "N" : LeadCardSuitPlayed = "A"
+        NorthCardSuitPlayed = "A" : NorthCardValuePlayed = 0
+        EastCardSuitPlayed = "S" : EastCardValuePlayed = 5
+        SouthCardSuitPlayed = "S" : SouthCardValuePlayed = 2
+        WestCardSuitPlayed = "S" : WestCardValuePlayed = 9
+        DetermineWhoIsWinnningTheHand()
+        Assert.Equal("S", WinningHand)
+        Assert.Equal(2, WinningCardValue)
+    End Sub
+
+    <Fact>
+    Public Sub EastWeighsALoneSpadeAgainstNoHeartsForItsNoTrumpPlan()
+        ' The suit ranges as EastNo finds them: one spade, the 9, and no hearts.
+        For Each Range As String In {"SpadeStartAt", "SpadeEndAt", "HeartStartAt", "HeartEndAt"}
+            GetType(EastSharedCode).GetField(Range, BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, If(Range.StartsWith("S"), 0, -1))
+        Next
+        SortedEastHandSuit = New String(17) {} : SortedEastHandValue = New Integer(17) {} : EastHandDiscard = New String(17) {}
+        SortedEastHandSuit(0) = "S" : SortedEastHandValue(0) = 6
+        PlaySpadesStatus = New String(15) {} : DeclarerSpadesStatus = New String(15) {}
+        EastTotalSpadeCount = 1 : EastTotalHeartCount = 0 : PlayHandDirection = "U" : Jokers = "N"
+        Dim Weaker As String = "", Stronger As String = ""
+        EastCheckCombo("S", "H", Weaker, Stronger)
+        Assert.Equal("H S", Weaker & " " & Stronger)
+    End Sub
+
 End Class
