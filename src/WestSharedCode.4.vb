@@ -1756,13 +1756,14 @@ Top19:
             If Not DeclarerRemainingSpadesCount = WestTotalSpadeCount Then
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingSpadeValue = DeclarerHighestRemainingSpadeValue Then
-                        ' Both of West's top two cards must match the declarer's top two. Only 1
+                        ' Both of West's top two cards must match the declarer's top two. At most 1
                         ' is added for the pair, then GapCount for the rest of the suit.
                         If WestSecondHighestRemainingSpadeValue = DeclarerSecondHighestRemainingSpadeValue Then 'No Gap in the Top Cards
-                            ' In count-only mode this adds to what Top25 already gave the same
-                            ' suit. Example: West holds both top outstanding cards of a three-card
-                            ' spade suit. Top25 adds 2, and this block adds 1 more plus GapCount.
-                            Cnt = Cnt + 1
+                            ' When the pair is also the top two outstanding cards, Top25 has
+                            ' already added 2 for it, so only GapCount is added here.
+                            If Not (WestHighestRemainingSpadeValue = PlayHighestRemainingSpadeValue And WestSecondHighestRemainingSpadeValue = PlaySecondHighestRemainingSpadeValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             ' For longer suits, WestWinnerGapCount is given the suit letter and
                             ' West's second card value, and its GapCount is added.
                             If WestTotalSpadeCount > 2 Then ' Compute Gaps after ignoring the top two cards.
@@ -1778,7 +1779,9 @@ Top19:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingSpadeValue = DeclarerLowestRemainingSpadeValue Then
                         If WestSecondLowestRemainingSpadeValue = DeclarerSecondLowestRemainingSpadeValue Then 'No Gap in the Top Cards
-                            Cnt = Cnt + 1
+                            If Not (WestLowestRemainingSpadeValue = PlayLowestRemainingSpadeValue And WestSecondLowestRemainingSpadeValue = PlaySecondLowestRemainingSpadeValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             If WestTotalSpadeCount > 2 Then
                                 WestWinnerGapCount("S", WestSecondLowestRemainingSpadeValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1795,7 +1798,9 @@ Top19:
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingHeartValue = DeclarerHighestRemainingHeartValue Then
                         If WestSecondHighestRemainingHeartValue = DeclarerSecondHighestRemainingHeartValue Then 'No Gap in the top Cards
-                            Cnt = Cnt + 1
+                            If Not (WestHighestRemainingHeartValue = PlayHighestRemainingHeartValue And WestSecondHighestRemainingHeartValue = PlaySecondHighestRemainingHeartValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             If WestTotalHeartCount > 2 Then
                                 WestWinnerGapCount("H", WestSecondHighestRemainingHeartValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1806,7 +1811,9 @@ Top19:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingHeartValue = DeclarerLowestRemainingHeartValue Then
                         If WestSecondLowestRemainingHeartValue = DeclarerSecondLowestRemainingHeartValue Then 'No Gap in the top Cards
-                            Cnt = Cnt + 1
+                            If Not (WestLowestRemainingHeartValue = PlayLowestRemainingHeartValue And WestSecondLowestRemainingHeartValue = PlaySecondLowestRemainingHeartValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             If WestTotalHeartCount > 2 Then
                                 WestWinnerGapCount("H", WestSecondLowestRemainingHeartValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1822,7 +1829,9 @@ Top19:
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingClubValue = DeclarerHighestRemainingClubValue Then
                         If WestSecondHighestRemainingClubValue = DeclarerSecondHighestRemainingClubValue Then 'No Gap in the top Club cards
-                            Cnt = Cnt + 1
+                            If Not (WestHighestRemainingClubValue = PlayHighestRemainingClubValue And WestSecondHighestRemainingClubValue = PlaySecondHighestRemainingClubValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             If WestTotalClubCount > 2 Then
                                 WestWinnerGapCount("C", WestSecondHighestRemainingClubValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1833,7 +1842,9 @@ Top19:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingClubValue = DeclarerLowestRemainingClubValue Then
                         If WestSecondLowestRemainingClubValue = DeclarerSecondLowestRemainingClubValue Then 'No Gap in the top Club cards
-                            Cnt = Cnt + 1
+                            If Not (WestLowestRemainingClubValue = PlayLowestRemainingClubValue And WestSecondLowestRemainingClubValue = PlaySecondLowestRemainingClubValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             If WestTotalClubCount > 2 Then
                                 WestWinnerGapCount("C", WestSecondLowestRemainingClubValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1849,7 +1860,9 @@ Top19:
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingDiamondValue = DeclarerHighestRemainingDiamondValue Then
                         If WestSecondHighestRemainingDiamondValue = DeclarerSecondHighestRemainingDiamondValue Then 'No gap in the top Diamond cards
-                            Cnt = Cnt + 1
+                            If Not (WestHighestRemainingDiamondValue = PlayHighestRemainingDiamondValue And WestSecondHighestRemainingDiamondValue = PlaySecondHighestRemainingDiamondValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             If WestTotalDiamondCount > 2 Then
                                 WestWinnerGapCount("D", WestSecondHighestRemainingDiamondValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1860,7 +1873,9 @@ Top19:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingDiamondValue = DeclarerLowestRemainingDiamondValue Then
                         If WestSecondLowestRemainingDiamondValue = DeclarerSecondLowestRemainingDiamondValue Then 'No gap in the top Diamond cards
-                            Cnt = Cnt + 1
+                            If Not (WestLowestRemainingDiamondValue = PlayLowestRemainingDiamondValue And WestSecondLowestRemainingDiamondValue = PlaySecondLowestRemainingDiamondValue) Then
+                                Cnt = Cnt + 1
+                            End If
                             If WestTotalDiamondCount > 2 Then
                                 WestWinnerGapCount("D", WestSecondLowestRemainingDiamondValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1879,8 +1894,8 @@ Top20:
             GoTo Top24
         End If
 
-        ' Defender gap counting for spades. It has the same shape as the declarer version, but
-        ' uses Play values.
+        ' Defender gap counting for spades, against the Play values. Top25 has already added 2 for
+        ' the top pair, so only GapCount is added here.
         If WestTotalSpadeCount > 1 And Not PlayTrumpSuit = "S" Then
             ' Mirrors the Top25 defender test. Suits already counted in full there are skipped so
             ' they are not added twice.
@@ -1888,7 +1903,6 @@ Top20:
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingSpadeValue = PlayHighestRemainingSpadeValue Then
                         If WestSecondHighestRemainingSpadeValue = PlaySecondHighestRemainingSpadeValue Then 'No Gap in the Top Cards
-                            Cnt = Cnt + 1
                             If WestTotalSpadeCount > 2 Then ' Compute Gaps after ignoring the top two cards.
                                 WestWinnerGapCount("S", WestSecondHighestRemainingSpadeValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1899,7 +1913,6 @@ Top20:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingSpadeValue = PlayLowestRemainingSpadeValue Then
                         If WestSecondLowestRemainingSpadeValue = PlaySecondLowestRemainingSpadeValue Then 'No Gap in the Top Cards
-                            Cnt = Cnt + 1
                             If WestTotalSpadeCount > 2 Then
                                 WestWinnerGapCount("S", WestSecondLowestRemainingSpadeValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1915,7 +1928,6 @@ Top20:
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingHeartValue = PlayHighestRemainingHeartValue Then
                         If WestSecondHighestRemainingHeartValue = PlaySecondHighestRemainingHeartValue Then 'No Gap in the top Cards
-                            Cnt = Cnt + 1
                             If WestTotalHeartCount > 2 Then
                                 WestWinnerGapCount("H", WestSecondHighestRemainingHeartValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1926,7 +1938,6 @@ Top20:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingHeartValue = PlayLowestRemainingHeartValue Then
                         If WestSecondLowestRemainingHeartValue = PlaySecondLowestRemainingHeartValue Then 'No Gap in the top Cards
-                            Cnt = Cnt + 1
                             If WestTotalHeartCount > 2 Then
                                 WestWinnerGapCount("H", WestSecondLowestRemainingHeartValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1942,7 +1953,6 @@ Top20:
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingClubValue = PlayHighestRemainingClubValue Then
                         If WestSecondHighestRemainingClubValue = PlaySecondHighestRemainingClubValue Then 'No Gap in the top Club cards
-                            Cnt = Cnt + 1
                             If WestTotalClubCount > 2 Then
                                 WestWinnerGapCount("C", WestSecondHighestRemainingClubValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1953,7 +1963,6 @@ Top20:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingClubValue = PlayLowestRemainingClubValue Then
                         If WestSecondLowestRemainingClubValue = PlaySecondLowestRemainingClubValue Then 'No Gap in the top Club cards
-                            Cnt = Cnt + 1
                             If WestTotalClubCount > 2 Then
                                 WestWinnerGapCount("C", WestSecondLowestRemainingClubValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1969,7 +1978,6 @@ Top20:
                 If PlayHandDirection = "U" Then
                     If WestHighestRemainingDiamondValue = PlayHighestRemainingDiamondValue Then
                         If WestSecondHighestRemainingDiamondValue = PlaySecondHighestRemainingDiamondValue Then 'No gap in the top Diamond cards
-                            Cnt = Cnt + 1
                             If WestTotalDiamondCount > 2 Then
                                 WestWinnerGapCount("D", WestSecondHighestRemainingDiamondValue, GapCount)
                                 Cnt = Cnt + GapCount
@@ -1980,7 +1988,6 @@ Top20:
                 If PlayHandDirection = "D" Then
                     If WestLowestRemainingDiamondValue = PlayLowestRemainingDiamondValue Then
                         If WestSecondLowestRemainingDiamondValue = PlaySecondLowestRemainingDiamondValue Then 'No gap in the top Diamond cards
-                            Cnt = Cnt + 1
                             If WestTotalDiamondCount > 2 Then
                                 WestWinnerGapCount("D", WestSecondLowestRemainingDiamondValue, GapCount)
                                 Cnt = Cnt + GapCount
