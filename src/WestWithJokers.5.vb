@@ -215,11 +215,11 @@ Load_Spades:
             ' This is reached only for a card that is not a spade. A void trump heart suit
             ' therefore receives its jokers right after the last spade.
             If WestTotalHeartCount = 0 Then
-                If HeartStartAt = -1 Then
-                    HeartStartAt = WestPictureCounter
-                End If
                 If TmpSuit = "" Then
                     If PlayTrumpSuit = "H" Then
+                        If HeartStartAt = -1 Then
+                            HeartStartAt = WestPictureCounter
+                        End If
                         TmpSuit = "Y"
                         WestHighestRemainingTrumpValue = 0
                         WestLowestRemainingTrumpValue = 0
