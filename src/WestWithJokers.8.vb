@@ -369,6 +369,7 @@ Heart:
             WestHeartsTwo = ""
             Exit Sub
         End If
+        Exit Sub
 Club:
         ResetWestSuitRangeWithJokers("C")
         If CardValue = 1 Then
