@@ -9,7 +9,7 @@ Public Class frmBidWithJokers
     ''' </summary>
     Dim ChangeCheckStatus As String
     ''' <summary>
-    ''' Set to "Y" once Bid or Pass has run, so that FormClosing does not pass a second time.
+    ''' Set to "Y" once a bid or pass is accepted, so that FormClosing does not pass a second time.
     ''' </summary>
     Dim BidMade As String
     Dim ShowingKitty As String
@@ -193,9 +193,6 @@ Public Class frmBidWithJokers
     ''' </summary>
     Private Sub Bid()
         Action = "B"
-        ' This is set before validation. If an attempt is rejected and the dialog is then closed,
-        ' FormClosing sees "Y" and does not pass automatically.
-        BidMade = "Y"
         'Check for level, direction and trump suit
         If CheckBox1.CheckState = CheckState.Checked Then
             ' The chain takes the lowest checked level. The level handlers normally keep only one
@@ -400,7 +397,8 @@ Public Class frmBidWithJokers
         ' From here on the bid is accepted. South becomes the winning bidder with this level.
         WinningBidLevel = SelectedSouthBid
         ' These values are the texts that the direction and suit box handlers wrote while South
-        ' was choosing. They are not worked out again from the boxes here.
+        ' was choosing. Only the down text of a suit bid is set again here.
+        If SouthHandDirection = "D" And SelectedSouthTrumpSuit <> "N" Then frmJ.SHD.Text = "Special"
         WinningBidDirection = frmJ.SHD.Text
         WinningSuit = frmJ.SS.Text
         PlayTrumpSuit = SelectedSouthTrumpSuit
@@ -434,6 +432,7 @@ Public Class frmBidWithJokers
         ' This records South as the current high bidder. Later calls to SetForBidWithJokers and
         ' Bid compare only against East, North or West, so South never limits its own next choice.
         frmJ.WBB.Text = "South"
+        BidMade = "Y"
         ' Me.Close raises FormClosing. BidMade is already "Y", so no automatic pass follows.
         Me.Hide()
         Me.Close()
@@ -460,6 +459,7 @@ Public Class frmBidWithJokers
             ' MsgBox returns 6 for Yes. Yes keeps the dialog open so the player can bid, and No
             ' goes on with the pass.
             If Response = 6 Then ' Determines which button was pressed to respond,
+                BidMade = ""
                 Exit Sub
             End If
         End If
@@ -527,6 +527,10 @@ Public Class frmBidWithJokers
             If BidMade = "" Then
                 BidMade = "Y"
                 Pass()
+                If BidMade = "" Then
+                    eventArgs.Cancel = True
+                    frmJ.Button13.Enabled = False
+                End If
 
             End If
 
