@@ -494,14 +494,15 @@ ErrorHandler:
     Sub Get_Random(ByVal Low As Integer, ByVal High As Integer, ByRef RandomNumber As Integer)
         RandomNumber = Int((High - Low + 1) * Rnd() + Low)
     End Sub
+    Private Shared ReadOnly sharedRandomGenerator As System.Random = New System.Random()
     ''' <summary>
     ''' MaxNumber comes before MinNumber, and Random.Next leaves out MaxNumber. For example, (6, 1)
-    ''' returns 1 through 5. The seed is the current millisecond (0-999), so calls made in the same
-    ''' millisecond return the same value. Randomize seeds Rnd only and has no effect on this
+    ''' returns 1 through 5. One generator is shared by all calls, so successive calls continue the
+    ''' same sequence. Randomize seeds Rnd only and has no effect on this
     ''' generator.
     ''' </summary>
     Function RandomNumber(ByRef MaxNumber As Integer, ByRef MinNumber As Integer, ByRef myNewRandomNum As Integer) As Integer
-        Dim myRandomclass As System.Random = New System.Random(System.DateTime.Now.Millisecond)
+        Dim myRandomclass As System.Random = sharedRandomGenerator
         Randomize()
         myNewRandomNum = myRandomclass.Next(MinNumber, MaxNumber)
         RandomNumber = myNewRandomNum
