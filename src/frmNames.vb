@@ -23,12 +23,12 @@ Public Class frmNames
         FileOpen(1, DataVariables.Path, OpenMode.Input)
         ' Read data from the file.
 
-        Input(1, SouthName)
+        SouthName = LineInput(1)
         ' The read order South, North, West, East must match the write order in Button4_Click, or
         ' names load into the wrong seats.
-        Input(1, NorthName)
-        Input(1, WestName)
-        Input(1, EastName)
+        NorthName = LineInput(1)
+        WestName = LineInput(1)
+        EastName = LineInput(1)
 
         ' File number 1 must be closed here because the save reopens it under the same number.
         FileClose(1)
