@@ -176,10 +176,10 @@ WrongUsed:
 
 RedoTheSHUFFLE:
         If UseRandomizer = 0 Then
-            High = 51
+            High = 52
             RandomNumber(High, Low, CardNo)
             UseRandomizer = UseRandomizer + 1
-        ElseIf UseRandomizer = 0 Then
+        ElseIf UseRandomizer = 1 Then
             High = 51
             Get_Random(Low, High, CardNo)
             If CardNo > 102 Then CardNo = CardNo - 102
@@ -190,7 +190,7 @@ RedoTheSHUFFLE:
             High = 155
             UseRandomizer = 0
             Randomize()
-            CardNo = Int(51 * Rnd())
+            CardNo = Int(52 * Rnd())
         End If
 
         If I = 0 Then
@@ -230,7 +230,7 @@ StartMove:
     Private Sub GetUnused()
         Randomize()
 
-        I = Int(51 * Rnd())
+        I = Int(52 * Rnd())
 
 StartUnusedSearch:
         If I < 52 Then
