@@ -301,10 +301,10 @@ Partial Public Class frmPlayTable
                 KittyCardCount = KittyCardCount + 1
                 Cnt = Cnt + CShort(1)
             End If
-            j = SouthToDeal + Cnt
+            j = EastToDeal + Cnt
             k = NorthToDeal + Cnt
             m = WestToDeal + Cnt
-            l = EastToDeal + Cnt
+            l = SouthToDeal + Cnt
 
             EastHand(i) = Shuffle1(j)
             EastHandSuit(i) = Shuffle1Suit(j)
