@@ -201,7 +201,7 @@ Partial Public Class frmPlayTable
             DataVariables.PlayNextRound = "N"
         End If
         Ans = "Y"
-        If DataVariables.SouthCardSuitPlayed = DataVariables.PlayTrumpSuit Then
+        If Suit = DataVariables.PlayTrumpSuit Then
             DataVariables.SouthPlayedTrump = "Y"
         End If
     End Sub
