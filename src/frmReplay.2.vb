@@ -1082,7 +1082,11 @@ Partial Public Class frmReplay
                         SCard = CardArray(S)
                     End If
 
-                    .Rows.Add(New Object() {SS(I), SCard})
+                    If SS(I) = "A" Or SS(I) = "B" Then
+                        .Rows.Add(New Object() {"T", SCard})
+                    Else
+                        .Rows.Add(New Object() {SS(I), SCard})
+                    End If
 
                 Next
             End With
