@@ -83,16 +83,15 @@ Partial Public Class frmReplay
                             ' This writes back into the shared SName array, so the original "A" or
                             ' "B" is gone for any later pass over the same data.
                             SName(I) = "T"
-                            GoTo SkipNonAce1
                         ElseIf SName(I) = "B" Then
                             SCard = "SJ"
                             SName(I) = "T"
-                            GoTo SkipNonAce1
+                        Else
+                            ' The same lookup as the trump case below. The no-trump branch differs
+                            ' only in the joker check above.
+                            S = SouthSuit(I)
+                            SCard = CardArray(S)
                         End If
-                        ' The same lookup as the trump case below. The no-trump branch differs
-                        ' only in the joker check above.
-                        S = SouthSuit(I)
-                        SCard = CardArray(S)
                     Else
                         S = SouthSuit(I)
                         SCard = CardArray(S)
@@ -107,14 +106,13 @@ Partial Public Class frmReplay
                         If WName(I) = "A" Then
                             WCard = "BJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce1
                         ElseIf WName(I) = "B" Then
                             WCard = "SJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce1
+                        Else
+                            W = WestSuit(I)
+                            WCard = CardArray(W)
                         End If
-                        W = WestSuit(I)
-                        WCard = CardArray(W)
                     Else
                         W = WestSuit(I)
                         WCard = CardArray(W)
@@ -127,14 +125,13 @@ Partial Public Class frmReplay
                         If NName(I) = "A" Then
                             NCard = "BJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce1
                         ElseIf NName(I) = "B" Then
                             NCard = "SJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce1
+                        Else
+                            N = NorthSuit(I)
+                            NCard = CardArray(N)
                         End If
-                        N = NorthSuit(I)
-                        NCard = CardArray(N)
                     Else
                         N = NorthSuit(I)
                         NCard = CardArray(N)
@@ -147,14 +144,13 @@ Partial Public Class frmReplay
                         If EName(I) = "A" Then
                             ECard = "BJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce1
                         ElseIf EName(I) = "B" Then
                             ECard = "SJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce1
+                        Else
+                            E = EastSuit(I)
+                            ECard = CardArray(E)
                         End If
-                        E = EastSuit(I)
-                        ECard = CardArray(E)
                     Else
                         E = EastSuit(I)
                         ECard = CardArray(E)
@@ -327,16 +323,15 @@ SkipNonAce1:
                         If SName(I) = "A" Then
                             SCard = "BJ"
                             SName(I) = "T"
-                            ' SkipNonAce2 belongs to this hand only; the jump never leaves this
-                            ' hand's loop.
-                            GoTo SkipNonAce2
+                            ' A joker keeps its card text; only the CardArray lookup below is
+                            ' passed over.
                         ElseIf SName(I) = "B" Then
                             SCard = "SJ"
                             SName(I) = "T"
-                            GoTo SkipNonAce2
+                        Else
+                            S = SouthSuit(I)
+                            SCard = CardArray(S)
                         End If
-                        S = SouthSuit(I)
-                        SCard = CardArray(S)
                     Else
                         S = SouthSuit(I)
                         SCard = CardArray(S)
@@ -349,14 +344,13 @@ SkipNonAce1:
                         If WName(I) = "A" Then
                             WCard = "BJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce2
                         ElseIf WName(I) = "B" Then
                             WCard = "SJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce2
+                        Else
+                            W = WestSuit(I)
+                            WCard = CardArray(W)
                         End If
-                        W = WestSuit(I)
-                        WCard = CardArray(W)
                     Else
                         W = WestSuit(I)
                         WCard = CardArray(W)
@@ -369,14 +363,13 @@ SkipNonAce1:
                         If NName(I) = "A" Then
                             NCard = "BJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce2
                         ElseIf NName(I) = "B" Then
                             NCard = "SJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce2
+                        Else
+                            N = NorthSuit(I)
+                            NCard = CardArray(N)
                         End If
-                        N = NorthSuit(I)
-                        NCard = CardArray(N)
                     Else
                         N = NorthSuit(I)
                         NCard = CardArray(N)
@@ -389,14 +382,13 @@ SkipNonAce1:
                         If EName(I) = "A" Then
                             ECard = "BJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce2
                         ElseIf EName(I) = "B" Then
                             ECard = "SJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce2
+                        Else
+                            E = EastSuit(I)
+                            ECard = CardArray(E)
                         End If
-                        E = EastSuit(I)
-                        ECard = CardArray(E)
                     Else
                         E = EastSuit(I)
                         ECard = CardArray(E)
@@ -548,16 +540,15 @@ SkipNonAce2:
                         If SName(I) = "A" Then
                             SCard = "BJ"
                             SName(I) = "T"
-                            ' SkipNonAce3 belongs to this hand only; the jump never leaves this
-                            ' hand's loop.
-                            GoTo SkipNonAce3
+                            ' A joker keeps its card text; only the CardArray lookup below is
+                            ' passed over.
                         ElseIf SName(I) = "B" Then
                             SCard = "SJ"
                             SName(I) = "T"
-                            GoTo SkipNonAce3
+                        Else
+                            S = SouthSuit(I)
+                            SCard = CardArray(S)
                         End If
-                        S = SouthSuit(I)
-                        SCard = CardArray(S)
                     Else
                         S = SouthSuit(I)
                         SCard = CardArray(S)
@@ -570,14 +561,13 @@ SkipNonAce2:
                         If WName(I) = "A" Then
                             WCard = "BJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce3
                         ElseIf WName(I) = "B" Then
                             WCard = "SJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce3
+                        Else
+                            W = WestSuit(I)
+                            WCard = CardArray(W)
                         End If
-                        W = WestSuit(I)
-                        WCard = CardArray(W)
                     Else
                         W = WestSuit(I)
                         WCard = CardArray(W)
@@ -590,14 +580,13 @@ SkipNonAce2:
                         If NName(I) = "A" Then
                             NCard = "BJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce3
                         ElseIf NName(I) = "B" Then
                             NCard = "SJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce3
+                        Else
+                            N = NorthSuit(I)
+                            NCard = CardArray(N)
                         End If
-                        N = NorthSuit(I)
-                        NCard = CardArray(N)
                     Else
                         N = NorthSuit(I)
                         NCard = CardArray(N)
@@ -610,14 +599,13 @@ SkipNonAce2:
                         If EName(I) = "A" Then
                             ECard = "BJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce3
                         ElseIf EName(I) = "B" Then
                             ECard = "SJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce3
+                        Else
+                            E = EastSuit(I)
+                            ECard = CardArray(E)
                         End If
-                        E = EastSuit(I)
-                        ECard = CardArray(E)
                     Else
                         E = EastSuit(I)
                         ECard = CardArray(E)
@@ -769,16 +757,15 @@ SkipNonAce3:
                         If SName(I) = "A" Then
                             SCard = "BJ"
                             SName(I) = "T"
-                            ' SkipNonAce4 belongs to this hand only; the jump never leaves this
-                            ' hand's loop.
-                            GoTo SkipNonAce4
+                            ' A joker keeps its card text; only the CardArray lookup below is
+                            ' passed over.
                         ElseIf SName(I) = "B" Then
                             SCard = "SJ"
                             SName(I) = "T"
-                            GoTo SkipNonAce4
+                        Else
+                            S = SouthSuit(I)
+                            SCard = CardArray(S)
                         End If
-                        S = SouthSuit(I)
-                        SCard = CardArray(S)
                     Else
                         S = SouthSuit(I)
                         SCard = CardArray(S)
@@ -791,14 +778,13 @@ SkipNonAce3:
                         If WName(I) = "A" Then
                             WCard = "BJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce4
                         ElseIf WName(I) = "B" Then
                             WCard = "SJ"
                             WName(I) = "T"
-                            GoTo SkipNonAce4
+                        Else
+                            W = WestSuit(I)
+                            WCard = CardArray(W)
                         End If
-                        W = WestSuit(I)
-                        WCard = CardArray(W)
                     Else
                         W = WestSuit(I)
                         WCard = CardArray(W)
@@ -811,14 +797,13 @@ SkipNonAce3:
                         If NName(I) = "A" Then
                             NCard = "BJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce4
                         ElseIf NName(I) = "B" Then
                             NCard = "SJ"
                             NName(I) = "T"
-                            GoTo SkipNonAce4
+                        Else
+                            N = NorthSuit(I)
+                            NCard = CardArray(N)
                         End If
-                        N = NorthSuit(I)
-                        NCard = CardArray(N)
                     Else
                         N = NorthSuit(I)
                         NCard = CardArray(N)
@@ -831,14 +816,13 @@ SkipNonAce3:
                         If EName(I) = "A" Then
                             ECard = "BJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce4
                         ElseIf EName(I) = "B" Then
                             ECard = "SJ"
                             EName(I) = "T"
-                            GoTo SkipNonAce4
+                        Else
+                            E = EastSuit(I)
+                            ECard = CardArray(E)
                         End If
-                        E = EastSuit(I)
-                        ECard = CardArray(E)
                     Else
                         E = EastSuit(I)
                         ECard = CardArray(E)
