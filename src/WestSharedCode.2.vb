@@ -460,9 +460,9 @@ LabelSomeoneIsGoingAlone:
             Ans = "C"
             Exit Sub
         End If
-        ' An empty WestFirstCardSuitDiscard goes straight to CheckA. This bypasses both of East's
+        ' An empty EastFirstCardSuitDiscard goes straight to CheckA. This bypasses both of East's
         ' discard signals below.
-        If DataVariables.WestFirstCardSuitDiscard = "" Then GoTo CheckA
+        If DataVariables.EastFirstCardSuitDiscard = "" Then GoTo CheckA
         If DataVariables.EastFirstCardSuitDiscard = "S" Then
             If DataVariables.WestTotalSpadeCount > 0 And DataVariables.PlayTrumpSuit <> "S" Then
                 ' A singleton ace in the signalled suit passes over this signal.
