@@ -45,6 +45,7 @@ Partial Module WestWithJokers
                     End If
                     GoTo 20
                 ElseIf WestSmallJoker = "Y" Then
+                    If WestHandDiscard(intSuitIndex) = "P" Then intSuitIndex = intSuitIndex + 1
                     strSuit = "Y"
                     strVariableHolder = CStr(intSuitIndex)
                     intSecondSuitIndex = intSuitIndex
