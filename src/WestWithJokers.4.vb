@@ -28,7 +28,7 @@ Partial Module WestWithJokers
             End If
             PlayCard = DataVariables.WestHeartStartAt
             If DataVariables.PlayTrumpSuit = "H" Then
-                ' With hearts trump and a joker held, the first heart slot is taken as the
+                ' With hearts trump and a joker held, the joker's slot is taken as the
                 ' candidate. If the next slot holds an unplayed value-1 card, that slot is taken
                 ' instead. The scan still continues from FoundCard, so a later qualifying card can
                 ' replace the candidate.
@@ -45,6 +45,7 @@ Partial Module WestWithJokers
                     End If
                     GoTo FoundCard
                 ElseIf DataVariables.WestSmallJoker = "Y" Then
+                    If DataVariables.WestHandDiscard(PlayCard) = "P" Then PlayCard = PlayCard + 1%
                     BeatSelectedCardFoundBigJoker = "Y"
                     foundCount = PlayCard
                     SecondCardFound = PlayCard
