@@ -41,6 +41,7 @@ Partial Module EastWithJokers
                 End If
                 GoTo NextCard
             ElseIf EastSmallJoker = "Y" Then
+                If EastHandDiscard(CardPosition) = "P" Then CardPosition = CardPosition + 1
                 StoreMasterFlag = "Y"
                 StoreMasterSeed = CardPosition
                 StoreMasterCard = CardPosition

@@ -46,6 +46,7 @@ Partial Module EastWithJokers
                     End If
                     GoTo NextEastSpade
                 ElseIf DataVariables.EastSmallJoker = "Y" Then
+                    If DataVariables.EastHandDiscard(CardFoundAt) = "P" Then CardFoundAt = CardFoundAt + 1
                     AvailableBigJoker = "Y"
                     HoldBigJokerAt = CStr(CardFoundAt)
                     LowHand = CardFoundAt

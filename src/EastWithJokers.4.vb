@@ -46,6 +46,7 @@ Partial Module EastWithJokers
                     GoTo 30
                 End If
                 If EastSmallJoker = "Y" Then
+                    If EastHandDiscard(PlayWhichEastCard) = "P" Then PlayWhichEastCard = PlayWhichEastCard + 1
                     CardFound = "Y"
                     CardFoundAt = CStr(PlayWhichEastCard)
                     LowestCard = PlayWhichEastCard

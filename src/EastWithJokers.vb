@@ -456,6 +456,7 @@ EastSpadesExitPlayingEndingValues:
                 ' Only reached when the big joker is not held. The small joker gets the same
                 ' handling.
                 If DataVariables.EastSmallJoker = "Y" Then
+                    If DataVariables.EastHandDiscard(I) = "P" Then I = I + 1
                     TrumpFound = "Y"
                     TrumpIndex = CStr(I)
                     FirstWinnerIndex = I

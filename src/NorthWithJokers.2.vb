@@ -60,6 +60,7 @@ CheckforShortCard:
                 GoTo KeepCardingForDiamonds
             End If
             If NorthSmallJoker = "Y" Then
+                If NorthHandDiscard(CardToPlay) = "P" Then CardToPlay = CardToPlay + 1
                 BackDoorCard = "Y"
                 BackDoorAt = CStr(CardToPlay)
                 LastDiamondAt = CardToPlay

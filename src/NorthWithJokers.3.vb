@@ -54,6 +54,7 @@ Partial Module NorthWithJokers
                 GoTo ContinueLookForLowerSpadeInNorthHand
 
             ElseIf NorthSmallJoker = "Y" Then
+                If NorthHandDiscard(NBiggestSpadeInList) = "P" Then NBiggestSpadeInList = NBiggestSpadeInList + 1
                 CardHigherExists = "Y"
                 StartAt = NBiggestSpadeInList
                 FoundLowerCard = NBiggestSpadeInList

@@ -48,6 +48,7 @@ Partial Module NorthWithJokers
                 ' marked is not tested again.
                 GoTo NorthHeartsBeatTheFallenCardWithJokers_NextCardUpHeart
             ElseIf NorthSmallJoker = "Y" Then
+                If NorthHandDiscard(NorthHeartPosition) = "P" Then NorthHeartPosition = NorthHeartPosition + 1
                 NorthCanBeatTrump = "Y"
                 NorthCanBeatNonTrump = NorthHeartPosition
                 NorthHighStartHeartPosition = NorthHeartPosition

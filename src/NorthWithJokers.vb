@@ -292,6 +292,7 @@ SpadesToBeCheckedFinished:
                     GoTo CardFound
                 End If
                 If DataVariables.NorthSmallJoker = "Y" Then
+                    If DataVariables.NorthHandDiscard(H) = "P" Then H = H + 1
                     BigJokerInHand = "Y"
                     PointerBigJokerInHand = H
                     Pointer = H

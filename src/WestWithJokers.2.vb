@@ -42,6 +42,7 @@ Partial Module WestWithJokers
                     End If
                     GoTo NextWestDiamondsCase
                 ElseIf DataVariables.WestSmallJoker = "Y" Then
+                    If DataVariables.WestHandDiscard(WestDiamondCardNumber) = "P" Then WestDiamondCardNumber += 1
                     WestDiamondGoDown = "Y"
                     WestDiamondMaxCard = WestDiamondCardNumber
                     WestDiamondFindMatch = WestDiamondCardNumber

@@ -461,6 +461,7 @@ NextSpade:
                 GoTo VerifyTheNonTrumpCardRange
 
             ElseIf DataVariables.WestSmallJoker = "Y" Then
+                If DataVariables.WestHandDiscard(I) = "P" Then I = I + 1
                 StoreInList = "Y"
                 StoreBetweenCountString = I
 
