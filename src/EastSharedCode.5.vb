@@ -1675,16 +1675,15 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "U") Then
                         If (DataVariables.EastHighestRemainingSpadeValue = DataVariables.DeclarerHighestRemainingSpadeValue) Then
                             If (DataVariables.EastSecondHighestRemainingSpadeValue = DataVariables.DeclarerSecondHighestRemainingSpadeValue) Then
-                                ' This adds to what the section above already counted for the same
-                                ' suit. Example: East holds the top two of 4 spades against a
-                                ' different declarer length. That scores 2 above, 1 here, and then
-                                ' ExtraCount, for 3 plus ExtraCount in all.
-                                Cnt = Cnt + 1
+                                ' When the pair is also the top two in play, the section above
+                                ' has already counted 2 for it, so only ExtraCount is added here.
+                                If Not (DataVariables.EastHighestRemainingSpadeValue = DataVariables.PlayHighestRemainingSpadeValue And DataVariables.EastSecondHighestRemainingSpadeValue = DataVariables.PlaySecondHighestRemainingSpadeValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalSpadeCount > 2) Then
                                     ' EastWinnerGapCount gets the suit letter and East's second
                                     ' card, and whatever ExtraCount holds after the call is added.
-                                    ' ExtraCount is set to 0 only on entry, not per suit. With
-                                    ' exactly two cards the suit stops at the 1 added just above.
+                                    ' ExtraCount is set to 0 only on entry, not per suit.
                                     EastWinnerGapCount("S", DataVariables.EastSecondHighestRemainingSpadeValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
                                 End If
@@ -1694,7 +1693,9 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "D") Then
                         If (DataVariables.EastLowestRemainingSpadeValue = DataVariables.DeclarerLowestRemainingSpadeValue) Then
                             If (DataVariables.EastSecondLowestRemainingSpadeValue = DataVariables.DeclarerSecondLowestRemainingSpadeValue) Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.EastLowestRemainingSpadeValue = DataVariables.PlayLowestRemainingSpadeValue And DataVariables.EastSecondLowestRemainingSpadeValue = DataVariables.PlaySecondLowestRemainingSpadeValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalSpadeCount > 2) Then
                                     EastWinnerGapCount("S", EastSecondLowestRemainingSpadeValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1709,7 +1710,9 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "U") Then
                         If (DataVariables.EastHighestRemainingHeartValue = DataVariables.DeclarerHighestRemainingHeartValue) Then
                             If (DataVariables.EastSecondHighestRemainingHeartValue = DataVariables.DeclarerSecondHighestRemainingHeartValue) Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.EastHighestRemainingHeartValue = DataVariables.PlayHighestRemainingHeartValue And DataVariables.EastSecondHighestRemainingHeartValue = DataVariables.PlaySecondHighestRemainingHeartValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalHeartCount > 2) Then
                                     EastWinnerGapCount("H", EastSecondHighestRemainingHeartValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1720,7 +1723,9 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "D") Then
                         If (DataVariables.EastLowestRemainingHeartValue = DataVariables.DeclarerLowestRemainingHeartValue) Then
                             If (DataVariables.EastSecondLowestRemainingHeartValue = DataVariables.DeclarerSecondLowestRemainingHeartValue) Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.EastLowestRemainingHeartValue = DataVariables.PlayLowestRemainingHeartValue And DataVariables.EastSecondLowestRemainingHeartValue = DataVariables.PlaySecondLowestRemainingHeartValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalHeartCount > 2) Then
                                     EastWinnerGapCount("H", EastSecondLowestRemainingHeartValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1735,7 +1740,9 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "U") Then
                         If (DataVariables.EastHighestRemainingClubValue = DataVariables.DeclarerHighestRemainingClubValue) Then
                             If (DataVariables.EastSecondHighestRemainingClubValue = DataVariables.DeclarerSecondHighestRemainingClubValue) Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.EastHighestRemainingClubValue = DataVariables.PlayHighestRemainingClubValue And DataVariables.EastSecondHighestRemainingClubValue = DataVariables.PlaySecondHighestRemainingClubValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalClubCount > 2) Then
                                     EastWinnerGapCount("C", EastSecondHighestRemainingClubValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1746,7 +1753,9 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "D") Then
                         If (DataVariables.EastLowestRemainingClubValue = DataVariables.DeclarerLowestRemainingClubValue) Then
                             If (DataVariables.EastSecondLowestRemainingClubValue = DataVariables.DeclarerSecondLowestRemainingClubValue) Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.EastLowestRemainingClubValue = DataVariables.PlayLowestRemainingClubValue And DataVariables.EastSecondLowestRemainingClubValue = DataVariables.PlaySecondLowestRemainingClubValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalClubCount > 2) Then
                                     EastWinnerGapCount("C", EastSecondLowestRemainingClubValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1761,7 +1770,9 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "U") Then
                         If (DataVariables.EastHighestRemainingDiamondValue = DataVariables.DeclarerHighestRemainingDiamondValue) Then
                             If (DataVariables.EastSecondHighestRemainingDiamondValue = DataVariables.DeclarerSecondHighestRemainingDiamondValue) Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.EastHighestRemainingDiamondValue = DataVariables.PlayHighestRemainingDiamondValue And DataVariables.EastSecondHighestRemainingDiamondValue = DataVariables.PlaySecondHighestRemainingDiamondValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalDiamondCount > 2) Then
                                     EastWinnerGapCount("D", EastSecondHighestRemainingDiamondValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1772,7 +1783,9 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "D") Then
                         If (DataVariables.EastLowestRemainingDiamondValue = DataVariables.DeclarerLowestRemainingDiamondValue) Then
                             If (DataVariables.EastSecondLowestRemainingDiamondValue = DataVariables.DeclarerSecondLowestRemainingDiamondValue) Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.EastLowestRemainingDiamondValue = DataVariables.PlayLowestRemainingDiamondValue And DataVariables.EastSecondLowestRemainingDiamondValue = DataVariables.PlaySecondLowestRemainingDiamondValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If (EastTotalDiamondCount > 2) Then
                                     EastWinnerGapCount("D", EastSecondLowestRemainingDiamondValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1783,15 +1796,15 @@ SuitNextWinner5:
                 End If
             End If
         End If
-        ' For any bidder other than East, the same extra count is made against the Play... values.
-        ' It is again skipped when East holds every remaining card of the suit.
+        ' For any bidder other than East, only ExtraCount is added, against the Play... values: the
+        ' section above has already counted 2 for the top pair. It is again skipped when East holds
+        ' every remaining card of the suit.
         If (DataVariables.WinningBidder <> "E") Then
             If (EastTotalSpadeCount > 1 And DataVariables.PlayTrumpSuit <> "S") Then
                 If (DataVariables.PlayRemainingSpadesCount <> EastTotalSpadeCount) Then
                     If (DataVariables.PlayHandDirection = "U") Then
                         If (DataVariables.EastHighestRemainingSpadeValue = DataVariables.PlayHighestRemainingSpadeValue) Then
                             If (DataVariables.EastSecondHighestRemainingSpadeValue = DataVariables.PlaySecondHighestRemainingSpadeValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalSpadeCount > 2) Then
                                     EastWinnerGapCount("S", EastSecondHighestRemainingSpadeValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1802,7 +1815,6 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "D") Then
                         If (DataVariables.EastLowestRemainingSpadeValue = DataVariables.PlayLowestRemainingSpadeValue) Then
                             If (DataVariables.EastSecondLowestRemainingSpadeValue = DataVariables.PlaySecondLowestRemainingSpadeValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalSpadeCount > 2) Then
                                     EastWinnerGapCount("S", EastSecondLowestRemainingSpadeValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1817,7 +1829,6 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "U") Then
                         If (EastHighestRemainingHeartValue = DataVariables.PlayHighestRemainingHeartValue) Then
                             If (EastSecondHighestRemainingHeartValue = DataVariables.PlaySecondHighestRemainingHeartValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalHeartCount > 2) Then
                                     EastWinnerGapCount("H", EastSecondHighestRemainingHeartValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1828,7 +1839,6 @@ SuitNextWinner5:
                     If (PlayHandDirection = "D") Then
                         If (DataVariables.EastLowestRemainingHeartValue = DataVariables.PlayLowestRemainingHeartValue) Then
                             If (DataVariables.EastSecondLowestRemainingHeartValue = DataVariables.PlaySecondLowestRemainingHeartValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalHeartCount > 2) Then
                                     EastWinnerGapCount("H", EastSecondLowestRemainingHeartValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1843,7 +1853,6 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "U") Then
                         If (EastHighestRemainingClubValue = DataVariables.PlayHighestRemainingClubValue) Then
                             If (EastSecondHighestRemainingClubValue = DataVariables.PlaySecondHighestRemainingClubValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalClubCount > 2) Then
                                     EastWinnerGapCount("C", EastSecondHighestRemainingClubValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1854,7 +1863,6 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "D") Then
                         If (EastLowestRemainingClubValue = DataVariables.PlayLowestRemainingClubValue) Then
                             If (EastSecondLowestRemainingClubValue = DataVariables.PlaySecondLowestRemainingClubValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalClubCount > 2) Then
                                     EastWinnerGapCount("C", EastSecondLowestRemainingClubValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1869,7 +1877,6 @@ SuitNextWinner5:
                     If (PlayHandDirection = "U") Then
                         If (DataVariables.EastHighestRemainingDiamondValue = DataVariables.PlayHighestRemainingDiamondValue) Then
                             If (DataVariables.EastSecondHighestRemainingDiamondValue = DataVariables.PlaySecondHighestRemainingDiamondValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalDiamondCount > 2) Then
                                     EastWinnerGapCount("D", EastSecondHighestRemainingDiamondValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount
@@ -1880,7 +1887,6 @@ SuitNextWinner5:
                     If (DataVariables.PlayHandDirection = "D") Then
                         If (DataVariables.EastLowestRemainingDiamondValue = DataVariables.PlayLowestRemainingDiamondValue) Then
                             If (EastSecondLowestRemainingDiamondValue = DataVariables.PlaySecondLowestRemainingDiamondValue) Then
-                                Cnt = Cnt + 1
                                 If (EastTotalDiamondCount > 2) Then
                                     EastWinnerGapCount("D", EastSecondLowestRemainingDiamondValue, ExtraCount)
                                     Cnt = Cnt + ExtraCount

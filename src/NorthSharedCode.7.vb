@@ -1816,8 +1816,8 @@ Skip09:
         End If
 
         ' Extra count for North as winning bidder, comparing North's top two cards with declarer's
-        ' top two. This adds to whatever the General Winners block above already counted for the
-        ' same suit. The two blocks use different reference values, so both can add for one suit.
+        ' top two. The 1 for the pair is added only when the General Winners block above has not
+        ' already counted 2 for the same pair as the top two in play.
         If DataVariables.WinningBidder = "N" Then
             If DataVariables.NorthTotalSpadeCount > 1 And DataVariables.PlayTrumpSuit <> "S" Then
                 ' Suits already counted in full above are excluded.
@@ -1825,7 +1825,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingSpadeValue = DataVariables.DeclarerHighestRemainingSpadeValue Then
                             If DataVariables.NorthSecondHighestRemainingSpadeValue = DataVariables.DeclarerSecondHighestRemainingSpadeValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthHighestRemainingSpadeValue = DataVariables.PlayHighestRemainingSpadeValue And DataVariables.NorthSecondHighestRemainingSpadeValue = DataVariables.PlaySecondHighestRemainingSpadeValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 ' Only a suit of three or more cards can add a further GapCount,
                                 ' and that count is measured from North's second-highest value.
                                 If DataVariables.NorthTotalSpadeCount > 2 Then
@@ -1839,7 +1841,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingSpadeValue = DataVariables.DeclarerLowestRemainingSpadeValue Then
                             If DataVariables.NorthSecondLowestRemainingSpadeValue = DataVariables.DeclarerSecondLowestRemainingSpadeValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthLowestRemainingSpadeValue = DataVariables.PlayLowestRemainingSpadeValue And DataVariables.NorthSecondLowestRemainingSpadeValue = DataVariables.PlaySecondLowestRemainingSpadeValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 ' Under "D", the GapCount is measured from North's second-lowest
                                 ' value instead.
                                 If DataVariables.NorthTotalSpadeCount > 2 Then
@@ -1857,7 +1861,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingHeartValue = DataVariables.DeclarerHighestRemainingHeartValue Then
                             If DataVariables.NorthSecondHighestRemainingHeartValue = DataVariables.DeclarerSecondHighestRemainingHeartValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthHighestRemainingHeartValue = DataVariables.PlayHighestRemainingHeartValue And DataVariables.NorthSecondHighestRemainingHeartValue = DataVariables.PlaySecondHighestRemainingHeartValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If DataVariables.NorthTotalHeartCount > 2 Then
                                     NorthWinnerGapCount("H", DataVariables.NorthSecondHighestRemainingHeartValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1869,7 +1875,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingHeartValue = DataVariables.DeclarerLowestRemainingHeartValue Then
                             If DataVariables.NorthSecondLowestRemainingHeartValue = DataVariables.DeclarerSecondLowestRemainingHeartValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthLowestRemainingHeartValue = DataVariables.PlayLowestRemainingHeartValue And DataVariables.NorthSecondLowestRemainingHeartValue = DataVariables.PlaySecondLowestRemainingHeartValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If DataVariables.NorthTotalHeartCount > 2 Then
                                     NorthWinnerGapCount("H", DataVariables.NorthSecondLowestRemainingHeartValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1885,7 +1893,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingClubValue = DataVariables.DeclarerHighestRemainingClubValue Then
                             If DataVariables.NorthSecondHighestRemainingClubValue = DataVariables.DeclarerSecondHighestRemainingClubValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthHighestRemainingClubValue = DataVariables.PlayHighestRemainingClubValue And DataVariables.NorthSecondHighestRemainingClubValue = DataVariables.PlaySecondHighestRemainingClubValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If DataVariables.NorthTotalClubCount > 2 Then
                                     NorthWinnerGapCount("C", DataVariables.NorthSecondHighestRemainingClubValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1897,7 +1907,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingClubValue = DataVariables.DeclarerLowestRemainingClubValue Then
                             If DataVariables.NorthSecondLowestRemainingClubValue = DataVariables.DeclarerSecondLowestRemainingClubValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthLowestRemainingClubValue = DataVariables.PlayLowestRemainingClubValue And DataVariables.NorthSecondLowestRemainingClubValue = DataVariables.PlaySecondLowestRemainingClubValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If DataVariables.NorthTotalClubCount > 2 Then
                                     NorthWinnerGapCount("C", DataVariables.NorthSecondLowestRemainingClubValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1913,7 +1925,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingDiamondValue = DataVariables.DeclarerHighestRemainingDiamondValue Then
                             If DataVariables.NorthSecondHighestRemainingDiamondValue = DataVariables.DeclarerSecondHighestRemainingDiamondValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthHighestRemainingDiamondValue = DataVariables.PlayHighestRemainingDiamondValue And DataVariables.NorthSecondHighestRemainingDiamondValue = DataVariables.PlaySecondHighestRemainingDiamondValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If DataVariables.NorthTotalDiamondCount > 2 Then
                                     NorthWinnerGapCount("D", DataVariables.NorthSecondHighestRemainingDiamondValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1925,7 +1939,9 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingDiamondValue = DataVariables.DeclarerLowestRemainingDiamondValue Then
                             If DataVariables.NorthSecondLowestRemainingDiamondValue = DataVariables.DeclarerSecondLowestRemainingDiamondValue Then
-                                Cnt = Cnt + 1
+                                If Not (DataVariables.NorthLowestRemainingDiamondValue = DataVariables.PlayLowestRemainingDiamondValue And DataVariables.NorthSecondLowestRemainingDiamondValue = DataVariables.PlaySecondLowestRemainingDiamondValue) Then
+                                    Cnt = Cnt + 1
+                                End If
                                 If DataVariables.NorthTotalDiamondCount > 2 Then
                                     NorthWinnerGapCount("D", DataVariables.NorthSecondLowestRemainingDiamondValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1937,8 +1953,8 @@ Skip09:
             End If
         End If
 
-        ' The same extra count when North is not the winning bidder, compared against the Play
-        ' values.
+        ' When North is not the winning bidder, only GapCount is added, against the Play values:
+        ' the General Winners block has already counted 2 for the top pair.
         If DataVariables.WinningBidder <> "N" Then
             If DataVariables.NorthTotalSpadeCount > 1 And DataVariables.PlayTrumpSuit <> "S" Then
                 ' Suits where North holds every card left in play were counted in full above and
@@ -1947,7 +1963,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingSpadeValue = DataVariables.PlayHighestRemainingSpadeValue Then
                             If DataVariables.NorthSecondHighestRemainingSpadeValue = DataVariables.PlaySecondHighestRemainingSpadeValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalSpadeCount > 2 Then
                                     NorthWinnerGapCount("S", DataVariables.NorthSecondHighestRemainingSpadeValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1959,7 +1974,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingSpadeValue = DataVariables.PlayLowestRemainingSpadeValue Then
                             If DataVariables.NorthSecondLowestRemainingSpadeValue = DataVariables.PlaySecondLowestRemainingSpadeValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalSpadeCount > 2 Then
                                     NorthWinnerGapCount("S", DataVariables.NorthSecondLowestRemainingSpadeValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1975,7 +1989,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingHeartValue = DataVariables.PlayHighestRemainingHeartValue Then
                             If DataVariables.NorthSecondHighestRemainingHeartValue = DataVariables.PlaySecondHighestRemainingHeartValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalHeartCount > 2 Then
                                     NorthWinnerGapCount("H", DataVariables.NorthSecondHighestRemainingHeartValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -1987,7 +2000,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingHeartValue = DataVariables.PlayLowestRemainingHeartValue Then
                             If DataVariables.NorthSecondLowestRemainingHeartValue = DataVariables.PlaySecondLowestRemainingHeartValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalHeartCount > 2 Then
                                     NorthWinnerGapCount("H", DataVariables.NorthSecondLowestRemainingHeartValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -2003,7 +2015,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingClubValue = DataVariables.PlayHighestRemainingClubValue Then
                             If DataVariables.NorthSecondHighestRemainingClubValue = DataVariables.PlaySecondHighestRemainingClubValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalClubCount > 2 Then
                                     NorthWinnerGapCount("C", DataVariables.NorthSecondHighestRemainingClubValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -2015,7 +2026,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingClubValue = DataVariables.PlayLowestRemainingClubValue Then
                             If DataVariables.NorthSecondLowestRemainingClubValue = DataVariables.PlaySecondLowestRemainingClubValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalClubCount > 2 Then
                                     NorthWinnerGapCount("C", DataVariables.NorthSecondLowestRemainingClubValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -2031,7 +2041,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "U" Then
                         If DataVariables.NorthHighestRemainingDiamondValue = DataVariables.PlayHighestRemainingDiamondValue Then
                             If DataVariables.NorthSecondHighestRemainingDiamondValue = DataVariables.PlaySecondHighestRemainingDiamondValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalDiamondCount > 2 Then
                                     NorthWinnerGapCount("D", DataVariables.NorthSecondHighestRemainingDiamondValue, GapCount)
                                     Cnt = Cnt + GapCount
@@ -2043,7 +2052,6 @@ Skip09:
                     If DataVariables.PlayHandDirection = "D" Then
                         If DataVariables.NorthLowestRemainingDiamondValue = DataVariables.PlayLowestRemainingDiamondValue Then
                             If DataVariables.NorthSecondLowestRemainingDiamondValue = DataVariables.PlaySecondLowestRemainingDiamondValue Then
-                                Cnt = Cnt + 1
                                 If DataVariables.NorthTotalDiamondCount > 2 Then
                                     NorthWinnerGapCount("D", DataVariables.NorthSecondLowestRemainingDiamondValue, GapCount)
                                     Cnt = Cnt + GapCount
