@@ -156,8 +156,6 @@ Partial Module NorthWithJokers
             DataVariables.NorthHeartsThree = ""
         ElseIf CardValue = 13 Then
             DataVariables.NorthHeartsTwo = ""
-        Else
-            GoTo LabelClubs
         End If
         Exit Sub
 
