@@ -359,9 +359,7 @@ D1:
             End If
         End If
         Ans = "Y"
-        ' This reads SouthCardSuitPlayed, not Suit, so that field must already hold the chosen
-        ' card's suit.
-        If SouthCardSuitPlayed = PlayTrumpSuit Then
+        If Suit = PlayTrumpSuit Then
             SouthPlayedTrump = "Y"
         End If
 
