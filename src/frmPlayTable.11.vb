@@ -410,14 +410,13 @@ ExitSub:
         ' and High=6 gives Floor(6*r + 1), one of 1 to 6.
         RandomNumber = Math.Floor((High - Low + 1) * Rnd() + Low)
     End Sub
+    Private Shared ReadOnly SharedRandomObject As New System.Random()
     ''' <summary>
     ''' Note the argument order: maximum first, then minimum. Random.Next excludes the maximum, so
     ''' Max=10 and Min=1 give 1 to 9. Next throws if MinNumber is greater than MaxNumber.
     ''' </summary>
     Function RandomNumber(ByRef MaxNumber As Integer, ByRef MinNumber As Integer, ByRef myNewRandomNum As Integer) As Integer
-        ' The seed is the current millisecond, 0 to 999, so calls within the same millisecond get
-        ' the same value.
-        Dim MyNewRandomObject As New System.Random(System.DateTime.Now.Millisecond)
+        Dim MyNewRandomObject As System.Random = SharedRandomObject
         Randomize()
         myNewRandomNum = MyNewRandomObject.Next(MinNumber, MaxNumber)
         Return myNewRandomNum
