@@ -5,7 +5,7 @@
 Public Class frmBid
     Dim ChangeCheckStatus As String
     ''' <summary>
-    ''' "" until Bid or Pass runs; FormClosing treats "" as a close without a choice.
+    ''' "" until a bid or pass is accepted; FormClosing treats "" as a close without a choice.
     ''' </summary>
     Dim BidMade As String
     Dim Response As Integer
@@ -117,7 +117,6 @@ Public Class frmBid
     ''' </summary>
     Private Sub Bid()
         Action = "B"
-        BidMade = "Y"
 
         If CheckBox1.CheckState = 1 Then
             SelectedSouthBid = 3
@@ -290,6 +289,7 @@ Public Class frmBid
         ' Direction and suit are copied from the SHD and SS labels set by the direction and suit
         ' box handlers, not from SouthHandDirection.
         WinningBidLevel = SelectedSouthBid
+        If SouthHandDirection = "D" And SelectedSouthTrumpSuit <> "N" Then frmPlayTable.SHD.Text = "Special"
         WinningBidDirection = frmPlayTable.SHD.Text
         WinningSuit = frmPlayTable.SS.Text
         PlayTrumpSuit = SelectedSouthTrumpSuit
@@ -328,6 +328,7 @@ Public Class frmBid
         ' Marks South as holder of the high bid; SetForBid compares against the seat named in this
         ' label.
         frmPlayTable.WBB.Text = "South"
+        BidMade = "Y"
         Me.Hide()
         ' Close raises FormClosing. BidMade is already "Y" and WinningBidLevel is now set, so the
         ' close is neither cancelled nor turned into a pass.
@@ -352,7 +353,10 @@ Public Class frmBid
         ' without passing.
         If CheckBox1.CheckState = 1 Or CheckBox2.CheckState = 1 Or CheckBox3.CheckState = 1 Or CheckBox4.CheckState = 1 Or CheckBox5.CheckState = 1 Then
             Response = MsgBox("You have checked several boxes indicating you might bid. You passed instead.  Would you like to bid?", MsgBoxStyle.YesNo, "Bid 2 Go® Bidwhist - EVALUATION SYSTEM")
-            If Response = MsgBoxResult.Yes Then Exit Sub
+            If Response = MsgBoxResult.Yes Then
+                BidMade = ""
+                Exit Sub
+            End If
         End If
         ' "Pass" in both labels records South's pass on the table.
         frmPlayTable.SS.Text = "Pass"
@@ -408,6 +412,10 @@ Public Class frmBid
         If BidMade = "" Then
             BidMade = "Y"
             Pass()
+            If BidMade = "" Then
+                e.Cancel = True
+                frmPlayTable.Button13.Enabled = False
+            End If
         End If
     End Sub
 
