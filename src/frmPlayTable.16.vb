@@ -1194,10 +1194,10 @@ Partial Public Class frmPlayTable
         Path = CheckDirectory & "\BidwhistPlayerNames.txt"
         If My.Computer.FileSystem.FileExists(Path) Then
             FileOpen(1, Path, OpenMode.Input)
-            Input(1, SouthName)
-            Input(1, NorthName)
-            Input(1, WestName)
-            Input(1, EastName)
+            SouthName = LineInput(1)
+            NorthName = LineInput(1)
+            WestName = LineInput(1)
+            EastName = LineInput(1)
             FileClose(1)
             txtWestName.Text = WestName
             txtEastName.Text = EastName
