@@ -192,4 +192,12 @@ Public Class BiddingTests
         CloseMainTable()
     End Sub
 
+    <Fact>
+    Public Sub SouthWhoClosesTheBidDialogAndAnswersYesStillGetsToBidOnThePlainTable()
+        InFreshFolder()
+        Dim Table = PlainTableTests.StartTable()
+        ' South deals: East bids 5 uptown in diamonds before South.
+        Assert.Equal("high South 7 No", JokersTableTests.SouthAnswers(Table, Table.Timer1, Table.Timer2, 3, Function(Dialog) JokersTableTests.ClosesThenBids(Dialog, Table.WBB)))
+    End Sub
+
 End Class

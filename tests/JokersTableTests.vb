@@ -194,4 +194,102 @@ Public Class JokersTableTests
         CloseJokersTable()
     End Sub
 
+    ''' <summary>Answers the program's next question box with Answer ("Yes" or "No").</summary>
+    Friend Shared Function AnswerQuestion(ByVal Answer As String) As Timer
+        Dim Answering As New Timer With {.Interval = 20}
+        AddHandler Answering.Tick, Sub()
+                                       For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           If Open.GetType().Name = "MessageBoxForm" Then
+                                               For Each Button As Button In Open.Controls.OfType(Of Button)()
+                                                   If Button.Text.Replace("&", "") = Answer Then Answering.Stop() : Button.PerformClick() : Exit Sub
+                                               Next
+                                           End If
+                                       Next
+                                   End Sub
+        Answering.Start()
+        Return Answering
+    End Function
+
+    ''' <summary>
+    ''' Deals preset deal 5 laid out straight on Table (as StartJokersTable or
+    ''' PlainTableTests.StartTable leaves it) with Dealer dealing. Answer then works South's bid
+    ''' dialog and returns what the test looks at.
+    ''' </summary>
+    Friend Shared Function SouthAnswers(ByVal Table As Form, ByVal Timer1 As Timer, ByVal Timer2 As Timer, ByVal Dealer As Integer, ByVal Answer As Func(Of Form, String)) As String
+        EvaluationHand = 4
+        CurrentDealer = Dealer
+        SouthNorthBoard = 0
+        EastWestBoard = 0
+        SouthNorthHasBump = ""
+        EastWestHasBump = ""
+        Dim Result As String = Nothing
+        Dim South As New Timer With {.Interval = 50}
+        AddHandler South.Tick, Sub()
+                                   For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Dialog.GetType().Name.StartsWith("frmBid") AndAlso Dialog.Visible Then
+                                           South.Stop()
+                                           Result = Answer(Dialog)
+                                           Exit Sub
+                                       End If
+                                   Next
+                               End Sub
+        South.Start()
+        Try
+            Raise(PlayTests.Box(Table, "Button13"), "OnMouseUp", Mouse)
+            Assert.True(PumpUntil(Function() Result IsNot Nothing))
+        Finally
+            South.Stop()
+            Timer1.Enabled = False
+            Timer2.Enabled = False
+            If TypeOf Table Is frmJokers Then Table.Close()
+            CloseMainTable()
+        End Try
+        Return Result
+    End Function
+
+    ''' <summary>Checks the dialog's boxes by name, then clicks Bid when Bid is True.</summary>
+    Private Shared Sub Check(ByVal Dialog As Form, ByVal Bid As Boolean, ParamArray Boxes() As String)
+        For Each Name As String In Boxes
+            CType(PlayTests.Box(Dialog, Name), CheckBox).Checked = True
+        Next
+        If Bid Then Raise(PlayTests.Box(Dialog, "PictureBox1"), "OnMouseUp", Mouse)
+    End Sub
+
+    ''' <summary>
+    ''' Checks level 7, closes the dialog with its close box and answers Yes to "Would you like to
+    ''' bid?", then bids 7 No Trump uptown if the dialog is still open. Returns what the table shows.
+    ''' </summary>
+    Friend Shared Function ClosesThenBids(ByVal Dialog As Form, ByVal WBB As TextBox) As String
+        Check(Dialog, False, "CheckBox5")
+        Dim Yes = AnswerQuestion("Yes")
+        Dialog.Close()
+        Yes.Stop()
+        If Not Dialog.Visible Then Return "closed, high " & WBB.Text
+        Check(Dialog, True, "CheckBox6", "CheckBox10")
+        Return "high " & WBB.Text & " " & WinningBidLevel & " " & WinningSuit
+    End Function
+
+    <Fact>
+    Public Sub SouthWhoClosesTheBidDialogAndAnswersYesStillGetsToBid()
+        InFreshFolder()
+        ' West deals: North bids 5 uptown in spades and East passes before South.
+        Dim Table = StartJokersTable()
+        Assert.Equal("high South 7 No", SouthAnswers(Table, Table.Timer1, Table.Timer2, 0, Function(Dialog) ClosesThenBids(Dialog, Table.WBB)))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheBidDialogAfterARefusedBidPassesForSouth()
+        InFreshFolder()
+        Dim Table = StartJokersTable()
+        Dim Result = SouthAnswers(Table, Table.Timer1, Table.Timer2, 0,
+                                  Function(Dialog)
+                                      ' Spades with no level is refused; then the window's close box.
+                                      Check(Dialog, True, "CheckBox12")
+                                      Dim Refused = Dialog.Visible
+                                      Dialog.Close()
+                                      Return Refused & " " & frmJ.SHD.Text & " " & frmJ.SS.Text
+                                  End Function)
+        Assert.Equal("True Pass Pass", Result)
+    End Sub
+
 End Class

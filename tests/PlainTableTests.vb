@@ -133,4 +133,43 @@ Public Class PlainTableTests
         CloseMainTable()
     End Sub
 
+    <Fact>
+    Public Sub SavedNamesWithACommaComeBackInTheirSeats()
+        InFreshFolder()
+        Jokers = "N"
+        StartTable()
+        Dim Names As New frmNames
+        Try
+            Names.Show()
+            Names.txtSouthName.Text = "Smith, Jr"
+            Names.txtNorthName.Text = "Bo"
+            Names.txtWestName.Text = "Cy"
+            Names.txtEastName.Text = "Di"
+            Names.Button4.PerformClick()
+        Finally
+            Names.Dispose()
+        End Try
+        CloseMainTable()
+        ' Enter Names opened again shows each name in its own box.
+        Dim Again As New frmNames
+        Try
+            Again.Show()
+            Assert.Equal("Smith, Jr", Again.txtSouthName.Text)
+            Assert.Equal("Bo", Again.txtNorthName.Text)
+            Assert.Equal("Di", Again.txtEastName.Text)
+        Finally
+            Again.Dispose()
+        End Try
+        ' The table reads the same file at start.
+        Dim Table = StartTable()
+        Try
+            Assert.Equal("Smith, Jr", Table.txtSouthName.Text)
+            Assert.Equal("Bo", Table.txtNorthName.Text)
+            Assert.Equal("Di", Table.txtGSRedTeamName2.Text)
+        Finally
+            SouthName = ""
+            CloseMainTable()
+        End Try
+    End Sub
+
 End Class

@@ -357,4 +357,104 @@ Public Class PlayTests
         Assert.Equal("H S", Weaker & " " & Stronger)
     End Sub
 
+    ''' <summary>
+    ''' Gives Seat, downtown with Trump as trump, the big joker (already played), the small
+    ''' joker, the 10 and the 6 of trump in slots 0 to 3 and an 8 of each other suit after them.
+    ''' An ace of trump is winning the trick, led by Lead.
+    ''' </summary>
+    Private Shared Sub HoldSmallJokerAfterBigJoker(ByVal Seat As String, ByVal Trump As String, ByVal Lead As String)
+        Dim Field = Sub(Name As String, Value As Object) GetType(DataVariables).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).SetValue(Nothing, Value)
+        Dim Others As String = "SHCD".Replace(Trump, "")
+        Dim Suits(17) As String, Values(17) As Integer, JokerValues(17) As Integer, Marks(17) As String
+        For Slot As Integer = 0 To 6
+            Suits(Slot) = If(Slot < 4, Trump, Others.Substring(Slot - 4, 1))
+            Values(Slot) = {0, 0, 5, 9, 7, 7, 7}(Slot)
+        Next
+        JokerValues(0) = 1 : JokerValues(1) = 2 : Marks(0) = "P"
+        Field("Sorted" & Seat & "HandSuit", Suits) : Field("Sorted" & Seat & "HandValue", Values)
+        Field("Sorted" & Seat & "HandJokerValue", JokerValues) : Field(Seat & "HandDiscard", Marks)
+        For Each Suit As String In {"S", "H", "C", "D"}
+            Dim Name As String = Seat & {"Spade", "Heart", "Club", "Diamond"}(InStr("SHCD", Suit) - 1)
+            Dim First As Integer = If(Suit = Trump, 0, 4 + Others.IndexOf(Suit))
+            Field(Name & "StartAt", First) : Field(Name & "EndAt", If(Suit = Trump, 3, First)) : Field(Name & "sAce", "")
+            Field(Seat & "Total" & Name.Substring(Seat.Length) & "Count", If(Suit = Trump, 3, 1))
+        Next
+        Field(Seat & "BigJoker", "") : Field(Seat & "SmallJoker", "Y")
+        PlayTrumpSuit = Trump : PlayHandDirection = "D" : WasTrumped = "" : WinningCardValue = 1
+        PlayLead = Lead : LeadCardSuitPlayed = Trump
+    End Sub
+
+    <Fact>
+    Public Sub ASeatTrumpsAnAceWithItsSmallJokerNotWithTheBigJokerItAlreadyPlayed()
+        Dim Table = StartJokersTable(1)
+        Try
+            DealAndBid(Table, 6, 4, "C", "D")
+            Table.Timer1.Enabled = False
+            Dim Plays As Action() = {AddressOf WestSpadesBeatTheFallenCardWithJokers, AddressOf WestHeartsBeatTheFallenCardWithJokers,
+                                     AddressOf WestClubsBeatTheFallenCardWithJokers, AddressOf WestDiamondsBeatTheFallenCardWithJokers,
+                                     AddressOf NorthSpadesBeatTheFallenCardWithJokers, AddressOf NorthHeartsBeatTheFallenCardWithJokers,
+                                     AddressOf NorthClubsBeatTheFallenCardWithJokers, AddressOf NorthDiamondsBeatTheFallenCardWithJokers,
+                                     AddressOf EastSpadesBeatTheFallenCardWithJokers, AddressOf EastHeartsBeatTheFallenCardWithJokers,
+                                     AddressOf EastClubsBeatTheFallenCardWithJokers, AddressOf EastDiamondsBeatTheFallenCardWithJokers}
+            For Each Seat As String In {"West", "North", "East"}
+                For Each Trump As String In {"S", "H", "C", "D"}
+                    ' South leads to West; West leads to North and East, so neither plays last.
+                    HoldSmallJokerAfterBigJoker(Seat, Trump, If(Seat = "West", "S", "W"))
+                    Plays(4 * Array.IndexOf({"West", "North", "East"}, Seat) + InStr("SHCD", Trump) - 1)()
+                    ' The small joker's slot is the one marked played, and the seat no longer holds it.
+                    Dim Marks() As String = If(Seat = "West", WestHandDiscard, If(Seat = "North", NorthHandDiscard, EastHandDiscard))
+                    Assert.Equal(Seat & " " & Trump & " P", Seat & " " & Trump & " " & Marks(1))
+                    Assert.Equal("", If(Seat = "West", WestSmallJoker, If(Seat = "North", NorthSmallJoker, EastSmallJoker)))
+                Next
+            Next
+        Finally
+            StopTable(Table.Timer1, Table.Timer2)
+            Table.Close()
+            CloseMainTable()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WestLeadsTheSuitEastSignalledThoughWestHasNotDiscarded()
+        ' East declared four spades uptown and West is on lead. East's first discard was a club;
+        ' West has discarded nothing. West holds two hearts and two clubs, neither suit's top card.
+        WinningBidder = "E" : PlayTrumpSuit = "S" : PlayHandDirection = "U"
+        EastFirstCardSuitDiscard = "C" : EastSecondCardSuitDiscard = "" : WestFirstCardSuitDiscard = ""
+        WestTotalSpadeCount = 0 : WestTotalHeartCount = 2 : WestTotalClubCount = 2 : WestTotalDiamondCount = 0
+        WestHeartsAce = "" : WestClubsAce = ""
+        WestHighestRemainingHeartValue = 5 : PlayHighestRemainingHeartValue = 1
+        WestHighestRemainingClubValue = 5 : PlayHighestRemainingClubValue = 1
+        Dim Ans As String = ""
+        WestPickALead(Ans)
+        Assert.Equal("C", Ans)
+    End Sub
+
+    <Fact>
+    Public Sub WestCountsEachTopCardOfASideSuitOnce()
+        ' Clubs trump uptown: West holds the ace, king and queen of spades and of hearts, and the
+        ' rest of both suits is still out. That is six winners, whoever bid.
+        Jokers = "N" : PlayTrumpSuit = "C" : PlayHandDirection = "U"
+        SortedWestHandSuit = Split("S S S H H H") : SortedWestHandValue = {1, 2, 3, 1, 2, 3}
+        ReDim Preserve SortedWestHandSuit(17), SortedWestHandValue(17)
+        WestHandDiscard = New String(17) {}
+        WestSpadeStartAt = 0 : WestSpadeEndAt = 2 : WestHeartStartAt = 3 : WestHeartEndAt = 5
+        WestTotalSpadeCount = 3 : WestTotalHeartCount = 3 : WestTotalClubCount = 0 : WestTotalDiamondCount = 0
+        WestHighestRemainingSpadeValue = 1 : WestSecondHighestRemainingSpadeValue = 2
+        WestHighestRemainingHeartValue = 1 : WestSecondHighestRemainingHeartValue = 2
+        PlayHighestRemainingSpadeValue = 1 : PlaySecondHighestRemainingSpadeValue = 2
+        PlayHighestRemainingHeartValue = 1 : PlaySecondHighestRemainingHeartValue = 2
+        DeclarerHighestRemainingSpadeValue = 1 : DeclarerSecondHighestRemainingSpadeValue = 2
+        DeclarerHighestRemainingHeartValue = 1 : DeclarerSecondHighestRemainingHeartValue = 2
+        PlayRemainingSpadesCount = 13 : PlayRemainingHeartsCount = 13
+        DeclarerRemainingSpadesCount = 13 : DeclarerRemainingHeartsCount = 13
+        PlaySpadesStatus = New String(15) {} : PlayHeartsStatus = New String(15) {}
+        DeclarerSpadesStatus = New String(15) {} : DeclarerHeartsStatus = New String(15) {}
+        For Each Bidder As String In {"W", "E"}
+            WinningBidder = Bidder
+            Dim Cnt As Integer
+            WestCountMyWinners(Cnt, "", "F")
+            Assert.Equal(6, Cnt)
+        Next
+    End Sub
+
 End Class
