@@ -173,9 +173,6 @@ Partial Public Class frmReplay
                     If WName(I) = "N" Then WName(I) = "T"
                     If NName(I) = "N" Then NName(I) = "T"
                     If EName(I) = "N" Then EName(I) = "T"
-' Line labels must be unique within a procedure, so each hand's copy of this loop has its own
-' numbered label.
-SkipNonAce1:
                     ' Values are placed by column position: suit and card for South, West, North
                     ' and East, then leader and winner.
                     .Rows.Add(SName(I), SCard, WName(I), WCard, NName(I), NCard, EName(I), ECard, LeadBy, Wonby)
@@ -405,7 +402,6 @@ SkipNonAce1:
                     If WName(I) = "N" Then WName(I) = "T"
                     If NName(I) = "N" Then NName(I) = "T"
                     If EName(I) = "N" Then EName(I) = "T"
-SkipNonAce2:
                     .Rows.Add(SName(I), SCard, WName(I), WCard, NName(I), NCard, EName(I), ECard, LeadBy, Wonby)
                 Next I
             End With
@@ -622,7 +618,6 @@ SkipNonAce2:
                     If WName(I) = "N" Then WName(I) = "T"
                     If NName(I) = "N" Then NName(I) = "T"
                     If EName(I) = "N" Then EName(I) = "T"
-SkipNonAce3:
                     .Rows.Add(SName(I), SCard, WName(I), WCard, NName(I), NCard, EName(I), ECard, LeadBy, Wonby)
                 Next I
             End With
@@ -839,7 +834,6 @@ SkipNonAce3:
                     If WName(I) = "N" Then WName(I) = "T"
                     If NName(I) = "N" Then NName(I) = "T"
                     If EName(I) = "N" Then EName(I) = "T"
-SkipNonAce4:
                     .Rows.Add(SName(I), SCard, WName(I), WCard, NName(I), NCard, EName(I), ECard, LeadBy, Wonby)
                 Next I
             End With
