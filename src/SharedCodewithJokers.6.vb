@@ -12,7 +12,7 @@ Partial Module SharedCodewithJokers
         '05/11/2012 Including Gaps with Jokers: e.g., PG-Gap, PG-..J.0K.....PG
         '===========================================================================
         '===========================================================================
-        Dim Constant14 As Integer
+        Dim BetterCard As Integer
         Dim StartGapSearch As Integer
         Dim EndGapSearch As Integer
         Dim StopGapSearch As Integer
@@ -89,7 +89,7 @@ Partial Module SharedCodewithJokers
                                     Ans = "Y"
                                     TheirCardBetter = ""
                                     StartGapSearch = TheirCard
-                                    Constant14 = MyCard
+                                    BetterCard = MyCard
                                     GoTo ExitSub
                                 Else
                                     If WinningBidder = "W" And WestBigJoker = "Y" Then
@@ -97,7 +97,7 @@ Partial Module SharedCodewithJokers
                                         Ans = "Y"
                                         TheirCardBetter = ""
                                         StartGapSearch = TheirCard
-                                        Constant14 = MyCard
+                                        BetterCard = MyCard
                                         GoTo ExitSub
                                     Else
                                         If WinningBidder = "N" And NorthBigJoker = "Y" Then
@@ -105,7 +105,7 @@ Partial Module SharedCodewithJokers
                                             Ans = "Y"
                                             TheirCardBetter = ""
                                             StartGapSearch = TheirCard
-                                            Constant14 = MyCard
+                                            BetterCard = MyCard
                                             GoTo ExitSub
                                         Else
                                             If WinningBidder = "E" And EastBigJoker = "" Then
@@ -113,7 +113,7 @@ Partial Module SharedCodewithJokers
                                                 Ans = ""
                                                 TheirCardBetter = "Y"
                                                 StartGapSearch = TheirCard
-                                                Constant14 = MyCard
+                                                BetterCard = MyCard
                                                 GoTo ExitSub
                                             Else
                                                 If WinningBidder = "W" And WestBigJoker = "" Then
@@ -121,7 +121,7 @@ Partial Module SharedCodewithJokers
                                                     Ans = ""
                                                     TheirCardBetter = "Y"
                                                     StartGapSearch = TheirCard
-                                                    Constant14 = MyCard
+                                                    BetterCard = MyCard
                                                     GoTo ExitSub
                                                 Else
                                                     If WinningBidder = "N" And NorthBigJoker = "" Then
@@ -129,7 +129,7 @@ Partial Module SharedCodewithJokers
                                                         Ans = ""
                                                         TheirCardBetter = "Y"
                                                         StartGapSearch = TheirCard
-                                                        Constant14 = MyCard
+                                                        BetterCard = MyCard
                                                         GoTo ExitSub
                                                     End If
                                                 End If
@@ -230,19 +230,19 @@ Partial Module SharedCodewithJokers
             If Hand = "W" And WestBigJoker = "Y" And DeclarerSmallJoker = "Y" And WestSmallJoker = "" Then
                 GapCount = GapCount - 1  '** This means we have a Big Joker and they must have the Small Joker, 
             End If
-            Constant14 = MyCard
+            BetterCard = MyCard
             StartGapSearch = TheirCard
         Else
             ' Direction D with their card 1 and ours above it: their 1 becomes the end of the
             ' sweep and our card the start.
             If TheirCard = 1 And MyCard > 1 And PlayHandDirection = "D" Then
                 '** There's a teoretical gap, unless we choose it to be an ace Mugger. Only if  he plays up we should declare a gap 
-                Constant14 = TheirCard
+                BetterCard = TheirCard
                 StartGapSearch = MyCard
             Else
                 If PlayHandDirection = "U" Then
                     ' Only direction U. TheirCard 2 returns a gap of one with our side better. Any
-                    ' other card sweeps with our card 1 as Constant14, and in U Trying3 passes
+                    ' other card sweeps with our card 1 as BetterCard, and in U Trying3 passes
                     ' straight on to Trying5.
                     If MyCard = 1 Then '** It is possible that we have the Jack and they the Ace 
                         '** Before analyzing other options we need to see is a possible tripples situation:
@@ -255,7 +255,7 @@ Partial Module SharedCodewithJokers
                         End If
                         Ans = "Y"
                         TheirCardBetter = ""
-                        Constant14 = MyCard
+                        BetterCard = MyCard
                         StartGapSearch = TheirCard
                         GoTo Trying3
                     End If
@@ -278,13 +278,13 @@ Partial Module SharedCodewithJokers
                     If MyCard < TheirCard And MyCard <> 1 Then 'Normal Situation
                         If PlayHandDirection = "D" Then
                             TheirCardBetter = "Y"
-                            Constant14 = TheirCard
+                            BetterCard = TheirCard
                             StartGapSearch = MyCard
                             GoTo Trying3
                         Else
                             If PlayHandDirection = "U" Then
                                 TheirCardBetter = ""
-                                Constant14 = MyCard
+                                BetterCard = MyCard
                                 StartGapSearch = TheirCard
                                 Ans = "Y"
                             End If
@@ -292,13 +292,13 @@ Partial Module SharedCodewithJokers
                     Else '** Special Ace Mugger Situations.
                         If PlayHandDirection = "D" Then
                             TheirCardBetter = ""
-                            Constant14 = MyCard
+                            BetterCard = MyCard
                             StartGapSearch = TheirCard
                             Ans = "Y"
                         End If
                         If PlayHandDirection = "U" Then
                             TheirCardBetter = "Y"
-                            Constant14 = MyCard
+                            BetterCard = MyCard
                             StartGapSearch = TheirCard
                             GoTo Trying3
                         End If
@@ -310,12 +310,12 @@ Partial Module SharedCodewithJokers
                 If MyCard > TheirCard And MyCard <> 0 And TheirCard <> 0 Then
                     If PlayHandDirection = "U" Then
                         TheirCardBetter = "Y"
-                        Constant14 = TheirCard
+                        BetterCard = TheirCard
                         StartGapSearch = MyCard
                     Else
                         If PlayHandDirection = "D" Then
                             TheirCardBetter = ""
-                            Constant14 = MyCard
+                            BetterCard = MyCard
                             StartGapSearch = TheirCard
                             Ans = "Y"
                         End If
@@ -326,19 +326,19 @@ Partial Module SharedCodewithJokers
                     If PlayHandDirection = "U" Then
                         If TheirCard = 0 Then
                             TheirCardBetter = "Y"
-                            Constant14 = TheirCard
+                            BetterCard = TheirCard
                             StartGapSearch = MyCard
                             Ans = ""
                         Else
                             TheirCardBetter = ""
-                            Constant14 = MyCard
+                            BetterCard = MyCard
                             StartGapSearch = TheirCard
                             Ans = "Y"
                         End If
                     End If
                     If PlayHandDirection = "D" Then
                         TheirCardBetter = "Y"
-                        Constant14 = MyCard
+                        BetterCard = MyCard
                         StartGapSearch = TheirCard
                     Else
                         '** For ex. North&South Hookups!!!
@@ -483,7 +483,7 @@ Trying3:
                             End If
                         Loop
                     Else
-                        If Constant14 = 1 Then
+                        If BetterCard = 1 Then
                             EndGapSearch = 13
                             If StartGapSearch = 13 Then
                                 GapCount = GapCount + 1
@@ -505,7 +505,7 @@ Trying3:
                         End If
                         ' Cards one rank apart leave no room between them, so the count is set to
                         ' exactly one, whatever was counted before, and Ans follows TheirCardBetter.
-                        If Constant14 - StartGapSearch = 1 Then
+                        If BetterCard - StartGapSearch = 1 Then
                             GapCount = 1
                             If TheirCardBetter = "" Then
                                 Ans = "Y"
@@ -516,23 +516,23 @@ Trying3:
                         End If
 
 
-                        ' This counts from StartGapSearch up to and including Constant14, adding
+                        ' This counts from StartGapSearch up to and including BetterCard, adding
                         ' one for each rank not marked "P". Both end ranks are checked: for
-                        ' StartGapSearch 5 and Constant14 9, ranks 5 to 9 are looked at.
+                        ' StartGapSearch 5 and BetterCard 9, ranks 5 to 9 are looked at.
                         Do
                             If PlaySpadesStatus(EndGapSearch) = "P" Then
                             Else
                                 GapCount = GapCount + 1
                             End If
-                            If EndGapSearch = Constant14 Then
+                            If EndGapSearch = BetterCard Then
                                 If TheirCardBetter = "" Then Ans = "Y"
                                 Exit Sub
                             End If
                             EndGapSearch = EndGapSearch + 1
                             ' The sweep wraps from 13 to 0. So for StartGapSearch 12 and
-                            ' Constant14 2 it checks 12, 13, 0, 1 and 2. After the wrap the Loop
+                            ' BetterCard 2 it checks 12, 13, 0, 1 and 2. After the wrap the Loop
                             ' While test is always true, so the only way out is reaching
-                            ' Constant14, which must lie from 0 to 13.
+                            ' BetterCard, which must lie from 0 to 13.
                             If EndGapSearch = 14 Then EndGapSearch = 0
                         Loop While EndGapSearch < 14
                     End If
@@ -649,11 +649,11 @@ TryHearts:
                             End If
                         Loop
                     Else
-                        If Constant14 = 1 Then
+                        If BetterCard = 1 Then
                             EndGapSearch = 13
                             GapCount = GapCount + 1
                             If StartGapSearch = 13 Then
-                                If Constant14 = 1 Then
+                                If BetterCard = 1 Then
                                     If GapCount > 1 Then Ans = "Y"
                                     Exit Sub
                                 End If
@@ -667,7 +667,7 @@ TryHearts:
                                 Loop
                             End If
                         End If
-                        If Constant14 - StartGapSearch = 1 Then
+                        If BetterCard - StartGapSearch = 1 Then
                             GapCount = 1
                             If TheirCardBetter = "" Then
                                 Ans = "Y"
@@ -683,7 +683,7 @@ TryHearts:
                             Else
                                 GapCount = GapCount + 1
                             End If
-                            If EndGapSearch = Constant14 Then
+                            If EndGapSearch = BetterCard Then
                                 If TheirCardBetter = "" Then Ans = "Y"
                                 Exit Sub
                             End If
@@ -801,7 +801,7 @@ TryClubs:
                             End If
                         Loop
                     Else
-                        If Constant14 = 1 Then
+                        If BetterCard = 1 Then
                             EndGapSearch = 13
                             If StartGapSearch = 13 Then
                                 GapCount = GapCount + 1
@@ -821,7 +821,7 @@ TryClubs:
                                 End If
                             Loop
                         End If
-                        If Constant14 - StartGapSearch = 1 Then
+                        If BetterCard - StartGapSearch = 1 Then
                             GapCount = 1
                             If TheirCardBetter = "" Then
                                 Ans = "Y"
@@ -836,7 +836,7 @@ TryClubs:
                             Else
                                 GapCount = GapCount + 1
                             End If
-                            If EndGapSearch = Constant14 Then
+                            If EndGapSearch = BetterCard Then
                                 If TheirCardBetter = "" Then Ans = "Y"
                                 Exit Sub
                             End If
@@ -955,7 +955,7 @@ TryDiamonds:
                             End If
                         Loop
                     Else
-                        If Constant14 = 1 Then
+                        If BetterCard = 1 Then
                             EndGapSearch = 13
                             If StartGapSearch = 13 Then
                                 GapCount = GapCount + 1
@@ -977,7 +977,7 @@ TryDiamonds:
                         End If
 
 
-                        If Constant14 - StartGapSearch = 1 Then
+                        If BetterCard - StartGapSearch = 1 Then
                             GapCount = 1
                             If TheirCardBetter = "" Then
                                 Ans = "Y"
@@ -991,7 +991,7 @@ TryDiamonds:
                             Else
                                 GapCount = GapCount + 1
                             End If
-                            If EndGapSearch = Constant14 Then
+                            If EndGapSearch = BetterCard Then
                                 If TheirCardBetter = "" Then Ans = "Y"
                                 Exit Sub
 
@@ -1010,16 +1010,16 @@ Trying5:
         'Adding the Case of Jokers X Joker
         '===================================
         '===================================
-        If Constant14 + 1 = StartGapSearch Then GoTo ExitSub
+        If BetterCard + 1 = StartGapSearch Then GoTo ExitSub
         '===================================
         '===================================
         'Both Hands have cards in this Suit
         '===================================
         '===================================
 
-        EndGapSearch = Constant14
+        EndGapSearch = BetterCard
         ' Value 0 is the joker, so the sweep then starts at rank 1. For two distinct cards from 1
-        ' to 13, the U branches above leave the lower card in Constant14 and the higher in
+        ' to 13, the U branches above leave the lower card in BetterCard and the higher in
         ' StartGapSearch. For example, 3 and 7 check ranks 3, 4, 5 and 6, adding one for each rank
         ' not marked "P".
         If EndGapSearch = 0 Then EndGapSearch = EndGapSearch + 1
@@ -1039,7 +1039,7 @@ TryS: 'This is the No-Corner-Addition calculation
         End If
         EndGapSearch = EndGapSearch + 1
         ' The test comes after the first step, so at least one rank is always checked, even when
-        ' Constant14 is not below StartGapSearch.
+        ' BetterCard is not below StartGapSearch.
         If EndGapSearch < StopGapSearch Then GoTo TryS
         GoTo ExitSub
 
