@@ -416,9 +416,8 @@ ExitSub:
     ''' Max=10 and Min=1 give 1 to 9. Next throws if MinNumber is greater than MaxNumber.
     ''' </summary>
     Function RandomNumber(ByRef MaxNumber As Integer, ByRef MinNumber As Integer, ByRef myNewRandomNum As Integer) As Integer
-        Dim MyNewRandomObject As System.Random = SharedRandomObject
         Randomize()
-        myNewRandomNum = MyNewRandomObject.Next(MinNumber, MaxNumber)
+        myNewRandomNum = SharedRandomObject.Next(MinNumber, MaxNumber)
         Return myNewRandomNum
     End Function
     Private Sub Button7_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs)

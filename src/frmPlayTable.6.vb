@@ -327,7 +327,7 @@ Partial Public Class frmPlayTable
 
             NorthHand(i) = Shuffle1(k)
             NorthHandSuit(i) = Shuffle1Suit(k)
-            NorthHandValue(i) = CInt(Shuffle1Position(k))
+            NorthHandValue(i) = Shuffle1Position(k)
 
             kk = NorthHandValue(i) - 1
             If NorthHandSuit(i) = "C" Then
