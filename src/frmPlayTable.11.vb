@@ -365,8 +365,8 @@ ExitSub:
         W9.Image = SortedWestHand(8) : W10.Image = SortedWestHand(9)
         W11.Image = SortedWestHand(10) : W12.Image = SortedWestHand(11)
         'Lets Show South
-        Respond = MsgBox("Reshow your hand also?", 4, "Bid 2 Go® Bidwhist - EVALUATION SYSTEM")
-        If Respond = 7 Then Exit Sub
+        Respond = MsgBox("Reshow your hand also?", MsgBoxStyle.YesNo, "Bid 2 Go® Bidwhist - EVALUATION SYSTEM")
+        If Respond = MsgBoxResult.No Then Exit Sub
         S1.Image = Nothing : S2.Image = Nothing : S3.Image = Nothing
         S4.Image = Nothing : S5.Image = Nothing : S6.Image = Nothing
         S7.Image = Nothing : S8.Image = Nothing : S9.Image = Nothing

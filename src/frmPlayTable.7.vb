@@ -15,12 +15,12 @@ Partial Public Class frmPlayTable
     ''' </summary>
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' ChrW(174) is the registered sign (®). TextBox5 shows the same character.
-        Me.Text = "Bid 2 Go" & ChrW(174) & " Bidwhist - EVALUATION SYSTEM"
+        ' TrademarkSymbol is the registered sign (®). TextBox5 shows the same character.
+        Me.Text = "Bid 2 Go" & TrademarkSymbol & " Bidwhist - EVALUATION SYSTEM"
         ' -1 matches none of the dealer codes used by the fixed deals below (0 South, 2 East, 3
         ' West).
         CurrentDealer = -1
-        TextBox5.Text = ChrW(174)
+        TextBox5.Text = TrademarkSymbol
         PassOnTextBoxClicks(ToolStrip1)
 
         'Folder used for any files that are loaded or saved locally.
