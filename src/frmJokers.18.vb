@@ -20,7 +20,7 @@ Partial Public Class frmJokers
         Dim TmpY As String
         Dim CardCount As Integer
         Dim CardPointer As Integer
-        Dim SouthNorthBid As Integer
+        Dim ValueNdx As Integer
         Dim O As Integer
 
         ' This runs only when a reload has been requested or a tournament round is being replayed.
@@ -349,18 +349,18 @@ Partial Public Class frmJokers
                                 ' value outside 1 to 19 gives an index out of range. Jokers and
                                 ' any other suit take the Else branch, store no index and only
                                 ' advance the count.
-                                SouthNorthBid = DataVariables.SouthHandValue(SC) - 1
+                                ValueNdx = DataVariables.SouthHandValue(SC) - 1
                                 If DataVariables.SouthHandSuit(SC) = "C" Then
-                                    DataVariables.SouthClubs(SouthNorthBid) = SC
+                                    DataVariables.SouthClubs(ValueNdx) = SC
                                     SC = SC + 1
                                 ElseIf DataVariables.SouthHandSuit(SC) = "S" Then
-                                    DataVariables.SouthSpades(SouthNorthBid) = SC
+                                    DataVariables.SouthSpades(ValueNdx) = SC
                                     SC = SC + 1
                                 ElseIf DataVariables.SouthHandSuit(SC) = "H" Then
-                                    DataVariables.SouthHearts(SouthNorthBid) = SC
+                                    DataVariables.SouthHearts(ValueNdx) = SC
                                     SC = SC + 1
                                 Else
-                                    If DataVariables.SouthHandSuit(SC) = "D" Then DataVariables.SouthDiamonds(SouthNorthBid) = SC
+                                    If DataVariables.SouthHandSuit(SC) = "D" Then DataVariables.SouthDiamonds(ValueNdx) = SC
                                     SC = SC + 1
                                 End If
                             ElseIf Temp = "N" Then
@@ -368,18 +368,18 @@ Partial Public Class frmJokers
                                 CardPointer = 0
                                 GetImage(DataVariables.NorthHandSuit(NC), DataVariables.NorthHandValue(NC), CardPointer)
                                 DataVariables.NorthHand(NC) = DataVariables.CardDeck(CardPointer)
-                                SouthNorthBid = DataVariables.NorthHandValue(NC) - 1
+                                ValueNdx = DataVariables.NorthHandValue(NC) - 1
                                 If DataVariables.NorthHandSuit(NC) = "C" Then
-                                    DataVariables.NorthClubs(SouthNorthBid) = NC
+                                    DataVariables.NorthClubs(ValueNdx) = NC
                                     NC = NC + 1
                                 ElseIf DataVariables.NorthHandSuit(NC) = "S" Then
-                                    DataVariables.NorthSpades(SouthNorthBid) = NC
+                                    DataVariables.NorthSpades(ValueNdx) = NC
                                     NC = NC + 1
                                 ElseIf DataVariables.NorthHandSuit(NC) = "H" Then
-                                    DataVariables.NorthHearts(SouthNorthBid) = NC
+                                    DataVariables.NorthHearts(ValueNdx) = NC
                                     NC = NC + 1
                                 Else
-                                    If DataVariables.NorthHandSuit(NC) = "D" Then DataVariables.NorthDiamonds(SouthNorthBid) = NC
+                                    If DataVariables.NorthHandSuit(NC) = "D" Then DataVariables.NorthDiamonds(ValueNdx) = NC
                                     NC = NC + 1
                                 End If
                             ElseIf Temp = "E" Then
@@ -387,18 +387,18 @@ Partial Public Class frmJokers
                                 CardPointer = 0
                                 GetImage(DataVariables.EastHandSuit(EC), DataVariables.EastHandValue(EC), CardPointer)
                                 DataVariables.EastHand(EC) = DataVariables.CardDeck(CardPointer)
-                                SouthNorthBid = DataVariables.EastHandValue(EC) - 1
+                                ValueNdx = DataVariables.EastHandValue(EC) - 1
                                 If DataVariables.EastHandSuit(EC) = "C" Then
-                                    DataVariables.EastClubs(SouthNorthBid) = EC
+                                    DataVariables.EastClubs(ValueNdx) = EC
                                     EC = EC + 1
                                 ElseIf DataVariables.EastHandSuit(EC) = "S" Then
-                                    DataVariables.EastSpades(SouthNorthBid) = EC
+                                    DataVariables.EastSpades(ValueNdx) = EC
                                     EC = EC + 1
                                 ElseIf DataVariables.EastHandSuit(EC) = "H" Then
-                                    DataVariables.EastHearts(SouthNorthBid) = EC
+                                    DataVariables.EastHearts(ValueNdx) = EC
                                     EC = EC + 1
                                 Else
-                                    If DataVariables.EastHandSuit(EC) = "D" Then DataVariables.EastDiamonds(SouthNorthBid) = EC
+                                    If DataVariables.EastHandSuit(EC) = "D" Then DataVariables.EastDiamonds(ValueNdx) = EC
                                     EC = EC + 1
                                 End If
                             ElseIf Temp = "W" Then
@@ -406,18 +406,18 @@ Partial Public Class frmJokers
                                 CardPointer = 0
                                 GetImage(DataVariables.WestHandSuit(WC), DataVariables.WestHandValue(WC), CardPointer)
                                 DataVariables.WestHand(WC) = DataVariables.CardDeck(CardPointer)
-                                SouthNorthBid = DataVariables.WestHandValue(WC) - 1
+                                ValueNdx = DataVariables.WestHandValue(WC) - 1
                                 If DataVariables.WestHandSuit(WC) = "C" Then
-                                    DataVariables.WestClubs(SouthNorthBid) = WC
+                                    DataVariables.WestClubs(ValueNdx) = WC
                                     WC = WC + 1
                                 ElseIf DataVariables.WestHandSuit(WC) = "S" Then
-                                    DataVariables.WestSpades(SouthNorthBid) = WC
+                                    DataVariables.WestSpades(ValueNdx) = WC
                                     WC = WC + 1
                                 ElseIf DataVariables.WestHandSuit(WC) = "H" Then
-                                    DataVariables.WestHearts(SouthNorthBid) = WC
+                                    DataVariables.WestHearts(ValueNdx) = WC
                                     WC = WC + 1
                                 Else
-                                    If DataVariables.WestHandSuit(WC) = "D" Then DataVariables.WestDiamonds(SouthNorthBid) = WC
+                                    If DataVariables.WestHandSuit(WC) = "D" Then DataVariables.WestDiamonds(ValueNdx) = WC
                                     WC = WC + 1
                                 End If
                             ElseIf Temp = "K" Then

@@ -290,7 +290,7 @@ D1:
     ''' Sets Ans to "Y" when the card may be played and "N" otherwise, with the reason shown in Msg.
     ''' </summary>
     Private Sub ValidateSelectedCard(ByRef Suit As String, ByRef Ans As String)
-        Dim TempSouthDiscard As String = ""
+        Dim SuitLead As String = ""
         Ans = ""
         ' Following the lead suit is always allowed.
         If Suit = LeadCardSuitPlayed Then
@@ -320,8 +320,8 @@ D1:
             ' Rejected while South still holds the lead suit, since South must follow.
             If LeadCardSuitPlayed = "S" Then
                 If SouthTotalSpadeCount > 0 Then
-                    Call GiveMessage(LeadCardSuitPlayed, TempSouthDiscard)
-                    MsgBox("Lead suit is " & TempSouthDiscard)
+                    Call GiveMessage(LeadCardSuitPlayed, SuitLead)
+                    MsgBox("Lead suit is " & SuitLead)
                     Msg.Text = "Please follow suit."
                     Ans = "N"
                     Exit Sub
@@ -329,8 +329,8 @@ D1:
             End If
             If LeadCardSuitPlayed = "H" Then
                 If SouthTotalHeartCount > 0 Then
-                    Call GiveMessage(LeadCardSuitPlayed, TempSouthDiscard)
-                    MsgBox("Lead suit is " & TempSouthDiscard)
+                    Call GiveMessage(LeadCardSuitPlayed, SuitLead)
+                    MsgBox("Lead suit is " & SuitLead)
                     Msg.Text = "Please follow suit."
                     Ans = "N"
                     Exit Sub
@@ -338,8 +338,8 @@ D1:
             End If
             If LeadCardSuitPlayed = "C" Then
                 If SouthTotalClubCount > 0 Then
-                    Call GiveMessage(LeadCardSuitPlayed, TempSouthDiscard)
-                    MsgBox("Lead suit is " & TempSouthDiscard)
+                    Call GiveMessage(LeadCardSuitPlayed, SuitLead)
+                    MsgBox("Lead suit is " & SuitLead)
                     Msg.Text = "Please follow suit."
                     Ans = "N"
                     Exit Sub
@@ -347,8 +347,8 @@ D1:
             End If
             If LeadCardSuitPlayed = "D" Then
                 If SouthTotalDiamondCount > 0 Then
-                    Call GiveMessage(LeadCardSuitPlayed, TempSouthDiscard)
-                    MsgBox("Lead suit is " & TempSouthDiscard)
+                    Call GiveMessage(LeadCardSuitPlayed, SuitLead)
+                    MsgBox("Lead suit is " & SuitLead)
                     Msg.Text = "Please follow suit."
                     Ans = "N"
                     Exit Sub
