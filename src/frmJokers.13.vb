@@ -416,7 +416,7 @@ Partial Public Class frmJokers
         W12.Image = SortedWestHand(11)
         Respond = MsgBox("Reshow your hand also?", MsgBoxStyle.YesNo, "Bid 2 Go® Bidwhist - EVALUATION SYSTEM")
         ' 7 is the value MsgBox returns for No. Answering No leaves South's cards unchanged.
-        If Respond = 7 Then Exit Sub
+        If Respond = vbNo Then Exit Sub
         S1.Image = Nothing
         S2.Image = Nothing
         S3.Image = Nothing
@@ -502,9 +502,8 @@ ErrorHandler:
     ''' generator.
     ''' </summary>
     Function RandomNumber(ByRef MaxNumber As Integer, ByRef MinNumber As Integer, ByRef myNewRandomNum As Integer) As Integer
-        Dim myRandomclass As System.Random = sharedRandomGenerator
         Randomize()
-        myNewRandomNum = myRandomclass.Next(MinNumber, MaxNumber)
+        myNewRandomNum = sharedRandomGenerator.Next(MinNumber, MaxNumber)
         RandomNumber = myNewRandomNum
     End Function
 

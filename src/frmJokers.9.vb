@@ -168,9 +168,7 @@ Partial Public Class frmJokers
             LeadCardValuePlayed = SortedSouthHandValue(I)
         End If
 
-        Dim PlayerType As String
-        PlayerType = "S"
-        Call RecordPlayedCardWithJokers(PlayerType, SortedSouthHandSuit(I), SortedSouthHandValue(I))
+        Call RecordPlayedCardWithJokers("S", SortedSouthHandSuit(I), SortedSouthHandValue(I))
         Call RecordSouthDiscard()
         ' Play passes from South to West, so when West led, South's card is the last of the trick
         ' and the next round is flagged. Otherwise the turn goes to West. In both cases Timer1
@@ -319,9 +317,7 @@ Partial Public Class frmJokers
             LeadCardValuePlayed = SortedSouthHandValue(I)
         End If
 
-        Dim PlayerType As String
-        PlayerType = "S"
-        Call RecordPlayedCardWithJokers(PlayerType, SortedSouthHandSuit(I), SortedSouthHandValue(I))
+        Call RecordPlayedCardWithJokers("S", SortedSouthHandSuit(I), SortedSouthHandValue(I))
         Call RecordSouthDiscard()
 
         If PlayLead = "W" Then
@@ -467,9 +463,7 @@ Partial Public Class frmJokers
             LeadCardValuePlayed = SortedSouthHandValue(I)
         End If
 
-        Dim PlayerType As String
-        PlayerType = "S"
-        Call RecordPlayedCardWithJokers(PlayerType, SortedSouthHandSuit(I), SortedSouthHandValue(I))
+        Call RecordPlayedCardWithJokers("S", SortedSouthHandSuit(I), SortedSouthHandValue(I))
         Call RecordSouthDiscard()
 
         If PlayLead = "W" Then
