@@ -25,18 +25,18 @@ Public Class frmBid
         ' A "Y" here makes the next level box event do nothing, so it is cleared before the boxes
         ' are reset.
         ChangeCheckStatus = ""
-        CheckBox1.CheckState = 0 '3
-        CheckBox2.CheckState = 0 '4
-        CheckBox3.CheckState = 0 '5
-        CheckBox4.CheckState = 0 '6
-        CheckBox5.CheckState = 0 '7
-        CheckBox6.CheckState = 0 'Up
-        CheckBox7.CheckState = 0 'Hearts
-        CheckBox8.CheckState = 0 'Clubs
-        CheckBox9.CheckState = 0 'Diamonds
-        CheckBox10.CheckState = 0 'No Trump
-        CheckBox11.CheckState = 0 'Down
-        CheckBox12.CheckState = 0 'Spades
+        CheckBox1.CheckState = CheckState.Unchecked '3
+        CheckBox2.CheckState = CheckState.Unchecked '4
+        CheckBox3.CheckState = CheckState.Unchecked '5
+        CheckBox4.CheckState = CheckState.Unchecked '6
+        CheckBox5.CheckState = CheckState.Unchecked '7
+        CheckBox6.CheckState = CheckState.Unchecked 'Up
+        CheckBox7.CheckState = CheckState.Unchecked 'Hearts
+        CheckBox8.CheckState = CheckState.Unchecked 'Clubs
+        CheckBox9.CheckState = CheckState.Unchecked 'Diamonds
+        CheckBox10.CheckState = CheckState.Unchecked 'No Trump
+        CheckBox11.CheckState = CheckState.Unchecked 'Down
+        CheckBox12.CheckState = CheckState.Unchecked 'Spades
 
         If frmPlayTable.WBB.Text = "East" Then
             If SelectedEastBid >= 3 Then CheckBox1.Enabled = False
@@ -118,15 +118,15 @@ Public Class frmBid
     Private Sub Bid()
         Action = "B"
 
-        If CheckBox1.CheckState = 1 Then
+        If CheckBox1.CheckState = CheckState.Checked Then
             SelectedSouthBid = 3
-        ElseIf CheckBox2.CheckState = 1 Then
+        ElseIf CheckBox2.CheckState = CheckState.Checked Then
             SelectedSouthBid = 4
-        ElseIf CheckBox3.CheckState = 1 Then
+        ElseIf CheckBox3.CheckState = CheckState.Checked Then
             SelectedSouthBid = 5
-        ElseIf CheckBox4.CheckState = 1 Then
+        ElseIf CheckBox4.CheckState = CheckState.Checked Then
             SelectedSouthBid = 6
-        ElseIf CheckBox5.CheckState = 1 Then
+        ElseIf CheckBox5.CheckState = CheckState.Checked Then
             SelectedSouthBid = 7
         Else
             Msg.Text = "Please indicate the bid level you are making."
@@ -134,9 +134,9 @@ Public Class frmBid
             Exit Sub
         End If
 
-        If CheckBox6.CheckState = 1 Then 'Up
+        If CheckBox6.CheckState = CheckState.Checked Then 'Up
             SouthHandDirection = "U"
-        ElseIf CheckBox11.CheckState = 1 Then 'Down
+        ElseIf CheckBox11.CheckState = CheckState.Checked Then 'Down
             SouthHandDirection = "D"
         Else
             Msg.Text = "Please indicate in which direction the hand is going."
@@ -144,15 +144,15 @@ Public Class frmBid
             Exit Sub
         End If
 
-        If CheckBox12.CheckState = 1 Then 'Spades
+        If CheckBox12.CheckState = CheckState.Checked Then 'Spades
             SelectedSouthTrumpSuit = "S"
-        ElseIf CheckBox7.CheckState = 1 Then 'Hearts
+        ElseIf CheckBox7.CheckState = CheckState.Checked Then 'Hearts
             SelectedSouthTrumpSuit = "H"
-        ElseIf CheckBox8.CheckState = 1 Then 'Clubs
+        ElseIf CheckBox8.CheckState = CheckState.Checked Then 'Clubs
             SelectedSouthTrumpSuit = "C"
-        ElseIf CheckBox9.CheckState = 1 Then 'Diamonds
+        ElseIf CheckBox9.CheckState = CheckState.Checked Then 'Diamonds
             SelectedSouthTrumpSuit = "D"
-        ElseIf CheckBox10.CheckState = 1 Then 'No Trump
+        ElseIf CheckBox10.CheckState = CheckState.Checked Then 'No Trump
             SelectedSouthTrumpSuit = "N"
         Else
             Msg.Text = "Please select a trump suit or check 'No Trump'."
@@ -160,9 +160,9 @@ Public Class frmBid
             Exit Sub
         End If
 
-        If CheckBox11.CheckState = 1 Then 'Down
+        If CheckBox11.CheckState = CheckState.Checked Then 'Down
             SouthHandDirection = "D"
-        ElseIf CheckBox6.CheckState = 1 Then 'Up
+        ElseIf CheckBox6.CheckState = CheckState.Checked Then 'Up
             SouthHandDirection = "U"
         Else
             Msg.Text = "Please select suit direction."
@@ -351,7 +351,7 @@ Public Class frmBid
         BidMade = "Y"
         ' A checked level box suggests a bid was meant; answering Yes returns to the dialog
         ' without passing.
-        If CheckBox1.CheckState = 1 Or CheckBox2.CheckState = 1 Or CheckBox3.CheckState = 1 Or CheckBox4.CheckState = 1 Or CheckBox5.CheckState = 1 Then
+        If CheckBox1.CheckState = CheckState.Checked Or CheckBox2.CheckState = CheckState.Checked Or CheckBox3.CheckState = CheckState.Checked Or CheckBox4.CheckState = CheckState.Checked Or CheckBox5.CheckState = CheckState.Checked Then
             Response = MsgBox("You have checked several boxes indicating you might bid. You passed instead.  Would you like to bid?", MsgBoxStyle.YesNo, "Bid 2 Go® Bidwhist - EVALUATION SYSTEM")
             If Response = MsgBoxResult.Yes Then
                 BidMade = ""
@@ -377,12 +377,12 @@ Public Class frmBid
             ChangeCheckStatus = ""
             Exit Sub
         End If
-        If CheckBox2.CheckState = 1 Then
+        If CheckBox2.CheckState = CheckState.Checked Then
             SelectedSouthBid = 4
-            CheckBox1.CheckState = 0
-            CheckBox3.CheckState = 0
-            CheckBox4.CheckState = 0
-            CheckBox5.CheckState = 0
+            CheckBox1.CheckState = CheckState.Unchecked
+            CheckBox3.CheckState = CheckState.Unchecked
+            CheckBox4.CheckState = CheckState.Unchecked
+            CheckBox5.CheckState = CheckState.Unchecked
         End If
     End Sub
 
@@ -452,12 +452,12 @@ Public Class frmBid
             ChangeCheckStatus = ""
             Exit Sub
         End If
-        If CheckBox3.CheckState = 1 Then
+        If CheckBox3.CheckState = CheckState.Checked Then
             SelectedSouthBid = 5
-            CheckBox2.CheckState = 0
-            CheckBox1.CheckState = 0
-            CheckBox4.CheckState = 0
-            CheckBox5.CheckState = 0
+            CheckBox2.CheckState = CheckState.Unchecked
+            CheckBox1.CheckState = CheckState.Unchecked
+            CheckBox4.CheckState = CheckState.Unchecked
+            CheckBox5.CheckState = CheckState.Unchecked
         End If
     End Sub
 
@@ -466,12 +466,12 @@ Public Class frmBid
             ChangeCheckStatus = ""
             Exit Sub
         End If
-        If CheckBox4.CheckState = 1 Then
+        If CheckBox4.CheckState = CheckState.Checked Then
             SelectedSouthBid = 6
-            CheckBox2.CheckState = 0
-            CheckBox3.CheckState = 0
-            CheckBox1.CheckState = 0
-            CheckBox5.CheckState = 0
+            CheckBox2.CheckState = CheckState.Unchecked
+            CheckBox3.CheckState = CheckState.Unchecked
+            CheckBox1.CheckState = CheckState.Unchecked
+            CheckBox5.CheckState = CheckState.Unchecked
         End If
     End Sub
 
@@ -480,12 +480,12 @@ Public Class frmBid
             ChangeCheckStatus = ""
             Exit Sub
         End If
-        If CheckBox5.CheckState = 1 Then
+        If CheckBox5.CheckState = CheckState.Checked Then
             SelectedSouthBid = 7
-            CheckBox2.CheckState = 0
-            CheckBox3.CheckState = 0
-            CheckBox4.CheckState = 0
-            CheckBox1.CheckState = 0
+            CheckBox2.CheckState = CheckState.Unchecked
+            CheckBox3.CheckState = CheckState.Unchecked
+            CheckBox4.CheckState = CheckState.Unchecked
+            CheckBox1.CheckState = CheckState.Unchecked
         End If
     End Sub
 
@@ -494,12 +494,12 @@ Public Class frmBid
             ChangeCheckStatus = ""
             Exit Sub
         End If
-        If CheckBox1.CheckState = 1 Then
+        If CheckBox1.CheckState = CheckState.Checked Then
             SelectedSouthBid = 3
-            CheckBox2.CheckState = 0
-            CheckBox3.CheckState = 0
-            CheckBox4.CheckState = 0
-            CheckBox5.CheckState = 0
+            CheckBox2.CheckState = CheckState.Unchecked
+            CheckBox3.CheckState = CheckState.Unchecked
+            CheckBox4.CheckState = CheckState.Unchecked
+            CheckBox5.CheckState = CheckState.Unchecked
         End If
     End Sub
 
@@ -508,9 +508,9 @@ Public Class frmBid
     ''' it is empty for Up.
     ''' </summary>
     Private Sub CheckBox6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox6.CheckedChanged
-        If CheckBox6.CheckState = 1 Then
+        If CheckBox6.CheckState = CheckState.Checked Then
             frmPlayTable.SHD.Text = ""
-            CheckBox11.CheckState = 0
+            CheckBox11.CheckState = CheckState.Unchecked
         End If
     End Sub
 
@@ -519,10 +519,10 @@ Public Class frmBid
     ''' same text, so either click order gives the same label.
     ''' </summary>
     Private Sub CheckBox11_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox11.CheckedChanged
-        If CheckBox11.CheckState = 1 Then
+        If CheckBox11.CheckState = CheckState.Checked Then
             frmPlayTable.SHD.Text = "Special"
-            If CheckBox10.CheckState = 1 Then frmPlayTable.SHD.Text = "Downtown"
-            CheckBox6.CheckState = 0
+            If CheckBox10.CheckState = CheckState.Checked Then frmPlayTable.SHD.Text = "Downtown"
+            CheckBox6.CheckState = CheckState.Unchecked
         End If
     End Sub
 
@@ -531,49 +531,49 @@ Public Class frmBid
     ''' "Special".
     ''' </summary>
     Private Sub CheckBox12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox12.CheckedChanged
-        If CheckBox12.CheckState = 1 Then
+        If CheckBox12.CheckState = CheckState.Checked Then
             frmPlayTable.SS.Text = "Spades"
             CheckBox11.Text = "Special"
-            CheckBox7.CheckState = 0
-            CheckBox8.CheckState = 0
-            CheckBox9.CheckState = 0
-            CheckBox10.CheckState = 0
+            CheckBox7.CheckState = CheckState.Unchecked
+            CheckBox8.CheckState = CheckState.Unchecked
+            CheckBox9.CheckState = CheckState.Unchecked
+            CheckBox10.CheckState = CheckState.Unchecked
             Me.Refresh()
         End If
     End Sub
 
     Private Sub CheckBox7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox7.CheckedChanged
-        If CheckBox7.CheckState = 1 Then
+        If CheckBox7.CheckState = CheckState.Checked Then
             frmPlayTable.SS.Text = "Hearts"
             CheckBox11.Text = "Special"
-            CheckBox12.CheckState = 0
-            CheckBox8.CheckState = 0
-            CheckBox9.CheckState = 0
-            CheckBox10.CheckState = 0
+            CheckBox12.CheckState = CheckState.Unchecked
+            CheckBox8.CheckState = CheckState.Unchecked
+            CheckBox9.CheckState = CheckState.Unchecked
+            CheckBox10.CheckState = CheckState.Unchecked
             Me.Refresh()
         End If
     End Sub
 
     Private Sub CheckBox8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox8.CheckedChanged
-        If CheckBox8.CheckState = 1 Then
+        If CheckBox8.CheckState = CheckState.Checked Then
             frmPlayTable.SS.Text = "Clubs"
             CheckBox11.Text = "Special"
-            CheckBox7.CheckState = 0
-            CheckBox12.CheckState = 0
-            CheckBox9.CheckState = 0
-            CheckBox10.CheckState = 0
+            CheckBox7.CheckState = CheckState.Unchecked
+            CheckBox12.CheckState = CheckState.Unchecked
+            CheckBox9.CheckState = CheckState.Unchecked
+            CheckBox10.CheckState = CheckState.Unchecked
             Me.Refresh()
         End If
     End Sub
 
     Private Sub CheckBox9_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox9.CheckedChanged
-        If CheckBox9.CheckState = 1 Then
+        If CheckBox9.CheckState = CheckState.Checked Then
             frmPlayTable.SS.Text = "Diamonds"
             CheckBox11.Text = "Special"
-            CheckBox7.CheckState = 0
-            CheckBox8.CheckState = 0
-            CheckBox12.CheckState = 0
-            CheckBox10.CheckState = 0
+            CheckBox7.CheckState = CheckState.Unchecked
+            CheckBox8.CheckState = CheckState.Unchecked
+            CheckBox12.CheckState = CheckState.Unchecked
+            CheckBox10.CheckState = CheckState.Unchecked
             Me.Refresh()
         End If
     End Sub
@@ -583,16 +583,16 @@ Public Class frmBid
     ''' also updates SHD to match.
     ''' </summary>
     Private Sub CheckBox10_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox10.CheckedChanged
-        If CheckBox10.CheckState = 1 Then
+        If CheckBox10.CheckState = CheckState.Checked Then
             frmPlayTable.SS.Text = "No"
             CheckBox11.Text = "Downtown"
-            If CheckBox11.CheckState = 1 Then
+            If CheckBox11.CheckState = CheckState.Checked Then
                 frmPlayTable.SHD.Text = "Downtown"
             End If
-            CheckBox7.CheckState = 0
-            CheckBox8.CheckState = 0
-            CheckBox9.CheckState = 0
-            CheckBox12.CheckState = 0
+            CheckBox7.CheckState = CheckState.Unchecked
+            CheckBox8.CheckState = CheckState.Unchecked
+            CheckBox9.CheckState = CheckState.Unchecked
+            CheckBox12.CheckState = CheckState.Unchecked
             Me.Refresh()
         End If
     End Sub
