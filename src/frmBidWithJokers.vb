@@ -456,9 +456,8 @@ Public Class frmBidWithJokers
         ' trigger the question.
         If CheckBox1.CheckState = CheckState.Checked Or CheckBox2.CheckState = CheckState.Checked Or CheckBox3.CheckState = CheckState.Checked Or CheckBox4.CheckState = CheckState.Checked Or CheckBox5.CheckState = CheckState.Checked Then
             Response = MsgBox("You have checked several boxes indicating you might bid. You passed instead.  Would you like to bid?", vbYesNo, "Bid 2 Go® Bidwhist - EVALUATION SYSTEM")
-            ' MsgBox returns 6 for Yes. Yes keeps the dialog open so the player can bid, and No
-            ' goes on with the pass.
-            If Response = 6 Then ' Determines which button was pressed to respond,
+            ' Yes keeps the dialog open so the player can bid, and No goes on with the pass.
+            If Response = MsgBoxResult.Yes Then ' Determines which button was pressed to respond,
                 BidMade = ""
                 Exit Sub
             End If
