@@ -368,28 +368,28 @@ Round1:
         ' the label's current text: bid "4", trump "H" and direction "U" give "4 Hearts Uptown".
         If SetComparativeHand = "" Then
             If TrumpSuit = "S" Then
-                txtBid1.Text = CStr(txtBid1.Text & " Spades")
+                txtBid1.Text = txtBid1.Text & " Spades"
             ElseIf TrumpSuit = "H" Then
-                txtBid1.Text = CStr(txtBid1.Text & " Hearts")
+                txtBid1.Text = txtBid1.Text & " Hearts"
             ElseIf TrumpSuit = "C" Then
-                txtBid1.Text = CStr(txtBid1.Text & " Clubs")
+                txtBid1.Text = txtBid1.Text & " Clubs"
             ElseIf TrumpSuit = "D" Then
-                txtBid1.Text = CStr(txtBid1.Text & " Diamonds")
+                txtBid1.Text = txtBid1.Text & " Diamonds"
             ElseIf TrumpSuit = "N" Then
-                txtBid1.Text = CStr(txtBid1.Text & " No")
+                txtBid1.Text = txtBid1.Text & " No"
             Else
             End If
         ElseIf SetComparativeHand = "Y" Then
             If TrumpSuit = "S" Then
-                txtBid2.Text = CStr(txtBid2.Text & " Spades")
+                txtBid2.Text = txtBid2.Text & " Spades"
             ElseIf TrumpSuit = "H" Then
-                txtBid2.Text = CStr(txtBid2.Text & " Hearts")
+                txtBid2.Text = txtBid2.Text & " Hearts"
             ElseIf TrumpSuit = "C" Then
-                txtBid2.Text = CStr(txtBid2.Text & " Clubs")
+                txtBid2.Text = txtBid2.Text & " Clubs"
             ElseIf TrumpSuit = "D" Then
-                txtBid2.Text = CStr(txtBid2.Text & " Diamonds")
+                txtBid2.Text = txtBid2.Text & " Diamonds"
             ElseIf TrumpSuit = "N" Then
-                txtBid2.Text = CStr(txtBid2.Text & " No")
+                txtBid2.Text = txtBid2.Text & " No"
             Else
             End If
         Else
@@ -400,18 +400,18 @@ Round1:
             ' Any direction other than "U", including none, shows Downtown.
             If Direction = "U" Then
                 'Call Uptown
-                txtBid1.Text = CStr(txtBid1.Text & " Uptown")
+                txtBid1.Text = txtBid1.Text & " Uptown"
             Else
                 'Call Downtown
-                txtBid1.Text = CStr(txtBid1.Text & " Downtown")
+                txtBid1.Text = txtBid1.Text & " Downtown"
             End If
         ElseIf SetComparativeHand = "Y" Then
             If Direction = "U" Then
                 'Call Uptown
-                txtBid2.Text = CStr(txtBid2.Text & " Uptown")
+                txtBid2.Text = txtBid2.Text & " Uptown"
             Else
                 'Call Downtown
-                txtBid2.Text = CStr(txtBid2.Text & " Downtown")
+                txtBid2.Text = txtBid2.Text & " Downtown"
             End If
         Else
         End If
