@@ -18,16 +18,16 @@ Partial Public Class frmComparison
         Dim F As Integer = 0
         Dim CurrentField As String
         Dim CurrentCode As String
-        Dim DealRound As String
-        Dim CurrentSuit As String
-        Dim CurrentCard As String
-        Dim CurrentArray As String
+        Dim KFound As String
+        Dim SFound As String
+        Dim OFound As String
+        Dim HFound As String
 
         C = 0
-        DealRound = "Y"
-        CurrentSuit = "Y"
-        CurrentCard = "Y"
-        CurrentArray = "Y"
+        KFound = "Y"
+        SFound = "Y"
+        OFound = "Y"
+        HFound = "Y"
         ' Every array holds 13 entries, indexes 0 to 12. A 14th row of one code indexes past the
         ' end, and only malformed-line errors are caught below.
         ReDim LB(12)
@@ -110,26 +110,26 @@ Round1:
                         If C = 0 Then
                             CurrentField = Field
                             If CurrentField = "S" Then
-                                If CurrentSuit = "Y" Then
-                                    CurrentSuit = ""
+                                If SFound = "Y" Then
+                                    SFound = ""
                                     I = -1
                                 End If
                                 I = I + 1
                             ElseIf CurrentField = "O" Then
-                                If CurrentCard = "Y" Then
-                                    CurrentCard = ""
+                                If OFound = "Y" Then
+                                    OFound = ""
                                     I = -1
                                 End If
                                 I = I + 1
                             ElseIf CurrentField = "K" Then
-                                If DealRound = "Y" Then
-                                    DealRound = ""
+                                If KFound = "Y" Then
+                                    KFound = ""
                                     I = -1
                                 End If
                                 I = I + 1
                             ElseIf CurrentField = "H" Then
-                                If CurrentArray = "Y" Then
-                                    CurrentArray = ""
+                                If HFound = "Y" Then
+                                    HFound = ""
                                     I = -1
                                 End If
                                 Dim SCFName As String = ""
