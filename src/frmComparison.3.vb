@@ -16,7 +16,7 @@ Partial Public Class frmComparison
         Dim CurrentRow() As String
         Dim C As Integer
         Dim F As Integer = 0
-        Dim CurrentField As String
+        Dim RecordCode As String
         Dim CurrentCode As String
         Dim KFound As String
         Dim SFound As String
@@ -46,7 +46,7 @@ Partial Public Class frmComparison
         ReDim KC(12)
         ReDim DS(12)
         ReDim DC(12)
-        CurrentField = ""
+        RecordCode = ""
         CurrentCode = ""
         ' Hand 5 skips both the path choice and the existence check, so the path already in
         ' DataVariables.ReplayPath is read as it stands.
@@ -108,26 +108,26 @@ Round1:
                         ' Rows coded E, N or W never move I. Their names and suits land at the
                         ' index set by the last S, O, K or H row read.
                         If C = 0 Then
-                            CurrentField = Field
-                            If CurrentField = "S" Then
+                            RecordCode = Field
+                            If RecordCode = "S" Then
                                 If SFound = "Y" Then
                                     SFound = ""
                                     I = -1
                                 End If
                                 I = I + 1
-                            ElseIf CurrentField = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 If OFound = "Y" Then
                                     OFound = ""
                                     I = -1
                                 End If
                                 I = I + 1
-                            ElseIf CurrentField = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 If KFound = "Y" Then
                                     KFound = ""
                                     I = -1
                                 End If
                                 I = I + 1
-                            ElseIf CurrentField = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 If HFound = "Y" Then
                                     HFound = ""
                                     I = -1
@@ -138,7 +138,7 @@ Round1:
                                 'This is just a safety measure.  All other fields should be captured by this point in the overall processing.  TO at least 13.
                             End If
                         ElseIf C = 1 Then
-                            If CurrentField = "B" Then
+                            If RecordCode = "B" Then
                                 'Hand Called by this player is available in Field
                                 CurrentCode = "B"
                                 If SetComparativeHand = "" Then
@@ -146,57 +146,57 @@ Round1:
                                 Else
                                     txtBid2.Text = Field
                                 End If
-                            ElseIf CurrentField = "T" Then
+                            ElseIf RecordCode = "T" Then
                                 'Set Blue Board for this round.
                                 CurrentCode = "T"
                                 BlueBoard = CInt(Field)
-                            ElseIf CurrentField = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 CurrentCode = "S"
-                            ElseIf CurrentField = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 CurrentCode = "N"
-                            ElseIf CurrentField = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 CurrentCode = "E"
-                            ElseIf CurrentField = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 CurrentCode = "W"
-                            ElseIf CurrentField = "K" Then
-                            ElseIf CurrentField = "O" Then
-                            ElseIf CurrentField = "H" Then
+                            ElseIf RecordCode = "K" Then
+                            ElseIf RecordCode = "O" Then
+                            ElseIf RecordCode = "H" Then
                             Else
                             End If
                         ElseIf C = 2 Then
-                            If CurrentField = "B" Then
+                            If RecordCode = "B" Then
                                 Direction = Field
                             End If
-                            If CurrentField = "T" Then
+                            If RecordCode = "T" Then
                                 RedBoard = CInt(Field)
-                            ElseIf CurrentField = "K" Then
-                            ElseIf CurrentField = "O" Then
-                            ElseIf CurrentField = "H" Then
+                            ElseIf RecordCode = "K" Then
+                            ElseIf RecordCode = "O" Then
+                            ElseIf RecordCode = "H" Then
                             Else
                             End If
                         ElseIf C = 3 Then
-                            If CurrentField = "B" Then
+                            If RecordCode = "B" Then
                                 'Hand Called by this player is available in Field
                                 TrumpSuit = Field
                             End If
-                            If CurrentField = "T" Then
-                            ElseIf CurrentField = "K" Then
-                            ElseIf CurrentField = "O" Then
-                            ElseIf CurrentField = "H" Then
+                            If RecordCode = "T" Then
+                            ElseIf RecordCode = "K" Then
+                            ElseIf RecordCode = "O" Then
+                            ElseIf RecordCode = "H" Then
                             Else
                             End If
                         ElseIf C = 4 Then
                             ' Column 4 of a B row overwrites the blue score read from column 1 of
                             ' a T row, and column 5 overwrites the red one. Whichever of those
                             ' rows comes last decides the scores shown.
-                            If CurrentField = "B" Then
+                            If RecordCode = "B" Then
                                 'Blue Board
                                 BlueBoard = CInt(Field)
-                            ElseIf CurrentField = "T" Then
-                            ElseIf CurrentField = "K" Then
-                            ElseIf CurrentField = "O" Then
-                            ElseIf CurrentField = "H" Then
-                            ElseIf CurrentField = "S" Then
+                            ElseIf RecordCode = "T" Then
+                            ElseIf RecordCode = "K" Then
+                            ElseIf RecordCode = "O" Then
+                            ElseIf RecordCode = "H" Then
+                            ElseIf RecordCode = "S" Then
                                 LB(I) = Field
                                 ' Side 1 is filled when SetComparativeHand is "" and side 2 when
                                 ' it is "Y". In replay tournament mode the winner shows the replay
@@ -218,7 +218,7 @@ Round1:
                                         End If
                                     End If
                                 End If
-                            ElseIf CurrentField = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 ' The bidder leads the first trick, so the first trick's row whose
                                 ' column 4 repeats the row's own code names the bidder.
                                 If SetComparativeHand = "" Then
@@ -233,7 +233,7 @@ Round1:
                                         txtWinner2.Text = WestName
                                     End If
                                 End If
-                            ElseIf CurrentField = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 If SetComparativeHand = "" Then
 
                                     If Field = "N" And I = 0 Then
@@ -245,7 +245,7 @@ Round1:
                                         txtWinner2.Text = NorthName
                                     End If
                                 End If
-                            ElseIf CurrentField = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 If SetComparativeHand = "" Then
 
                                     If Field = "E" And I = 0 Then
@@ -260,41 +260,41 @@ Round1:
                             Else
                             End If
                         ElseIf C = 5 Then
-                            If CurrentField = "B" Then
+                            If RecordCode = "B" Then
                                 'Red Board
                                 RedBoard = CInt(Field)
-                            ElseIf CurrentField = "T" Then
-                            ElseIf CurrentField = "K" Then
-                            ElseIf CurrentField = "O" Then
-                            ElseIf CurrentField = "H" Then
-                            ElseIf CurrentField = "S" Then
+                            ElseIf RecordCode = "T" Then
+                            ElseIf RecordCode = "K" Then
+                            ElseIf RecordCode = "O" Then
+                            ElseIf RecordCode = "H" Then
+                            ElseIf RecordCode = "S" Then
                                 WB(I) = Field
                             Else
                             End If
                         ElseIf C = 6 Then
-                            If CurrentField = "B" Then
+                            If RecordCode = "B" Then
                                 'Entire Winning Team from the hand that was played. will be in Field.
                                 WinningTeam = Field
-                            ElseIf CurrentField = "T" Then
-                            ElseIf CurrentField = "K" Then
+                            ElseIf RecordCode = "T" Then
+                            ElseIf RecordCode = "K" Then
                                 DS(I) = Field
-                            ElseIf CurrentField = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 KS(I) = Field
-                            ElseIf CurrentField = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 SS(I) = Field
-                            ElseIf CurrentField = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 SName(I) = Field
-                            ElseIf CurrentField = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 EName(I) = Field
-                            ElseIf CurrentField = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 NName(I) = Field
-                            ElseIf CurrentField = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 WName(I) = Field
                             End If
                         ElseIf C = 7 Then
-                            If CurrentField = "B" Then
-                            ElseIf CurrentField = "T" Then
-                            ElseIf CurrentField = "K" Then
+                            If RecordCode = "B" Then
+                            ElseIf RecordCode = "T" Then
+                            ElseIf RecordCode = "K" Then
                                 ' "A" and "B" become ranks 14 and 15, matching "BJ" and "SJ" in
                                 ' CardArray. Column 6 of the same row was stored first, so the
                                 ' suit "T" set here replaces it for jokers.
@@ -307,7 +307,7 @@ Round1:
                                 Else
                                     DC(I) = CInt(Field)
                                 End If
-                            ElseIf CurrentField = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 If Field = "A" Then
                                     KC(I) = 14
                                     KS(I) = "T"
@@ -317,7 +317,7 @@ Round1:
                                 Else
                                     KC(I) = CInt(Field)
                                 End If
-                            ElseIf CurrentField = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 ' Joker cards in H rows take the trump suit, or T in no trump. The B
                                 ' row that holds the trump in column 3 must therefore come before
                                 ' any H row; otherwise the TrumpSuit left from an earlier read is used.
@@ -330,13 +330,13 @@ Round1:
                                 Else
                                     SC(I) = CInt(Field)
                                 End If
-                            ElseIf CurrentField = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 SouthSuit(I) = Field
-                            ElseIf CurrentField = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 EastSuit(I) = Field
-                            ElseIf CurrentField = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 NorthSuit(I) = Field
-                            ElseIf CurrentField = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 WestSuit(I) = Field
                             Else
                             End If

@@ -11,7 +11,7 @@ Partial Public Class frmReplay
     ''' ReplayHand outside 1 to 4 updates no label.
     ''' </summary>
     Private Sub ReloadIt()
-        Dim Tmp, AOrB, Item As String, Cnt As Integer
+        Dim Tmp, RecordCode, Item As String, Cnt As Integer
         Dim CurrentRow() As String
         Dim HFound, KFound, OFound, SFound As String
         Dim UT As Object
@@ -61,7 +61,7 @@ Partial Public Class frmReplay
         ReDim KC(12)
         ReDim DS(12)
         ReDim DC(12)
-        AOrB = ""
+        RecordCode = ""
         Item = ""
         ' Iteration 3 and ReplayHand 2 give a file name ending in "Round-3-2.txt".
         ReplayPath = CheckDirectory & "\HandReplayWithJokersRound-" & Iteration & "-" & ReplayHand & ".txt"
@@ -84,26 +84,26 @@ Partial Public Class frmReplay
                     ' their positions.
                     For Each Tmp In CurrentRow
                         If Cnt = 0 Then
-                            AOrB = Tmp
-                            If AOrB = "S" Then
+                            RecordCode = Tmp
+                            If RecordCode = "S" Then
                                 If SFound = "Y" Then
                                     SFound = ""
                                     I = -1
                                 End If
                                 I += 1
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 If OFound = "Y" Then
                                     OFound = ""
                                     I = -1
                                 End If
                                 I += 1
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 If KFound = "Y" Then
                                     KFound = ""
                                     I = -1
                                 End If
                                 I += 1
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 If HFound = "Y" Then
                                     HFound = ""
                                     I = -1
@@ -115,7 +115,7 @@ Partial Public Class frmReplay
                             End If
                         ElseIf Cnt = 1 Then
 
-                            If AOrB = "B" Then
+                            If RecordCode = "B" Then
                                 Item = "B"
 
                                 If ReplayHand = 1 Then
@@ -132,75 +132,75 @@ Partial Public Class frmReplay
                                     txtBid4.Text = Tmp
                                 End If
 
-                            ElseIf AOrB = "T" Then
+                            ElseIf RecordCode = "T" Then
                                 Item = "T"
                                 ' Column 1 of the T row is the blue score and column 2 the red
                                 ' score. A non-numeric value throws InvalidCastException, which
                                 ' escapes ReloadIt because only MalformedLineException is caught;
                                 ' the Using block still closes the file.
                                 BlueBoard = CType(Tmp, Integer)
-                            ElseIf AOrB = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 Item = "S"
-                            ElseIf AOrB = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 Item = "N"
-                            ElseIf AOrB = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 Item = "E"
-                            ElseIf AOrB = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 Item = "W"
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
 
                                 GoTo SkipIt
                             Else
                                 GoTo SkipIt
                             End If
                         ElseIf Cnt = 2 Then
-                            If AOrB = "B" Then
+                            If RecordCode = "B" Then
                                 ' Column 2 of the B row is the direction and column 3 the trump
                                 ' letter; both fields keep their earlier values if the file has no
                                 ' B row.
                                 Direction = Tmp
                             End If
-                            If AOrB = "T" Then
+                            If RecordCode = "T" Then
                                 RedBoard = CType(Tmp, Integer)
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 GoTo SkipIt
                             Else
                                 GoTo SkipIt
                             End If
                         ElseIf Cnt = 3 Then
-                            If AOrB = "B" Then
+                            If RecordCode = "B" Then
                                 TrumpSuit = Tmp
-                            ElseIf AOrB = "T" Then
+                            ElseIf RecordCode = "T" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 GoTo SkipIt
                             Else
                                 GoTo SkipIt
                             End If
                         ElseIf Cnt = 4 Then
-                            If AOrB = "B" Then
+                            If RecordCode = "B" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "T" Then
+                            ElseIf RecordCode = "T" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 ' Column 4 of an S row is kept in LB. The bidder leads the
                                 ' first trick, so the first trick's S, N, E or W row whose
                                 ' column 4 repeats its own letter fills the Bidder label.
@@ -225,7 +225,7 @@ Partial Public Class frmReplay
                                         txtWinner4.Text = SouthName
                                     End If
                                 End If
-                            ElseIf AOrB = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 If ReplayHand = 1 Then
                                     If Tmp = "W" And I = 0 Then
                                         txtWinner1.Text = WestName
@@ -246,7 +246,7 @@ Partial Public Class frmReplay
                                         txtWinner4.Text = WestName
                                     End If
                                 End If
-                            ElseIf AOrB = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 If ReplayHand = 1 Then
                                     If Tmp = "N" And I = 0 Then
                                         txtWinner1.Text = NorthName
@@ -267,7 +267,7 @@ Partial Public Class frmReplay
                                         txtWinner4.Text = NorthName
                                     End If
                                 End If
-                            ElseIf AOrB = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 If ReplayHand = 1 Then
                                     If Tmp = "E" And I = 0 Then
                                         txtWinner1.Text = EastName
@@ -293,57 +293,57 @@ Partial Public Class frmReplay
                             End If
                         ElseIf Cnt = 5 Then
 
-                            If AOrB = "B" Then
+                            If RecordCode = "B" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "T" Then
+                            ElseIf RecordCode = "T" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 WB(I) = Tmp
                             Else
                                 GoTo SkipIt
                             End If
                         ElseIf Cnt = 6 Then
-                            If AOrB = "B" Then
+                            If RecordCode = "B" Then
                                 ' Column 6 of the B row holds the winning team letter read by the
                                 ' Winning Team block below.
                                 WinningTeam = Tmp
                                 GoTo SkipIt
-                            ElseIf AOrB = "T" Then
+                            ElseIf RecordCode = "T" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 DS(I) = Tmp
                                 GoTo SkipIt
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 ' Column 6 of an O row is the suit; column 7 may replace it with
                                 ' T.
                                 KS(I) = Tmp
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 SS(I) = Tmp
-                            ElseIf AOrB = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 SName(I) = Tmp
                                 GoTo SkipIt
-                            ElseIf AOrB = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 EName(I) = Tmp
                                 GoTo SkipIt
-                            ElseIf AOrB = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 NName(I) = Tmp
                                 GoTo SkipIt
-                            ElseIf AOrB = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 WName(I) = Tmp
                                 GoTo SkipIt
                             End If
                         ElseIf Cnt = 7 Then
-                            If AOrB = "B" Then
+                            If RecordCode = "B" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "T" Then
+                            ElseIf RecordCode = "T" Then
                                 GoTo SkipIt
-                            ElseIf AOrB = "K" Then
+                            ElseIf RecordCode = "K" Then
                                 ' A and B become card values 14 and 15 and force the suit to T.
                                 ' This overwrites the suit stored from column 6, so the suit
                                 ' column must stay before the value column.
@@ -359,7 +359,7 @@ Partial Public Class frmReplay
                                     ' the file unprocessed.
                                     DC(I) = CType(Tmp, Integer)
                                 End If
-                            ElseIf AOrB = "O" Then
+                            ElseIf RecordCode = "O" Then
                                 If Tmp = "A" Then
                                     KC(I) = 14
                                     KS(I) = "T"
@@ -369,7 +369,7 @@ Partial Public Class frmReplay
                                 Else
                                     KC(I) = CType(Tmp, Integer)
                                 End If
-                            ElseIf AOrB = "H" Then
+                            ElseIf RecordCode = "H" Then
                                 ' For H rows, A and B take the trump suit instead, or T when trump
                                 ' is N. TrumpSuit comes from column 3 of the B row and is not
                                 ' cleared by this method. The B row must therefore come before any
@@ -393,13 +393,13 @@ Partial Public Class frmReplay
                                 Else
                                     SC(I) = CType(Tmp, Integer)
                                 End If
-                            ElseIf AOrB = "S" Then
+                            ElseIf RecordCode = "S" Then
                                 SouthSuit(I) = Tmp
-                            ElseIf AOrB = "E" Then
+                            ElseIf RecordCode = "E" Then
                                 EastSuit(I) = Tmp
-                            ElseIf AOrB = "N" Then
+                            ElseIf RecordCode = "N" Then
                                 NorthSuit(I) = Tmp
-                            ElseIf AOrB = "W" Then
+                            ElseIf RecordCode = "W" Then
                                 WestSuit(I) = Tmp
                             Else
                                 GoTo SkipIt
