@@ -132,7 +132,6 @@ Round1:
                                     HFound = ""
                                     I = -1
                                 End If
-                                Dim SCFName As String = ""
                                 I = I + 1
                             Else
                                 'This is just a safety measure.  All other fields should be captured by this point in the overall processing.  TO at least 13.

@@ -14,7 +14,6 @@ Partial Public Class frmReplay
         Dim Tmp, RecordCode, Item As String, Cnt As Integer
         Dim CurrentRow() As String
         Dim HFound, KFound, OFound, SFound As String
-        Dim UT As Object
 
         I = -1
         Dim LineNo As Integer = 0
@@ -108,7 +107,6 @@ Partial Public Class frmReplay
                                     HFound = ""
                                     I = -1
                                 End If
-                                UT = ""
                                 I += 1
                             Else
                                 GoTo SkipIt
