@@ -296,8 +296,8 @@ J13:
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
-            CellC.ToolTipText = formattedValue
+            Dim Cell As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
+            Cell.ToolTipText = formattedValue
 
             Select Case formattedValue
                 Case "S"
@@ -317,8 +317,8 @@ J13:
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
-            CellC.ToolTipText = formattedValue
+            Dim Cell As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
+            Cell.ToolTipText = formattedValue
 
             Select Case formattedValue
                 Case "S"
@@ -338,8 +338,8 @@ J13:
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
-            CellC.ToolTipText = formattedValue
+            Dim Cell As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
+            Cell.ToolTipText = formattedValue
 
             Select Case formattedValue
                 Case "S"
@@ -359,8 +359,8 @@ J13:
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellC As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
-            CellC.ToolTipText = formattedValue
+            Dim Cell As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
+            Cell.ToolTipText = formattedValue
 
             Select Case formattedValue
                 Case "S"
@@ -423,8 +423,8 @@ J13:
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellB As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
-            CellB.ToolTipText = formattedValue
+            Dim Cell As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
+            Cell.ToolTipText = formattedValue
 
             Select Case formattedValue
                 Case "S"
@@ -451,8 +451,8 @@ J13:
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellB As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
-            CellB.ToolTipText = formattedValue
+            Dim Cell As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
+            Cell.ToolTipText = formattedValue
 
             Select Case formattedValue
                 Case "S"
@@ -479,8 +479,8 @@ J13:
             If formattedValue Is Nothing Then
                 Return
             End If
-            Dim CellB As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
-            CellB.ToolTipText = formattedValue
+            Dim Cell As DataGridViewCell = Grid(e.ColumnIndex, e.RowIndex)
+            Cell.ToolTipText = formattedValue
 
             Select Case formattedValue
                 Case "S"
