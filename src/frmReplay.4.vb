@@ -98,15 +98,15 @@ Partial Public Class frmReplay
             ' TryCast gives Nothing for any value that is not a string, such as an empty cell or
             ' one already turned into an image. Return then leaves the handler with the value
             ' untouched.
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView3b(args.ColumnIndex, args.RowIndex)
             ' The cell will show an image, so the tooltip keeps the original suit letter readable.
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
                 ' Only these five letters are swapped for images. Any other value is displayed as
                 ' stored.
                 Case "S"
@@ -124,14 +124,14 @@ Partial Public Class frmReplay
     End Sub
     Private Sub dataGridView3c_CellFormatting(ByVal sender As Object, ByVal args As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DataGridView3c.CellFormatting
         If DataGridView3c.Columns(args.ColumnIndex).Name.Equals("DS") Then
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView3c(args.ColumnIndex, args.RowIndex)
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
                 Case "S"
                     args.Value = Spade
                 Case "H"
@@ -154,15 +154,15 @@ Partial Public Class frmReplay
         If DataGridView4.Columns(args.ColumnIndex).Name.Equals("South Suit") Then
             ' Each call formats one cell in one column, so returning here cannot skip another
             ' column's formatting for the same cell.
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView4(args.ColumnIndex, args.RowIndex)
             ' The tooltip keeps the suit letter because the cell then shows a bitmap.
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
                 Case "S"
                     args.Value = Spade
                 Case "H"
@@ -176,19 +176,19 @@ Partial Public Class frmReplay
             End Select
         End If
         If DataGridView4.Columns(args.ColumnIndex).Name.Equals("West Card") Then
-            Dim BLC = TryCast(args.Value, String)
-            Select Case BLC
+            Dim val = TryCast(args.Value, String)
+            Select Case val
             End Select
         End If
         If DataGridView4.Columns(args.ColumnIndex).Name.Equals("West Suit") Then
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView4(args.ColumnIndex, args.RowIndex)
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
 
                 Case "S"
                     args.Value = Spade
@@ -203,20 +203,20 @@ Partial Public Class frmReplay
             End Select
         End If
         If DataGridView4.Columns(args.ColumnIndex).Name.Equals("North Card") Then
-            Dim BLC = TryCast(args.Value, String)
-            Select Case BLC
+            Dim val = TryCast(args.Value, String)
+            Select Case val
             End Select
         End If
         'NORTH SUIT
         If DataGridView4.Columns(args.ColumnIndex).Name.Equals("North Suit") Then
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView4(args.ColumnIndex, args.RowIndex)
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
 
                 Case "S"
                     args.Value = Spade
@@ -232,20 +232,20 @@ Partial Public Class frmReplay
         End If
         'EAST card
         If DataGridView4.Columns(args.ColumnIndex).Name.Equals("East Card") Then
-            Dim BLC = TryCast(args.Value, String)
-            Select Case BLC
+            Dim val = TryCast(args.Value, String)
+            Select Case val
             End Select
         End If
         'EAST SUIT
         If DataGridView4.Columns(args.ColumnIndex).Name.Equals("East Suit") Then
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView4(args.ColumnIndex, args.RowIndex)
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
 
                 Case "S"
                     args.Value = Spade
@@ -293,14 +293,14 @@ Partial Public Class frmReplay
     Private Sub dataGridView4a_CellFormatting(ByVal sender As Object, ByVal args As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DataGridView4a.CellFormatting
         ' Only this column is converted. Every other column in this grid is displayed as bound.
         If DataGridView4a.Columns(args.ColumnIndex).Name.Equals("SS") Then
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView4a(args.ColumnIndex, args.RowIndex)
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
                 Case "S"
                     args.Value = Spade
                 Case "H"
@@ -318,14 +318,14 @@ Partial Public Class frmReplay
         ' Same suit-letter-to-image mapping as the other grids, applied to this grid's column
         ' only.
         If DataGridView4b.Columns(args.ColumnIndex).Name.Equals("KS") Then
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView4b(args.ColumnIndex, args.RowIndex)
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
                 Case "S"
                     args.Value = Spade
                 Case "H"
@@ -343,14 +343,14 @@ Partial Public Class frmReplay
         ' Same suit-letter-to-image mapping, limited to this grid's column. A non-string value
         ' returns early and is left as is.
         If DataGridView4c.Columns(args.ColumnIndex).Name.Equals("DS") Then
-            Dim BLC As String = TryCast(args.Value, String)
-            If BLC Is Nothing Then
+            Dim strName As String = TryCast(args.Value, String)
+            If strName Is Nothing Then
                 Return
             End If
             Dim Cell As DataGridViewCell = DataGridView4c(args.ColumnIndex, args.RowIndex)
-            Cell.ToolTipText = BLC
+            Cell.ToolTipText = strName
 
-            Select Case BLC
+            Select Case strName
                 Case "S"
                     args.Value = Spade
                 Case "H"
