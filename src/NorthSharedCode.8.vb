@@ -4,7 +4,7 @@ Partial Module NorthSharedCode
 
 
         Dim StopCheck As Integer
-        Dim West2EastValue As Integer
+        Dim CardGap As Integer
         Dim PlayCardBelowWinner As Integer
         Dim PlayCardAboveWinner As Integer
         'find out if there are any tricks with a winner gap
@@ -61,9 +61,9 @@ SpadeRepeat1:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
                     'see if it is a trick
 DeclarerLoop2a:
@@ -124,9 +124,9 @@ SpadeRepeat1d:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
 DefenceLoop2a:
                     NumberOfWinners = NumberOfWinners + 1
@@ -198,9 +198,9 @@ RepeatSpade:
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
 
                 'check gap
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
                     'see if it is a trick
 
 SpadeDeclarerLoop2:
@@ -251,10 +251,10 @@ SpadeDeclarerLoop2:
                 Loop
                 StartCheck = StartCheck - 1
                 If StartCheck < DataVariables.NorthSpadeStartAt Then Exit Sub
-RepeatDef2die:
+SpadeRepeatDummy:
                 If DataVariables.NorthHandDiscard(StartCheck) = "P" Then
                     StartCheck = StartCheck - 1
-                    If StartCheck >= DataVariables.NorthSpadeStartAt Then GoTo RepeatDef2die
+                    If StartCheck >= DataVariables.NorthSpadeStartAt Then GoTo SpadeRepeatDummy
                     Exit Sub
 
                 End If
@@ -262,9 +262,9 @@ RepeatDef2die:
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
 
                 'check gap
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
                     'see if it is a trick
 
 SpadeDummyLoop2:
@@ -274,7 +274,7 @@ SpadeDummyLoop2:
                     CardAboveWinner = CardAboveWinner - 1
 
                     If StartCheck < DataVariables.NorthSpadeStartAt Then Exit Sub
-                    GoTo RepeatDef2die
+                    GoTo SpadeRepeatDummy
 
                 Else
 
@@ -333,9 +333,9 @@ HeartRepeat1:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
                     'see if it is a trick
 DeclarerLoop2b:
@@ -396,9 +396,9 @@ HeartRepeat1d:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
 DefenceLoop2b:
                     NumberOfWinners = NumberOfWinners + 1
@@ -468,9 +468,9 @@ RepeatHeart:
                 End If
 
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 HeartDeclarerLoop2:
                     NumberOfWinners = NumberOfWinners + 1
                     PlayersCard = PlayCardAboveWinner
@@ -527,9 +527,9 @@ HeartRepeatDummy:
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
 
                 'check gap
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
                     'see if it is a trick
 
 HeartDummyLoop2:
@@ -598,9 +598,9 @@ ClubRepeat1:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
                     'see if it is a trick
 DeclarerLoop2c:
@@ -662,9 +662,9 @@ ClubRepeat1d:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
 DefenceLoop2c:
                     NumberOfWinners = NumberOfWinners + 1
@@ -732,9 +732,9 @@ ClubRepeatA:
                 End If
 
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
                     'see if it is a trick
 
 ClubDeclarerLoop2:
@@ -791,9 +791,9 @@ ClubRepeatDummy:
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
 
                 'check gap
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
                     'see if it is a trick
 
 ClubDummyLoop2:
@@ -859,9 +859,9 @@ DiamondRepeat1:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
                     'see if it is a trick
 DeclarerLoop2d:
@@ -923,9 +923,9 @@ DiamondRepeat1d:
                 End If
 
                 PlayCardBelowWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayCardBelowWinner - PlayersCard
+                CardGap = PlayCardBelowWinner - PlayersCard
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
 
 DefenceLoop2d:
                     NumberOfWinners = NumberOfWinners + 1
@@ -996,9 +996,9 @@ DiamondRepeatA:
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
 
                 'check gap
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
                     'see if it is a trick
 DiamondDeclarerLoop2:
                     NumberOfWinners = NumberOfWinners + 1
@@ -1053,9 +1053,9 @@ DiamondRepeatDummy:
                 End If
 
                 PlayCardAboveWinner = DataVariables.SortedNorthHandValue(StartCheck)
-                West2EastValue = PlayersCard - PlayCardAboveWinner
+                CardGap = PlayersCard - PlayCardAboveWinner
 
-                If West2EastValue = 1 Then
+                If CardGap = 1 Then
                     'see if it is a trick
 
 DiamondDummyLoop2:

@@ -45,7 +45,7 @@ Partial Module NorthWithJokers
                     ' Counter only goes from 0 to 1 here, so this branch skips at most one card.
                     If Counter = 0 Then
                         Counter = Counter + 1
-                        GoTo NextHxIIterationWithJokers
+                        GoTo NextHeartIterationWithJokers
                     End If
                 End If
                 ' A value 0 card is checked for a joker marker: 1 is the big joker, 2 the small
@@ -70,7 +70,7 @@ Partial Module NorthWithJokers
                 ' Once a card has been skipped, a value 1 heart is also passed over while more
                 ' than two hearts remain, and the walk moves on toward the start of the range.
                 If Counter = 1 And DataVariables.SortedNorthHandValue(GetCounter) = 1 And DataVariables.NorthTotalHeartCount > 2 Then
-                    GoTo NextHxIIterationWithJokers
+                    GoTo NextHeartIterationWithJokers
                 End If
 ' The play step marks the slot "P" so later searches skip it and copies suit and value into the
 ' North played fields. It then records the card under "N", shows its image on the table and lowers
@@ -90,7 +90,7 @@ PlayNorthHeartWithJokers:
                 End If
                 Exit Do
             End If
-NextHxIIterationWithJokers:
+NextHeartIterationWithJokers:
             GetCounter = GetCounter - 1
         Loop While GetCounter >= DataVariables.NorthHeartStartAt
         ' If the loop ends without a play, the suit and value fields still hold whatever was
