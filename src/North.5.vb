@@ -252,8 +252,7 @@ Common:
 ' value NorthCardSuitPlayed and NorthCardValuePlayed already held.
 ResetSuit:
 
-        Dim cs = "H"
-        ResetNorthSuitRange(cs)
+        ResetNorthSuitRange("H")
         RecordNorthResults(DataVariables.NorthCardSuitPlayed, DataVariables.NorthCardValuePlayed)
 
     End Sub
@@ -493,8 +492,7 @@ Common:
 
 ResetSuit:
 
-        Dim cs = "C"
-        ResetNorthSuitRange(cs)
+        ResetNorthSuitRange("C")
         RecordNorthResults(DataVariables.NorthCardSuitPlayed, DataVariables.NorthCardValuePlayed)
 
     End Sub

@@ -21,7 +21,6 @@ Partial Module NorthWithJokers
         Dim HoldDiamondValue As Integer
         Dim PlayedCardValue As Integer
 
-        Dim SimulationOnlyNow As String
         BackDoorCard = ""
         BackDoorAt = ""
         BackDoorLongestDiamondAt = -1
@@ -157,8 +156,7 @@ PlayTheCardWithJokers:
         NorthCardSuitPlayed = SortedNorthHandSuit(CardToPlay)
         NorthCardValuePlayed = SortedNorthHandValue(CardToPlay)
         PlayedCardValue = SortedNorthHandValue(CardToPlay)
-        SimulationOnlyNow = "N"
-        RecordPlayedCardWithJokers(SimulationOnlyNow, SortedNorthHandSuit(CardToPlay), SortedNorthHandValue(CardToPlay))
+        RecordPlayedCardWithJokers("N", SortedNorthHandSuit(CardToPlay), SortedNorthHandValue(CardToPlay))
         frmJ.NorthCard.Image = SortedNorthHand(CardToPlay)
         NorthTotalDiamondCount = NorthTotalDiamondCount - 1
         PlayNorthRemainingDiamondsCount = PlayNorthRemainingDiamondsCount - 1
@@ -343,8 +341,7 @@ ReturnCheckingFromFourthHandPosition:
         NorthCardSuitPlayed = SortedNorthHandSuit(CardToPlay)
         NorthCardValuePlayed = SortedNorthHandValue(CardToPlay)
         PlayedCardValue = SortedNorthHandValue(CardToPlay)
-        SimulationOnlyNow = "N"
-        RecordPlayedCardWithJokers(SimulationOnlyNow, SortedNorthHandSuit(CardToPlay), SortedNorthHandValue(CardToPlay))
+        RecordPlayedCardWithJokers("N", SortedNorthHandSuit(CardToPlay), SortedNorthHandValue(CardToPlay))
         frmJ.NorthCard.Image = SortedNorthHand(CardToPlay)
         NorthTotalDiamondCount = NorthTotalDiamondCount - 1
 
@@ -389,8 +386,7 @@ CheckUpLoopCard:
         NorthCardSuitPlayed = SortedNorthHandSuit(CardToPlay)
         NorthCardValuePlayed = SortedNorthHandValue(CardToPlay)
         PlayedCardValue = SortedNorthHandValue(CardToPlay)
-        SimulationOnlyNow = "N"
-        RecordPlayedCardWithJokers(SimulationOnlyNow, SortedNorthHandSuit(CardToPlay), SortedNorthHandValue(CardToPlay))
+        RecordPlayedCardWithJokers("N", SortedNorthHandSuit(CardToPlay), SortedNorthHandValue(CardToPlay))
         frmJ.NorthCard.Image = SortedNorthHand(CardToPlay)
         NorthTotalDiamondCount = NorthTotalDiamondCount - 1
         PlayNorthRemainingDiamondsCount = PlayNorthRemainingDiamondsCount - 1
@@ -414,8 +410,7 @@ FinishOut:
 
         ' Every path that plays a card ends here, which keeps the range reset and result recording
         ' after the card is marked played.
-        SimulationOnlyNow = "D"
-        ResetNorthSuitRangeWithJokers(SimulationOnlyNow)
+        ResetNorthSuitRangeWithJokers("D")
 
         RecordNorthResultsWithJokers(NorthCardSuitPlayed, NorthCardValuePlayed)
 

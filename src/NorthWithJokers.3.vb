@@ -9,7 +9,6 @@ Partial Module NorthWithJokers
     Public Sub NorthSpadesBeatTheFallenCardWithJokers()
 
         Dim NBiggestSpadeInList As Integer
-        Dim TempCard As String
         Dim CardAtPosition As Integer
         Dim FoundLowerCard As Integer
         Dim FoundHigherCard As Integer
@@ -160,8 +159,7 @@ NorthSpadeReadyToBePlayed:
         NorthCardSuitPlayed = SortedNorthHandSuit(NBiggestSpadeInList)
         NorthCardValuePlayed = SortedNorthHandValue(NBiggestSpadeInList)
         CardAtPosition = SortedNorthHandValue(NBiggestSpadeInList)
-        TempCard = "N"
-        RecordPlayedCardWithJokers(TempCard, SortedNorthHandSuit(NBiggestSpadeInList), SortedNorthHandValue(NBiggestSpadeInList))
+        RecordPlayedCardWithJokers("N", SortedNorthHandSuit(NBiggestSpadeInList), SortedNorthHandValue(NBiggestSpadeInList))
 
         frmJ.NorthCard.Image = SortedNorthHand(NBiggestSpadeInList)
 
@@ -329,8 +327,7 @@ NorthHasBigJoker:
                 NorthCardSuitPlayed = SortedNorthHandSuit(NBiggestSpadeInList)
                 NorthCardValuePlayed = SortedNorthHandValue(NBiggestSpadeInList)
                 CardAtPosition = SortedNorthHandValue(NBiggestSpadeInList)
-                TempCard = "N"
-                RecordPlayedCardWithJokers(TempCard, SortedNorthHandSuit(NBiggestSpadeInList), SortedNorthHandValue(NBiggestSpadeInList))
+                RecordPlayedCardWithJokers("N", SortedNorthHandSuit(NBiggestSpadeInList), SortedNorthHandValue(NBiggestSpadeInList))
 
                 frmJ.NorthCard.Image = SortedNorthHand(NBiggestSpadeInList)
 
@@ -372,8 +369,7 @@ PlayTheLowestCardInNorth:
                 NorthCardSuitPlayed = SortedNorthHandSuit(NBiggestSpadeInList)
                 NorthCardValuePlayed = SortedNorthHandValue(NBiggestSpadeInList)
                 CardAtPosition = SortedNorthHandValue(NBiggestSpadeInList)
-                TempCard = "N"
-                RecordPlayedCardWithJokers(TempCard, SortedNorthHandSuit(NBiggestSpadeInList), SortedNorthHandValue(NBiggestSpadeInList))
+                RecordPlayedCardWithJokers("N", SortedNorthHandSuit(NBiggestSpadeInList), SortedNorthHandValue(NBiggestSpadeInList))
 
                 frmJ.NorthCard.Image = SortedNorthHand(NBiggestSpadeInList)
 

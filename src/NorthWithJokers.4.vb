@@ -15,7 +15,6 @@ Partial Module NorthWithJokers
         ' the first jump.
         NorthLowStartHeartPosition = -1
         NorthHighStartHeartPosition = -1
-        Dim SetCaller As String
 
         ' Direction "U" skips the beat logic entirely and uses the downward scan.
         If PlayHandDirection = "U" Then
@@ -168,8 +167,7 @@ NorthHeartsBeatTheFallenCardWithJokersLeadLeadFound:
         NorthCardSuitPlayed = SortedNorthHandSuit(NorthHeartPosition)
         NorthCardValuePlayed = SortedNorthHandValue(NorthHeartPosition)
         HoldNorthHeartValue = SortedNorthHandValue(NorthHeartPosition)
-        SetCaller = "N"
-        RecordPlayedCardWithJokers(SetCaller, SortedNorthHandSuit(NorthHeartPosition), SortedNorthHandValue(NorthHeartPosition))
+        RecordPlayedCardWithJokers("N", SortedNorthHandSuit(NorthHeartPosition), SortedNorthHandValue(NorthHeartPosition))
         frmJ.NorthCard.Image = SortedNorthHand(NorthHeartPosition)
         NorthTotalHeartCount = NorthTotalHeartCount - 1
         PlayNorthRemainingHeartsCount = PlayNorthRemainingHeartsCount - 1
@@ -336,8 +334,7 @@ NorthHeartsBeatTheFallenCardWithJokersCheckCards:
             NorthCardSuitPlayed = SortedNorthHandSuit(NorthHeartPosition)
             NorthCardValuePlayed = SortedNorthHandValue(NorthHeartPosition)
             HoldNorthHeartValue = SortedNorthHandValue(NorthHeartPosition)
-            SetCaller = "N"
-            RecordPlayedCardWithJokers(SetCaller, SortedNorthHandSuit(NorthHeartPosition), SortedNorthHandValue(NorthHeartPosition))
+            RecordPlayedCardWithJokers("N", SortedNorthHandSuit(NorthHeartPosition), SortedNorthHandValue(NorthHeartPosition))
             frmJ.NorthCard.Image = SortedNorthHand(NorthHeartPosition)
             NorthTotalHeartCount = NorthTotalHeartCount - 1
             PlayNorthRemainingHeartsCount = PlayNorthRemainingHeartsCount - 1
@@ -382,8 +379,7 @@ NorthHeartsBeatTheFallenCardWithJokers_UpCheckCard:
             NorthCardSuitPlayed = SortedNorthHandSuit(NorthHeartPosition)
             NorthCardValuePlayed = SortedNorthHandValue(NorthHeartPosition)
             HoldNorthHeartValue = SortedNorthHandValue(NorthHeartPosition)
-            SetCaller = "N"
-            RecordPlayedCardWithJokers(SetCaller, SortedNorthHandSuit(NorthHeartPosition), SortedNorthHandValue(NorthHeartPosition))
+            RecordPlayedCardWithJokers("N", SortedNorthHandSuit(NorthHeartPosition), SortedNorthHandValue(NorthHeartPosition))
             frmJ.NorthCard.Image = SortedNorthHand(NorthHeartPosition)
             NorthTotalHeartCount = NorthTotalHeartCount - 1
             PlayNorthRemainingHeartsCount = PlayNorthRemainingHeartsCount - 1
@@ -404,10 +400,8 @@ NorthHeartsBeatTheFallenCardWithJokers_UpNextCard:
 
 NorthHeartsBeatTheFallenCardWithJokers_Exit:
 
-        ' Every play path ends here. SetCaller now carries the suit code "H" rather than the
-        ' player code used for recording.
-        SetCaller = "H"
-        ResetNorthSuitRangeWithJokers(SetCaller)
+        ' Every play path ends here.
+        ResetNorthSuitRangeWithJokers("H")
         RecordNorthResultsWithJokers(NorthCardSuitPlayed, NorthCardValuePlayed) ' THE NUMBER SHOWN IS FOR RECORDING PURPOSES ONLY
     End Sub
 
