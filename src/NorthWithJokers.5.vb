@@ -115,7 +115,7 @@ Module NorthWithJokers
 
 
         For jj = 0 To sortedhandcountmax - 1
-            SuitForCardHeld = CStr(DataVariables.SortedNorthHandSuit(jj))
+            SuitForCardHeld = DataVariables.SortedNorthHandSuit(jj)
 
             ' A value of 0 has no rank. It adds one to the trump suit's total and nothing
             ' else, and with PlayTrumpSuit "N" it lands in no total at all. Jumping past the
