@@ -147,13 +147,10 @@ Partial Module NorthSharedCode
         Dim SpreadTricks As Integer
         SpreadTricks = WinningBidTricks - TricksWonByNorthSouth
 
-        Dim ReturnValue As Integer
         Dim MyWinners As Integer
 
-        ' MyWinners is taken from ReturnValue after the call and compared with the tricks still
-        ' needed.
-        NorthCountMyWinners(ReturnValue, OnlySuit, "F")
-        MyWinners = ReturnValue
+        ' MyWinners is set by the call and compared with the tricks still needed.
+        NorthCountMyWinners(MyWinners, OnlySuit, "F")
 
         ' When north's winners cover the tricks still needed, lead a suit in which north holds the
         ' extreme remaining card. That is the highest card when PlayHandDirection is "U" and the

@@ -254,7 +254,6 @@ CountWinners:
     ''' than S, H, C or D returns "".
     ''' </summary>
     Private Sub ValidateGoodLead(ByRef Suit As String, ByRef Reply As String)
-        Dim Genreply As String
         Reply = ""
         If Suit <> "S" Then
         Else
@@ -278,11 +277,10 @@ CountWinners:
                 Reply = "Y"
             Else
                 Reply = ""
-                Genreply = "S"
-                ' A local copy of the suit letter is passed, so the caller's Suit variable is not
+                ' The suit letter is passed as a literal, so the caller's Suit variable is not
                 ' handed to ValidateSuitSelection. Reply is cleared first so that only its answer
                 ' is returned.
-                ValidateSuitSelection(Genreply, Reply)
+                ValidateSuitSelection("S", Reply)
             End If
             Exit Sub
         End If
@@ -298,8 +296,7 @@ CountWinners:
                 Reply = "Y"
             Else
                 Reply = ""
-                Genreply = "H"
-                ValidateSuitSelection(Genreply, Reply)
+                ValidateSuitSelection("H", Reply)
             End If
             Exit Sub
         End If
@@ -315,8 +312,7 @@ CountWinners:
                 Reply = "Y"
             Else
                 Reply = ""
-                Genreply = "C"
-                ValidateSuitSelection(Genreply, Reply)
+                ValidateSuitSelection("C", Reply)
             End If
             Exit Sub
         End If
@@ -331,8 +327,7 @@ CountWinners:
             Reply = "Y"
         Else
             Reply = ""
-            Genreply = "D"
-            ValidateSuitSelection(Genreply, Reply)
+            ValidateSuitSelection("D", Reply)
         End If
     End Sub
 

@@ -15,10 +15,6 @@ Partial Module NorthWithJokers
         Dim HandSuit1 As String
         Dim HandSuit2 As String
         Dim MoreThanOne As Boolean
-        Dim HighestTopTwo As Boolean
-        Dim SecondHighestTopTwo As Boolean
-        Dim LowestTopTwo As Boolean
-        Dim SecondLowestTopTwo As Boolean
 
         ' Cleared first so that every early Exit Sub below reports no skip.
         SkipSuit = ""
@@ -31,10 +27,8 @@ Partial Module NorthWithJokers
         ' the suit. This is judged by comparing North's values with the Play values for the deal.
         If PlayHandDirection = "U" Then
             If NorthTotalSpadeCount >= 2 Then
-                HighestTopTwo = NorthHighestRemainingSpadeValue = PlayHighestRemainingSpadeValue
-                If HighestTopTwo Then
-                    SecondHighestTopTwo = NorthSecondHighestRemainingSpadeValue = PlaySecondHighestRemainingSpadeValue
-                    If SecondHighestTopTwo Then
+                If NorthHighestRemainingSpadeValue = PlayHighestRemainingSpadeValue Then
+                    If NorthSecondHighestRemainingSpadeValue = PlaySecondHighestRemainingSpadeValue Then
                         ' With exactly two cards that are the top two remaining, the suit skips
                         ' with no further check. With three or more cards the code falls through
                         ' to the gap check below.
@@ -57,10 +51,8 @@ Partial Module NorthWithJokers
         Else 'IF the hand is going down. all the above conditions must be met
             ' A down hand applies the same tests to the lowest and second-lowest remaining cards.
             If NorthTotalSpadeCount >= 2 Then
-                LowestTopTwo = NorthLowestRemainingSpadeValue = PlayLowestRemainingSpadeValue
-                If LowestTopTwo Then
-                    SecondLowestTopTwo = NorthSecondLowestRemainingSpadeValue = PlaySecondLowestRemainingSpadeValue
-                    If SecondLowestTopTwo Then
+                If NorthLowestRemainingSpadeValue = PlayLowestRemainingSpadeValue Then
+                    If NorthSecondLowestRemainingSpadeValue = PlaySecondLowestRemainingSpadeValue Then
                         If NorthTotalSpadeCount = 2 Then
                             SkipSuit = "Y"
                             Exit Sub
@@ -132,10 +124,8 @@ NorthCheckHearts: ' ============================================================
 
         If PlayHandDirection = "U" Then
             If NorthTotalHeartCount >= 2 Then
-                HighestTopTwo = NorthHighestRemainingHeartValue = PlayHighestRemainingHeartValue
-                If HighestTopTwo Then
-                    SecondHighestTopTwo = NorthSecondHighestRemainingHeartValue = PlaySecondHighestRemainingHeartValue
-                    If SecondHighestTopTwo Then
+                If NorthHighestRemainingHeartValue = PlayHighestRemainingHeartValue Then
+                    If NorthSecondHighestRemainingHeartValue = PlaySecondHighestRemainingHeartValue Then
                         If NorthTotalHeartCount = 2 Then
                             SkipSuit = "Y"
                             Exit Sub
@@ -153,10 +143,8 @@ NorthCheckHearts: ' ============================================================
             End If
         Else 'IF the hand is going down. all the above conditions must be met
             If NorthTotalHeartCount >= 2 Then
-                LowestTopTwo = NorthLowestRemainingHeartValue = PlayLowestRemainingHeartValue
-                If LowestTopTwo Then
-                    SecondLowestTopTwo = NorthSecondLowestRemainingHeartValue = PlaySecondLowestRemainingHeartValue
-                    If SecondLowestTopTwo Then
+                If NorthLowestRemainingHeartValue = PlayLowestRemainingHeartValue Then
+                    If NorthSecondLowestRemainingHeartValue = PlaySecondLowestRemainingHeartValue Then
                         If NorthTotalHeartCount = 2 Then
                             SkipSuit = "Y"
                             Exit Sub
@@ -214,10 +202,8 @@ NorthCheckClubs: ' =============================================================
 
         If PlayHandDirection = "U" Then
             If NorthTotalClubCount >= 2 Then
-                HighestTopTwo = NorthHighestRemainingClubValue = PlayHighestRemainingClubValue
-                If HighestTopTwo Then
-                    SecondHighestTopTwo = NorthSecondHighestRemainingClubValue = PlaySecondHighestRemainingClubValue
-                    If SecondHighestTopTwo Then
+                If NorthHighestRemainingClubValue = PlayHighestRemainingClubValue Then
+                    If NorthSecondHighestRemainingClubValue = PlaySecondHighestRemainingClubValue Then
                         If NorthTotalClubCount = 2 Then
                             SkipSuit = "Y"
                             Exit Sub
@@ -235,10 +221,8 @@ NorthCheckClubs: ' =============================================================
             End If
         Else 'IF the hand is going down. all the above conditions must be met
             If NorthTotalClubCount >= 2 Then
-                LowestTopTwo = NorthLowestRemainingClubValue = PlayLowestRemainingClubValue
-                If LowestTopTwo Then
-                    SecondLowestTopTwo = NorthSecondLowestRemainingClubValue = PlaySecondLowestRemainingClubValue
-                    If SecondLowestTopTwo Then
+                If NorthLowestRemainingClubValue = PlayLowestRemainingClubValue Then
+                    If NorthSecondLowestRemainingClubValue = PlaySecondLowestRemainingClubValue Then
                         If NorthTotalClubCount = 2 Then
                             SkipSuit = "Y"
                             Exit Sub
@@ -298,10 +282,8 @@ NorthCheckDiamonds: ' ==========================================================
 
         If PlayHandDirection = "U" Then
             If NorthTotalDiamondCount >= 2 Then
-                HighestTopTwo = NorthHighestRemainingDiamondValue = PlayHighestRemainingDiamondValue
-                If HighestTopTwo Then
-                    SecondHighestTopTwo = NorthSecondHighestRemainingDiamondValue = PlaySecondHighestRemainingDiamondValue
-                    If SecondHighestTopTwo Then
+                If NorthHighestRemainingDiamondValue = PlayHighestRemainingDiamondValue Then
+                    If NorthSecondHighestRemainingDiamondValue = PlaySecondHighestRemainingDiamondValue Then
                         If NorthTotalDiamondCount = 2 Then
                             SkipSuit = "Y"
                             Exit Sub
@@ -319,10 +301,8 @@ NorthCheckDiamonds: ' ==========================================================
             End If
         Else 'IF the hand is going down. all the above conditions must be met
             If NorthTotalDiamondCount >= 2 Then
-                LowestTopTwo = NorthLowestRemainingDiamondValue = PlayLowestRemainingDiamondValue
-                If LowestTopTwo Then
-                    SecondLowestTopTwo = NorthSecondLowestRemainingDiamondValue = PlaySecondLowestRemainingDiamondValue
-                    If SecondLowestTopTwo Then
+                If NorthLowestRemainingDiamondValue = PlayLowestRemainingDiamondValue Then
+                    If NorthSecondLowestRemainingDiamondValue = PlaySecondLowestRemainingDiamondValue Then
                         If NorthTotalDiamondCount = 2 Then
                             SkipSuit = "Y"
                             Exit Sub
