@@ -203,7 +203,7 @@ TryNextLowestDiamonds:
         Dim FinalDiscard As Integer
         Dim BestCardFound As Integer = -1
         Dim CompareCard As Integer
-        Dim PlayToNorth As String = ""
+        Dim PlayAnyCard As String = ""
         Dim HighestCardNotPlayed As Integer
         Dim CardValue As Integer
 
@@ -344,7 +344,7 @@ PlayUnknownNorthHand:
                 ' Only look at cards not played
                 If NorthHandDiscard(x) <> "P" Then
                     ' On the first pass, don't play a card that beats the winning card
-                    If PlayToNorth = "Y" Then
+                    If PlayAnyCard = "Y" Then
                     Else
                         ' On the first pass only cards at or below WinningCardValue are played; an
                         ' Ace (1) never counts as beating here.
@@ -357,7 +357,7 @@ TryNextUnknownSpade:
                 x = x - 1
             Loop While x >= NorthSpadeStartAt
             ' Nothing found, so the next pass plays any card left
-            PlayToNorth = "Y"
+            PlayAnyCard = "Y"
         Loop
 
         ' Play the first card not already played that is not an Ace.
