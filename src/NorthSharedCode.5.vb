@@ -6,11 +6,11 @@ Partial Module NorthSharedCode
     ''' together.
     ''' </summary>
     Public Sub NorthCountRemainingWinners(ByRef Ans As String)
-        Dim SouthSpades As Integer
-        Dim SouthTrumps As Integer
-        SouthSpades = 0
+        Dim TotalRemainingWinners As Integer
+        Dim TrumpCount As Integer
+        TotalRemainingWinners = 0
         Ans = ""
-        SouthTrumps = 0
+        TrumpCount = 0
 
         ' Any winner other than "S" goes straight to the suit-by-suit count. Only a South win runs
         ' the lead-suit checks first.
@@ -89,25 +89,25 @@ PutInAceHearts:
         ' contributes nothing.
         If NorthTotalSpadeCount = 0 Or PlayTrumpSuit = "S" Then
             If PlayTrumpSuit = "S" Then
-                SouthTrumps = NorthTotalSpadeCount
+                TrumpCount = NorthTotalSpadeCount
             End If
         Else
             ' When the remaining count equals North's count, North holds every outstanding card of
             ' the suit, so all of them count as winners.
             If PlayRemainingSpadesCount = NorthTotalSpadeCount Then
-                SouthSpades = PlayRemainingSpadesCount
+                TotalRemainingWinners = PlayRemainingSpadesCount
             Else
                 If PlayHandDirection = "U" Then
                     ' In "U" ordering a suit only counts if North holds the top remaining card. If
                     ' not, the suit adds nothing and scanning moves on to the next suit.
                     If PlayHighestRemainingSpadeValue <> NorthHighestRemainingSpadeValue Then GoTo CheckHearts
                     If (PlayRemainingSpadesCount - 1) = NorthTotalSpadeCount Then
-                        SouthSpades = NorthTotalSpadeCount
+                        TotalRemainingWinners = NorthTotalSpadeCount
                         GoTo CheckHearts
                     End If
                     If PlaySecondHighestRemainingSpadeValue <> NorthSecondHighestRemainingSpadeValue Then GoTo CheckHearts
                     If (PlayRemainingSpadesCount - 2) = NorthTotalSpadeCount Then
-                        SouthSpades = NorthTotalSpadeCount
+                        TotalRemainingWinners = NorthTotalSpadeCount
                         GoTo CheckHearts
                     End If
                     GoTo CheckHearts
@@ -116,12 +116,12 @@ PutInAceHearts:
                 ' the top cards, so North must match those instead.
                 If PlayLowestRemainingSpadeValue <> NorthLowestRemainingSpadeValue Then GoTo CheckHearts
                 If (PlayRemainingSpadesCount - 1) = NorthTotalSpadeCount Then
-                    SouthSpades = NorthTotalSpadeCount
+                    TotalRemainingWinners = NorthTotalSpadeCount
                     GoTo CheckHearts
                 End If
                 If PlaySecondLowestRemainingSpadeValue <> NorthSecondLowestRemainingSpadeValue Then GoTo CheckHearts
                 If (PlayRemainingSpadesCount - 2) = NorthTotalSpadeCount Then
-                    SouthSpades = NorthTotalSpadeCount
+                    TotalRemainingWinners = NorthTotalSpadeCount
                     GoTo CheckHearts
                 End If
             End If
@@ -129,33 +129,33 @@ PutInAceHearts:
 CheckHearts:
         If NorthTotalHeartCount = 0 Or PlayTrumpSuit = "H" Then
             If PlayTrumpSuit = "H" Then
-                SouthTrumps = NorthTotalHeartCount
+                TrumpCount = NorthTotalHeartCount
             End If
         Else
             If PlayRemainingHeartsCount = NorthTotalHeartCount Then
-                SouthSpades = SouthSpades + PlayRemainingHeartsCount
+                TotalRemainingWinners = TotalRemainingWinners + PlayRemainingHeartsCount
             Else
                 If PlayHandDirection = "U" Then
                     If PlayHighestRemainingHeartValue <> NorthHighestRemainingHeartValue Then GoTo CheckClubs
                     If (PlayRemainingHeartsCount - 1) = NorthTotalHeartCount Then
-                        SouthSpades = SouthSpades + NorthTotalHeartCount
+                        TotalRemainingWinners = TotalRemainingWinners + NorthTotalHeartCount
                         GoTo CheckClubs
                     End If
                     If PlaySecondHighestRemainingHeartValue <> NorthSecondHighestRemainingHeartValue Then GoTo CheckClubs
                     If (PlayRemainingHeartsCount - 2) = NorthTotalHeartCount Then
-                        SouthSpades = SouthSpades + NorthTotalHeartCount
+                        TotalRemainingWinners = TotalRemainingWinners + NorthTotalHeartCount
                         GoTo CheckClubs
                     End If
                     GoTo CheckClubs
                 End If
                 If PlayLowestRemainingHeartValue <> NorthLowestRemainingHeartValue Then GoTo CheckClubs
                 If (PlayRemainingHeartsCount - 1) = NorthTotalHeartCount Then
-                    SouthSpades = SouthSpades + NorthTotalHeartCount
+                    TotalRemainingWinners = TotalRemainingWinners + NorthTotalHeartCount
                     GoTo CheckClubs
                 End If
                 If PlaySecondLowestRemainingHeartValue <> NorthSecondLowestRemainingHeartValue Then GoTo CheckClubs
                 If (PlayRemainingHeartsCount - 2) = NorthTotalHeartCount Then
-                    SouthSpades = SouthSpades + NorthTotalHeartCount
+                    TotalRemainingWinners = TotalRemainingWinners + NorthTotalHeartCount
                     GoTo CheckClubs
                 End If
             End If
@@ -164,33 +164,33 @@ CheckHearts:
 CheckClubs:
         If NorthTotalClubCount = 0 Or PlayTrumpSuit = "C" Then
             If PlayTrumpSuit = "C" Then
-                SouthTrumps = NorthTotalClubCount
+                TrumpCount = NorthTotalClubCount
             End If
         Else
             If PlayRemainingClubsCount = NorthTotalClubCount Then
-                SouthSpades = SouthSpades + PlayRemainingClubsCount
+                TotalRemainingWinners = TotalRemainingWinners + PlayRemainingClubsCount
             Else
                 If PlayHandDirection = "U" Then
                     If PlayHighestRemainingClubValue <> NorthHighestRemainingClubValue Then GoTo CheckDiamonds
                     If (PlayRemainingClubsCount - 1) = NorthTotalClubCount Then
-                        SouthSpades = SouthSpades + NorthTotalClubCount
+                        TotalRemainingWinners = TotalRemainingWinners + NorthTotalClubCount
                         GoTo CheckDiamonds
                     End If
                     If PlaySecondHighestRemainingClubValue <> NorthSecondHighestRemainingClubValue Then GoTo CheckDiamonds
                     If (PlayRemainingClubsCount - 2) = NorthTotalClubCount Then
-                        SouthSpades = SouthSpades + NorthTotalClubCount
+                        TotalRemainingWinners = TotalRemainingWinners + NorthTotalClubCount
                         GoTo CheckDiamonds
                     End If
                     GoTo CheckDiamonds
                 End If
                 If PlayLowestRemainingClubValue <> NorthLowestRemainingClubValue Then GoTo CheckDiamonds
                 If (PlayRemainingClubsCount - 1) = NorthTotalClubCount Then
-                    SouthSpades = SouthSpades + NorthTotalClubCount
+                    TotalRemainingWinners = TotalRemainingWinners + NorthTotalClubCount
                     GoTo CheckDiamonds
                 End If
                 If PlaySecondLowestRemainingClubValue <> NorthSecondLowestRemainingClubValue Then GoTo CheckDiamonds
                 If (PlayRemainingClubsCount - 2) = NorthTotalClubCount Then
-                    SouthSpades = SouthSpades + NorthTotalClubCount
+                    TotalRemainingWinners = TotalRemainingWinners + NorthTotalClubCount
                     GoTo CheckDiamonds
                 End If
             End If
@@ -198,33 +198,33 @@ CheckClubs:
 CheckDiamonds:
         If NorthTotalDiamondCount = 0 Or PlayTrumpSuit = "D" Then
             If PlayTrumpSuit = "D" Then
-                SouthTrumps = NorthTotalDiamondCount
+                TrumpCount = NorthTotalDiamondCount
             End If
         Else
             If PlayRemainingDiamondsCount = NorthTotalDiamondCount Then
-                SouthSpades = SouthSpades + PlayRemainingDiamondsCount
+                TotalRemainingWinners = TotalRemainingWinners + PlayRemainingDiamondsCount
             Else
                 If PlayHandDirection = "U" Then
                     If PlayHighestRemainingDiamondValue <> NorthHighestRemainingDiamondValue Then GoTo CountWinners
                     If (PlayRemainingDiamondsCount - 1) = NorthTotalDiamondCount Then
-                        SouthSpades = SouthSpades + NorthTotalDiamondCount
+                        TotalRemainingWinners = TotalRemainingWinners + NorthTotalDiamondCount
                         GoTo CountWinners
                     End If
                     If PlaySecondHighestRemainingDiamondValue <> NorthSecondHighestRemainingDiamondValue Then GoTo CountWinners
                     If (PlayRemainingDiamondsCount - 2) = NorthTotalDiamondCount Then
-                        SouthSpades = SouthSpades + NorthTotalDiamondCount
+                        TotalRemainingWinners = TotalRemainingWinners + NorthTotalDiamondCount
                         GoTo CountWinners
                     End If
                     GoTo CountWinners
                 End If
                 If PlayLowestRemainingDiamondValue <> NorthLowestRemainingDiamondValue Then GoTo CountWinners
                 If (PlayRemainingDiamondsCount - 1) = NorthTotalDiamondCount Then
-                    SouthSpades = SouthSpades + NorthTotalDiamondCount
+                    TotalRemainingWinners = TotalRemainingWinners + NorthTotalDiamondCount
                     GoTo CountWinners
                 End If
                 If PlaySecondLowestRemainingDiamondValue <> NorthSecondLowestRemainingDiamondValue Then GoTo CountWinners
                 If (PlayRemainingDiamondsCount - 2) = NorthTotalDiamondCount Then
-                    SouthSpades = SouthSpades + NorthTotalDiamondCount
+                    TotalRemainingWinners = TotalRemainingWinners + NorthTotalDiamondCount
                     GoTo CountWinners
                 End If
             End If
@@ -233,9 +233,9 @@ CheckDiamonds:
 CountWinners:
         Dim TotalCardsLeft As Integer
         Dim CardsLeftToPlay As Integer
-        ' SouthSpades holds the sure winners summed over every non-trump suit, not only spades.
-        ' SouthTrumps is North's full trump length, and at most one suit writes to it.
-        TotalCardsLeft = SouthSpades + SouthTrumps
+        ' TotalRemainingWinners holds the sure winners summed over every non-trump suit.
+        ' TrumpCount is North's full trump length, and at most one suit writes to it.
+        TotalCardsLeft = TotalRemainingWinners + TrumpCount
         ' Cards still to be played after this trick is 11 - PlayRound. For example, PlayRound 5
         ' gives 12 - 5 - 1 = 6. This assumes PlayRound counts completed tricks from zero.
         CardsLeftToPlay = 12 - PlayRound
@@ -243,10 +243,10 @@ CountWinners:
         ' Ans becomes "Y" when North's winners plus trumps cover every remaining trick. Otherwise
         ' it keeps whatever the lead-suit checks set, or stays "".
         If TotalCardsLeft >= CardsLeftToPlay Then
-            TotalCardsLeft = 0 : CardsLeftToPlay = 0 : SouthSpades = 0 : SouthTrumps = 0
+            TotalCardsLeft = 0 : CardsLeftToPlay = 0 : TotalRemainingWinners = 0 : TrumpCount = 0
             Ans = "Y"
         End If
-        TotalCardsLeft = 0 : CardsLeftToPlay = 0 : SouthSpades = 0 : SouthTrumps = 0
+        TotalCardsLeft = 0 : CardsLeftToPlay = 0 : TotalRemainingWinners = 0 : TrumpCount = 0
     End Sub
 
     ''' <summary>
