@@ -18,7 +18,7 @@ Partial Module NorthWithJokers
         Dim CardHigherExists As String
         ' Used only as the second-pass flag of the low-card scan below. It starts empty on every
         ' call.
-        Dim NorthHasBothJoker As String = ""
+        Dim PlayAnyCard As String = ""
 
         CardHigherExists = ""
         ' -1 means no slot found yet. The choice steps below test for it, so both must be reset on
@@ -33,7 +33,7 @@ Partial Module NorthWithJokers
         ' the lowest spade.
         If PlayTrumpSuit <> "S" Then
             If WasTrumped = "Y" Then
-                GoTo NorthHasBigJoker
+                GoTo PlayLowestNorthSpade
             End If
         End If
 
@@ -91,7 +91,7 @@ Partial Module NorthWithJokers
                 Else
                     ' When WinningCardValue is 0, FoundLowerCard is still -1, so the lowest spade
                     ' is played.
-                    GoTo NorthHasBigJoker
+                    GoTo PlayLowestNorthSpade
                 End If
             End If
         End If
@@ -296,7 +296,7 @@ ReadyToPlayAnyRemainingSpadeAvailableInHand:
         End If
 
 ' Reached when nothing beats the winner, or by the jumps above.
-NorthHasBigJoker:
+PlayLowestNorthSpade:
 
         ' With no candidate, this plays the lowest spade for direction "D", keeping the ace and the
         ' jokers for last.
@@ -347,7 +347,7 @@ PlayTheLowestCardInNorth:
         For NBiggestSpadeInList = NorthSpadeEndAt To NorthSpadeStartAt Step -1
             If NorthHandDiscard(NBiggestSpadeInList) = "P" Then
             Else
-                If NorthHasBothJoker = "Y" Then
+                If PlayAnyCard = "Y" Then
                 ElseIf SortedNorthHandValue(NBiggestSpadeInList) > WinningCardValue Then
                     GoTo NorthBigSpadeReadyForProcessing
                 End If
@@ -384,7 +384,7 @@ NorthBigSpadeReadyForProcessing:
         Next
         ' If the first pass played nothing, the second pass plays the first unplayed slot from the
         ' end regardless of value.
-        NorthHasBothJoker = "Y"
+        PlayAnyCard = "Y"
         GoTo PlayTheLowestCardInNorth
 
 EndLookForTheCardInNorthHand:
