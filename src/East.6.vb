@@ -11,7 +11,7 @@ Partial Module East
         ' the choice at BeatTopEastDiamond depends on that.
         Dim FirstWinningDiamond As Integer
         Dim TempValue As Integer
-        Dim MiscInteger1 As Integer
+        Dim CardPlayed As Integer
         ' -1 means no beating card or ace has been found yet.
         Dim WinningDiamond As Integer = -1
         Dim I As Integer
@@ -93,7 +93,7 @@ EastPlayDiamondNow:
         DataVariables.EastCardSuitPlayed = DataVariables.SortedEastHandSuit(I)
         DataVariables.EastCardValuePlayed = DataVariables.SortedEastHandValue(I)
 
-        MiscInteger1 = DataVariables.SortedEastHandValue(I)
+        CardPlayed = DataVariables.SortedEastHandValue(I)
 
         RecordPlayedCard("E", DataVariables.SortedEastHandSuit(I), DataVariables.SortedEastHandValue(I))
         frmPlayTable.EastCard.Image = DataVariables.SortedEastHand(I)
@@ -165,7 +165,7 @@ EastFollowWithDiamond:
                 DataVariables.EastCardSuitPlayed = DataVariables.SortedEastHandSuit(I)
                 DataVariables.EastCardValuePlayed = DataVariables.SortedEastHandValue(I)
 
-                MiscInteger1 = DataVariables.SortedEastHandValue(I)
+                CardPlayed = DataVariables.SortedEastHandValue(I)
 
                 RecordPlayedCard("E", DataVariables.SortedEastHandSuit(I), DataVariables.SortedEastHandValue(I))
                 frmPlayTable.EastCard.Image = DataVariables.SortedEastHand(I)
@@ -191,7 +191,7 @@ EastFollowWithDiamond:
             DataVariables.EastCardSuitPlayed = DataVariables.SortedEastHandSuit(I)
             DataVariables.EastCardValuePlayed = DataVariables.SortedEastHandValue(I)
 
-            MiscInteger1 = DataVariables.SortedEastHandValue(I)
+            CardPlayed = DataVariables.SortedEastHandValue(I)
 
             RecordPlayedCard("E", DataVariables.SortedEastHandSuit(I), DataVariables.SortedEastHandValue(I))
             frmPlayTable.EastCard.Image = DataVariables.SortedEastHand(I)
@@ -228,7 +228,7 @@ EastPlayLowDiamond:
                     DataVariables.EastCardSuitPlayed = DataVariables.SortedEastHandSuit(I)
                     DataVariables.EastCardValuePlayed = DataVariables.SortedEastHandValue(I)
 
-                    MiscInteger1 = DataVariables.SortedEastHandValue(I)
+                    CardPlayed = DataVariables.SortedEastHandValue(I)
 
                     RecordPlayedCard("E", DataVariables.SortedEastHandSuit(I), DataVariables.SortedEastHandValue(I))
                     frmPlayTable.EastCard.Image = DataVariables.SortedEastHand(I)
@@ -265,7 +265,7 @@ EastPlayDiamondNow3:
         DataVariables.EastHandDiscard(I) = "P"
         DataVariables.EastCardSuitPlayed = DataVariables.SortedEastHandSuit(I)
         DataVariables.EastCardValuePlayed = DataVariables.SortedEastHandValue(I)
-        MiscInteger1 = DataVariables.SortedEastHandValue(I)
+        CardPlayed = DataVariables.SortedEastHandValue(I)
 
         RecordPlayedCard("E", DataVariables.SortedEastHandSuit(I), DataVariables.SortedEastHandValue(I))
         frmPlayTable.EastCard.Image = DataVariables.SortedEastHand(I)

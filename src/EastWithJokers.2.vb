@@ -7,7 +7,7 @@ Partial Module EastWithJokers
     ''' </summary>
     Public Sub EastDiamondsBeatTheFallenCardWithJokers()
         Dim CardPosition As Integer
-        Dim EastDoSesameSeed, EastSesameSeed As Integer
+        Dim StoreMasterValue, StoreBigMasterValue As Integer
         Dim CardValue As Integer
         Dim CardSelected As String
         Dim StoreMasterFlag As String = ""
@@ -93,15 +93,15 @@ CheckCard:
         If (SortedEastHandValue(CardPosition) > WinningCardValue And WinningCardValue <> 0) Or _
         SortedEastHandValue(CardPosition) < 2 And WinningCardValue > 1 Then
             ' The first qualifying card and its value are kept once. StoreBigMasterCard and
-            ' EastSesameSeed follow the latest qualifying card.
+            ' StoreBigMasterValue follow the latest qualifying card.
             If StoreMasterCard = -1 Then
                 StoreMasterCard = CardPosition
-                EastDoSesameSeed = SortedEastHandValue(CardPosition)
+                StoreMasterValue = SortedEastHandValue(CardPosition)
             End If
             StoreBigMasterCard = CardPosition
-            EastSesameSeed = SortedEastHandValue(CardPosition)
+            StoreBigMasterValue = SortedEastHandValue(CardPosition)
             ' A strictly higher card against a winner above 1 ends the scan early.
-            If EastSesameSeed > WinningCardValue Then
+            If StoreBigMasterValue > WinningCardValue Then
                 If WinningCardValue > 1 Then GoTo ChooseCard
             End If
             GoTo NextCard
@@ -170,8 +170,8 @@ ChooseCard:
         ' Prefers the first qualifying card when its value is nonzero and lower than the latest
         ' one's.
         If StoreMasterCard <= StoreBigMasterCard And _
-        EastDoSesameSeed < EastSesameSeed And _
-        (EastDoSesameSeed <> -1 And EastDoSesameSeed <> 0) Then
+        StoreMasterValue < StoreBigMasterValue And _
+        (StoreMasterValue <> -1 And StoreMasterValue <> 0) Then
             CardPosition = StoreMasterCard
             If SortedEastHandValue(CardPosition) = 0 Then
                 If EastHandDiscard(CardPosition) <> "P" Then

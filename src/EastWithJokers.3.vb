@@ -15,7 +15,7 @@ Partial Module EastWithJokers
         Dim HighValue As Integer
         Dim CardFoundAt As Integer
         Dim CardPlayed As Integer
-        Dim DoFallenSpadeStoryEast As String = ""
+        Dim SecondPass As String = ""
         Dim AvailableBigJoker As String = ""
         Dim HoldBigJokerAt As String = ""
         ' -1 means no candidate has been found yet. Later branches test for -1 and >= 0, so any
@@ -307,13 +307,13 @@ NoEastSpadeBeats:
             Exit Sub
         End If
         ' The first pass from EastSpadeEndAt accepts only cards valued at or below
-        ' WinningCardValue. Once DoFallenSpadeStoryEast is "Y", the next pass accepts any unplayed
+        ' WinningCardValue. Once SecondPass is "Y", the next pass accepts any unplayed
         ' card.
         Do
             CardFoundAt = DataVariables.EastSpadeEndAt
             Do
                 If DataVariables.EastHandDiscard(CardFoundAt) <> "P" Then
-                    If DoFallenSpadeStoryEast = "Y" OrElse DataVariables.SortedEastHandValue(CardFoundAt) <= DataVariables.WinningCardValue Then
+                    If SecondPass = "Y" OrElse DataVariables.SortedEastHandValue(CardFoundAt) <= DataVariables.WinningCardValue Then
                         If DataVariables.SortedEastHandValue(CardFoundAt) = 0 Then
                             If DataVariables.EastHandDiscard(CardFoundAt) <> "P" Then
                                 If DataVariables.SortedEastHandJokerValue(CardFoundAt) = 1 Then 'jokerplayed
@@ -343,7 +343,7 @@ NoEastSpadeBeats:
                 HighHand = CardFoundAt
                 CardFoundAt = CardFoundAt - 1
             Loop While CardFoundAt >= DataVariables.EastSpadeStartAt
-            DoFallenSpadeStoryEast = "Y"
+            SecondPass = "Y"
         Loop
 ' After a card is played, the East spade range is reset and the played suit and value are
 ' recorded. The suit and value come from EastCardSuitPlayed and EastCardValuePlayed, which are set

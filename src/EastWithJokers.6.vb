@@ -387,14 +387,14 @@ Partial Module EastWithJokers
     ''' </summary>
     Public Sub EastSpadePlaySecondHighestWithJokers()
 
-        Dim EastBotCount As Integer = 0
-        Dim EastBot As Integer = 0
+        Dim SkippedCount As Integer = 0
+        Dim CardIndex As Integer = 0
 
-        EastBotCount = 0
-        EastBot = DataVariables.EastSpadeStartAt
-EastBotLoop:
+        SkippedCount = 0
+        CardIndex = DataVariables.EastSpadeStartAt
+CardIndexLoop:
 
-        If DataVariables.EastHandDiscard(EastBot) <> "P" Then
+        If DataVariables.EastHandDiscard(CardIndex) <> "P" Then
 
             ' With a single spade left there is no second card to choose, so it is played whatever
             ' its value.
@@ -402,37 +402,37 @@ EastBotLoop:
 
             ' After one card has been passed over, the next unplayed spade is the candidate for
             ' play.
-            If EastBotCount = 1 Then GoTo PlayOnly1SpadeForEach
+            If SkippedCount = 1 Then GoTo PlayOnly1SpadeForEach
 
             ' A value of 0 (joker) or 1 (ace) at the first unplayed slot is passed over and
             ' counted unless PlayFirstOrSecond is "F". The flag is cleared when it is used.
-            If DataVariables.SortedEastHandValue(EastBot) = 0 Or DataVariables.SortedEastHandValue(EastBot) = 1 Then
+            If DataVariables.SortedEastHandValue(CardIndex) = 0 Or DataVariables.SortedEastHandValue(CardIndex) = 1 Then
                 If DataVariables.PlayFirstOrSecond = "F" Then
                     DataVariables.PlayFirstOrSecond = ""
                     GoTo PlayOnly1SpadeForEach
                 Else
-                    EastBotCount = EastBotCount + 1
+                    SkippedCount = SkippedCount + 1
                     GoTo GoLoopCount
                 End If
             End If
 
         End If
 
-        If DataVariables.EastHandDiscard(EastBot) = "P" Then GoTo GoLoopCount
+        If DataVariables.EastHandDiscard(CardIndex) = "P" Then GoTo GoLoopCount
 
         ' With Option Strict Off this compares the Integer value with False, which holds only when
         ' the value is 0. The same holds for the other "= False" tests on SortedEastHandValue and
-        ' EastBotCount.
-        If DataVariables.SortedEastHandValue(EastBot) = False Then
-            If DataVariables.EastHandDiscard(EastBot) <> "P" Then
+        ' SkippedCount.
+        If DataVariables.SortedEastHandValue(CardIndex) = False Then
+            If DataVariables.EastHandDiscard(CardIndex) <> "P" Then
                 ' A zero value marks a joker slot. SortedEastHandJokerValue 1 is the big joker and
                 ' 2 the small one. Any other joker value falls through to the normal play path.
-                If DataVariables.SortedEastHandJokerValue(EastBot) = 1 Then
+                If DataVariables.SortedEastHandJokerValue(CardIndex) = 1 Then
                     DataVariables.BigJokerPlayed = "Y"
                     DataVariables.EastPlayedBigJoker = "Y"
                     DataVariables.EastBigJoker = ""
                     GoTo EastDonePlaySpadeSuit2ndHighWithJokers
-                ElseIf DataVariables.SortedEastHandJokerValue(EastBot) = 2 Then
+                ElseIf DataVariables.SortedEastHandJokerValue(CardIndex) = 2 Then
                     DataVariables.SmallJokerPlayed = "Y"
                     DataVariables.EastPlayedSmallJoker = "Y"
                     DataVariables.EastSmallJoker = ""
@@ -442,16 +442,16 @@ EastBotLoop:
         End If
 
         If DataVariables.EastTotalSpadeCount = 1 Then
-            If DataVariables.SortedEastHandValue(EastBot) = False Then
+            If DataVariables.SortedEastHandValue(CardIndex) = False Then
 
                 ' Saturday add code to test for joker = false 
-                If DataVariables.EastHandDiscard(EastBot) <> "P" Then
-                    If DataVariables.SortedEastHandJokerValue(EastBot) = 1 Then
+                If DataVariables.EastHandDiscard(CardIndex) <> "P" Then
+                    If DataVariables.SortedEastHandJokerValue(CardIndex) = 1 Then
                         DataVariables.BigJokerPlayed = "Y"
                         DataVariables.EastPlayedBigJoker = "Y"
                         DataVariables.EastBigJoker = ""
                         GoTo EastDonePlaySpadeSuit2ndHighWithJokers
-                    ElseIf DataVariables.SortedEastHandJokerValue(EastBot) = 2 Then
+                    ElseIf DataVariables.SortedEastHandJokerValue(CardIndex) = 2 Then
                         DataVariables.SmallJokerPlayed = "Y"
                         DataVariables.EastPlayedSmallJoker = "Y"
                         DataVariables.EastSmallJoker = ""
@@ -467,8 +467,8 @@ EastBotLoop:
             If DataVariables.PlayFirstOrSecond = "F" Then
                 DataVariables.PlayFirstOrSecond = ""
             Else
-                If EastBotCount = False Then
-                    EastBotCount = EastBotCount + 1
+                If SkippedCount = False Then
+                    SkippedCount = SkippedCount + 1
                     GoTo GoLoopCount
                 End If
             End If
@@ -477,17 +477,17 @@ EastBotLoop:
 
 PlayOnly1SpadeForEach:
 
-        If DataVariables.SortedEastHandValue(EastBot) = False Then
+        If DataVariables.SortedEastHandValue(CardIndex) = False Then
 
             ' Saturday add code to test for joker = false 
 
-            If DataVariables.EastHandDiscard(EastBot) <> "P" Then
-                If DataVariables.SortedEastHandJokerValue(EastBot) = 1 Then
+            If DataVariables.EastHandDiscard(CardIndex) <> "P" Then
+                If DataVariables.SortedEastHandJokerValue(CardIndex) = 1 Then
                     DataVariables.BigJokerPlayed = "Y"
                     DataVariables.EastPlayedBigJoker = "Y"
                     DataVariables.EastBigJoker = ""
                     GoTo EastDonePlaySpadeSuit2ndHighWithJokers
-                ElseIf DataVariables.SortedEastHandJokerValue(EastBot) = 2 Then
+                ElseIf DataVariables.SortedEastHandJokerValue(CardIndex) = 2 Then
                     DataVariables.SmallJokerPlayed = "Y"
                     DataVariables.EastPlayedSmallJoker = "Y"
                     DataVariables.EastSmallJoker = ""
@@ -498,27 +498,27 @@ PlayOnly1SpadeForEach:
         ' Once one card has been passed over, an ace is also skipped when east holds more than two
         ' spades. For example, with an unplayed big joker, ace and king first in the range, the
         ' joker is counted, the ace is skipped here, and the king is played.
-        If EastBotCount = 1 And DataVariables.SortedEastHandValue(EastBot) = 1 And DataVariables.EastTotalSpadeCount > 2 Then
+        If SkippedCount = 1 And DataVariables.SortedEastHandValue(CardIndex) = 1 And DataVariables.EastTotalSpadeCount > 2 Then
             GoTo GoLoopCount
         End If
 
 ' The chosen slot is marked "P" so later scans skip it. Both spade counters drop by one, which is
 ' what the single-spade tests above rely on.
 EastDonePlaySpadeSuit2ndHighWithJokers:
-        DataVariables.EastHandDiscard(EastBot) = "P"
-        DataVariables.EastCardSuitPlayed = DataVariables.SortedEastHandSuit(EastBot)
-        DataVariables.EastCardValuePlayed = DataVariables.SortedEastHandValue(EastBot)
-        Dim CardValue As Integer = DataVariables.SortedEastHandValue(EastBot)
-        SharedCodewithJokers.RecordPlayedCardWithJokers("E", DataVariables.SortedEastHandSuit(EastBot), _
-            DataVariables.SortedEastHandValue(EastBot))
-        DataVariables.frmJ.EastCard.Image = DataVariables.SortedEastHand(EastBot)
+        DataVariables.EastHandDiscard(CardIndex) = "P"
+        DataVariables.EastCardSuitPlayed = DataVariables.SortedEastHandSuit(CardIndex)
+        DataVariables.EastCardValuePlayed = DataVariables.SortedEastHandValue(CardIndex)
+        Dim CardValue As Integer = DataVariables.SortedEastHandValue(CardIndex)
+        SharedCodewithJokers.RecordPlayedCardWithJokers("E", DataVariables.SortedEastHandSuit(CardIndex), _
+            DataVariables.SortedEastHandValue(CardIndex))
+        DataVariables.frmJ.EastCard.Image = DataVariables.SortedEastHand(CardIndex)
         DataVariables.PlayEastRemainingSpadesCount = DataVariables.PlayEastRemainingSpadesCount - 1
         DataVariables.EastTotalSpadeCount = DataVariables.EastTotalSpadeCount - 1
         GoTo EastDonePlaySpadeSuit
 GoLoopCount:
-        EastBot = EastBot + 1
+        CardIndex = CardIndex + 1
         ' Advances past skipped or played slots until the end of the spade range.
-        If EastBot <= DataVariables.EastSpadeEndAt Then GoTo EastBotLoop
+        If CardIndex <= DataVariables.EastSpadeEndAt Then GoTo CardIndexLoop
 
         ' The scan ran past the end without playing a card. An unplayed joker at the start of the
         ' range is then played. A joker slot with an unknown joker value is sent back to the
@@ -528,13 +528,13 @@ GoLoopCount:
             ' Saturday add code to test for joker = false 
 
             If DataVariables.EastHandDiscard(DataVariables.EastSpadeStartAt) <> "P" Then
-                EastBot = DataVariables.EastSpadeStartAt
-                If DataVariables.SortedEastHandJokerValue(EastBot) = 1 Then
+                CardIndex = DataVariables.EastSpadeStartAt
+                If DataVariables.SortedEastHandJokerValue(CardIndex) = 1 Then
                     DataVariables.BigJokerPlayed = "Y"
                     DataVariables.EastPlayedBigJoker = "Y"
                     DataVariables.EastBigJoker = ""
                     GoTo EastDonePlaySpadeSuit2ndHighWithJokers
-                ElseIf DataVariables.SortedEastHandJokerValue(EastBot) = 2 Then
+                ElseIf DataVariables.SortedEastHandJokerValue(CardIndex) = 2 Then
                     DataVariables.SmallJokerPlayed = "Y"
                     DataVariables.EastPlayedSmallJoker = "Y"
                     DataVariables.EastSmallJoker = ""
@@ -550,7 +550,7 @@ GoLoopCount:
             ' Saturday add code to test for joker = false 
 
             If DataVariables.EastHandDiscard(DataVariables.EastSpadeStartAt) <> "P" Then
-                EastBot = DataVariables.EastSpadeStartAt
+                CardIndex = DataVariables.EastSpadeStartAt
                 GoTo PlayOnly1SpadeForEach
             End If
         End If
@@ -563,7 +563,7 @@ GoLoopCount:
 
                     ' Saturday add code to test for joker = false 
 
-                    EastBot = DataVariables.EastSpadeStartAt
+                    CardIndex = DataVariables.EastSpadeStartAt
                     GoTo PlayOnly1SpadeForEach
                 End If
 
