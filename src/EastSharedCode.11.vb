@@ -98,14 +98,11 @@ Partial Module EastSharedCode
 			End If
 		End If
 		If Suit = "S" Then
-			Dim InformationAvailable As Boolean
 			' East's original length counts only while nobody has ruffed or discarded on this
 			' suit. With 5 or more, the lead is refused.
 			If DataVariables.WestHasTrumpedSpades = "" And DataVariables.WestHasDiscardedSpades = "" Then
-				InformationAvailable = DataVariables.NorthHasTrumpedSpades = "" And DataVariables.NorthHasDiscardedSpades = ""
-				If InformationAvailable = True Then
-					InformationAvailable = DataVariables.SouthHasTrumpedSpades = "" And DataVariables.SouthHasDiscardedSpades = ""
-					If InformationAvailable = True Then
+				If DataVariables.NorthHasTrumpedSpades = "" And DataVariables.NorthHasDiscardedSpades = "" Then
+					If DataVariables.SouthHasTrumpedSpades = "" And DataVariables.SouthHasDiscardedSpades = "" Then
 						If DataVariables.EastOriginalSpadeCount >= 5 Then
 							Reply = ""
 							Exit Sub
@@ -147,12 +144,9 @@ Partial Module EastSharedCode
 			If DataVariables.NorthOutOfTrump = "Y" And DataVariables.SouthOutOfTrump = "Y" Then
 				Exit Sub
 			End If
-			Dim InformationAvailable As Boolean
 			If DataVariables.WestHasTrumpedHearts = "" And DataVariables.WestHasDiscardedHearts = "" Then
-				InformationAvailable = DataVariables.NorthHasTrumpedHearts = "" And DataVariables.NorthHasDiscardedHearts = ""
-				If InformationAvailable = True Then
-					InformationAvailable = DataVariables.SouthHasTrumpedHearts = "" And DataVariables.SouthHasDiscardedHearts = ""
-					If InformationAvailable = True Then
+				If DataVariables.NorthHasTrumpedHearts = "" And DataVariables.NorthHasDiscardedHearts = "" Then
+					If DataVariables.SouthHasTrumpedHearts = "" And DataVariables.SouthHasDiscardedHearts = "" Then
 						If DataVariables.EastOriginalHeartCount >= 5 Then
 							Reply = ""
 							Exit Sub
@@ -185,12 +179,9 @@ Partial Module EastSharedCode
 			If DataVariables.NorthOutOfTrump = "Y" And DataVariables.SouthOutOfTrump = "Y" Then
 				Exit Sub
 			End If
-			Dim InformationAvailable As Boolean
 			If DataVariables.WestHasTrumpedClubs = "" And DataVariables.WestHasDiscardedClubs = "" Then
-				InformationAvailable = DataVariables.NorthHasTrumpedClubs = "" And DataVariables.NorthHasDiscardedClubs = ""
-				If InformationAvailable = True Then
-					InformationAvailable = DataVariables.SouthHasTrumpedClubs = "" And DataVariables.SouthHasDiscardedClubs = ""
-					If InformationAvailable = True Then
+				If DataVariables.NorthHasTrumpedClubs = "" And DataVariables.NorthHasDiscardedClubs = "" Then
+					If DataVariables.SouthHasTrumpedClubs = "" And DataVariables.SouthHasDiscardedClubs = "" Then
 						If DataVariables.EastOriginalClubCount >= 5 Then
 							Reply = ""
 							Exit Sub
@@ -223,12 +214,9 @@ Partial Module EastSharedCode
 			If DataVariables.NorthOutOfTrump = "Y" And DataVariables.SouthOutOfTrump = "Y" Then
 				Exit Sub
 			End If
-			Dim InformationAvailable As Boolean
 			If DataVariables.WestHasTrumpedDiamonds = "" And DataVariables.WestHasDiscardedDiamonds = "" Then
-				InformationAvailable = DataVariables.NorthHasTrumpedDiamonds = "" And DataVariables.NorthHasDiscardedDiamonds = ""
-				If InformationAvailable = True Then
-					InformationAvailable = DataVariables.SouthHasTrumpedDiamonds = "" And DataVariables.SouthHasDiscardedDiamonds = ""
-					If InformationAvailable = True Then
+				If DataVariables.NorthHasTrumpedDiamonds = "" And DataVariables.NorthHasDiscardedDiamonds = "" Then
+					If DataVariables.SouthHasTrumpedDiamonds = "" And DataVariables.SouthHasDiscardedDiamonds = "" Then
 						If DataVariables.EastOriginalDiamondCount >= 5 Then
 							Reply = ""
 							Exit Sub

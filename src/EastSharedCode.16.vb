@@ -329,8 +329,7 @@ DN2:
 SCheck:
         ' Ans is "Y" only when Cnt equals the tricks left exactly. With PlayRound 4 that is 8, and
         ' a count of 9 also gives "".
-        Dim x As Integer = 12 - DataVariables.PlayRound
-        If Cnt = x Then
+        If Cnt = 12 - DataVariables.PlayRound Then
             Ans = "Y"
         Else
             Ans = ""
