@@ -241,7 +241,7 @@ Partial Module EastSharedCode
 
         ' Only "D" takes the lowest-card path. Any other PlayHandDirection value, not just "U",
         ' builds the flags from the highest cards.
-        If PlayHandDirection = "D" Then GoTo ClosureLabel
+        If PlayHandDirection = "D" Then GoTo LowFlagsLabel
 
         ' VB's And evaluates both sides, so the value fields are read even for a void suit, and
         ' only the count test keeps a void suit from being flagged. Winners set to "Y" means
@@ -305,7 +305,7 @@ Partial Module EastSharedCode
 
 ' Reached only for direction "D". The flags mean the same, with the lowest and second-lowest
 ' remaining cards taking the place of the highest and second-highest.
-ClosureLabel:
+LowFlagsLabel:
         If EastTotalSpadeCount > 0 And EastLowestRemainingSpadeValue = PlayLowestRemainingSpadeValue Then
             NWSpadeWinners = "Y"
             If EastTotalSpadeCount > 1 And EastSecondLowestRemainingSpadeValue = PlaySecondLowestRemainingSpadeValue Then
@@ -453,10 +453,10 @@ OtherSuit:
         End If
 
         ' A spade void goes to NoSpadeLabel before the direction test, so the no-spade branch
-        ' checks the direction itself. With spades held, "D" goes to ClosureLabel1, and the heart
+        ' checks the direction itself. With spades held, "D" goes to SpadeLowLabel, and the heart
         ' and club voids then branch off for the other directions.
         If EastTotalSpadeCount = 0 Then GoTo NoSpadeLabel
-        If PlayHandDirection = "D" Then GoTo ClosureLabel1
+        If PlayHandDirection = "D" Then GoTo SpadeLowLabel
         If EastTotalHeartCount = 0 Then GoTo NoHeartLabel
         If EastTotalClubCount = 0 Then GoTo NoClubLabel
 
@@ -1470,7 +1470,7 @@ NoHeartLabel:
 ' This is the "D" counterpart of the spade-held rules. The flags come from the lowest cards, and a
 ' gap greater than 1, rather than equal to 1, leads the upper-case letter. The same void routing
 ' follows: hearts first, then clubs, and if neither is void then diamonds are.
-ClosureLabel1:
+SpadeLowLabel:
         If EastTotalHeartCount = 0 Then GoTo NoHeartLowLabel
         If EastTotalClubCount = 0 Then GoTo NoClubLowLabel
 
@@ -2407,11 +2407,11 @@ NoHeartLowLabel:
         End If
         Exit Sub
 
-' A heart void sends control to ClosureLabel2 before the direction test, so ClosureLabel2 checks
+' A heart void sends control to NoSpadeHeartLabel before the direction test, so NoSpadeHeartLabel checks
 ' direction itself. With hearts held, "D" goes to NoSpadeLowLabel and a club or diamond void picks
 ' a two-suit block. If none of these jumps is taken, East holds hearts, clubs and diamonds.
 NoSpadeLabel:
-        If EastTotalHeartCount = 0 Then GoTo ClosureLabel2
+        If EastTotalHeartCount = 0 Then GoTo NoSpadeHeartLabel
         If PlayHandDirection = "D" Then GoTo NoSpadeLowLabel
         If EastTotalClubCount = 0 Then GoTo HeartDiamondLabel
         If EastTotalDiamondCount = 0 Then GoTo HeartClubLabel
@@ -3223,14 +3223,14 @@ HeartClubLowLabel:
 
 ' Spades and hearts are both void. With diamonds void as well, East holds at most clubs and Suit
 ' is returned empty.
-ClosureLabel2:
+NoSpadeHeartLabel:
 
         If EastTotalDiamondCount = 0 Then
             Exit Sub
         End If
 
         If PlayHandDirection = "D" Then
-            GoTo ClosureLabel3
+            GoTo NoSpadeHeartLowLabel
         End If
 
         ' Clubs with the top two are led first, then diamonds with the top two. If both top cards
@@ -3346,7 +3346,7 @@ ClosureLabel2:
         Exit Sub
 
 ' This is the "D" counterpart for clubs and diamonds, using lowest cards and a gap above 1.
-ClosureLabel3:
+NoSpadeHeartLowLabel:
         If NWClubWinners = "Y" Then
             If NWClubNotWinners = "Y" Then
                 Suit = "C"
