@@ -16,7 +16,7 @@ Partial Module EastWithJokers
         Dim Suit As String
         ' Number of sorted cards read. Entries 0 to 11 are used, so both sorted arrays need at
         ' least 12 entries and any later entry is ignored.
-        Dim CardValue As Integer = 12
+        Dim N As Integer = 12
         Dim CardIndex As Integer = 0
         ' Every rank flag is cleared before the loop. Only "Y" is ever written back, so a card
         ' not in this hand reads as "".
@@ -82,7 +82,7 @@ Partial Module EastWithJokers
         CardIndex = 0
         ' Each sorted card adds one to its suit total, and a joker adds one to the trump
         ' suit's total instead.
-        Do While (Counter < CardValue)
+        Do While (Counter < N)
             Suit = SortedEastHandSuit(Counter)
             If (SortedEastHandValue(Counter) = 0) Then 'Joker card counts in the trump suit
                 ' Under notrump ("N") a joker matches none of these tests and adds to no suit
