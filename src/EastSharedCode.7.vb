@@ -14,10 +14,8 @@ Partial Module EastSharedCode
         Dim EastLoAceAt As Integer
         Dim MyJoker As Integer
         Dim Rejoin As Integer
-        Dim AceLoc As String
         Dim FromCard As String
         Dim DiscardCount As Integer
-        Dim HiLo As String
         Dim SouthLoopAt As Integer
 
         ' -1 marks "no anchor card yet" for the search loops. They test for exactly this value to
@@ -767,18 +765,12 @@ CheckEastSpade2stLoop:
                 GoTo SeeIfPlayAbleSpade2stLoop
             End If
 
-            ' Every gap call in this routine passes "E" first and the suit letter second. The HiLo
-            ' and AceLoc names swap roles between calls but the values passed do not, so keep that
-            ' order if either variable changes.
+            ' Every gap call in this routine passes "E" first and the suit letter second.
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                HiLo = "E"
-                AceLoc = "S"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "S", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                AceLoc = "E"
-                HiLo = "S"
-                Call SharedCode.CheckGapCount(AceLoc, HiLo, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "S", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             ' The choice reads GapCount after the call. A count above 1 between FromCard and this
@@ -832,13 +824,9 @@ CheckEastSpade2NdLoopDOWN:
 
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                AceLoc = "E"
-                HiLo = "S"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(AceLoc, HiLo, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "S", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                AceLoc = "E"
-                HiLo = "S"
-                Call SharedCode.CheckGapCount(AceLoc, HiLo, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "S", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             ' In the ace case the anchor is still the first slot while FromCard is at or near the
@@ -1131,13 +1119,9 @@ CheckEastHearts2stLoop:
 
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                HiLo = "E"
-                AceLoc = "H"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "H", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                HiLo = "E"
-                AceLoc = "H"
-                Call SharedCode.CheckGapCount(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "H", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             ' A gap count above 1, or MyJoker set, leads the later heart; otherwise the anchor is
@@ -1187,13 +1171,9 @@ CheckEastHeart2NdLoopDOWN:
 
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                HiLo = "E"
-                AceLoc = "H"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "H", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                HiLo = "E"
-                AceLoc = "H"
-                Call SharedCode.CheckGapCount(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "H", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             If GapCount > 1 Or MyJoker >= 1 Then
@@ -1472,13 +1452,9 @@ CheckEastClubs2stLoop:
 
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                HiLo = "E"
-                AceLoc = "C"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "C", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                HiLo = "E"
-                AceLoc = "C"
-                Call SharedCode.CheckGapCount(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "C", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             ' A gap count above 1, or MyJoker set, leads the later club; otherwise the anchor is
@@ -1525,13 +1501,9 @@ CheckEastClubs2NDLoopDownLoop:
 
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                HiLo = "E"
-                AceLoc = "C"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "C", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                HiLo = "E"
-                AceLoc = "C"
-                Call SharedCode.CheckGapCount(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "C", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             If GapCount > 1 Or MyJoker >= 1 Then
@@ -1814,13 +1786,9 @@ CheckEastDiamonds2stLoop:
 
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                HiLo = "E"
-                AceLoc = "D"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "D", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                HiLo = "E"
-                AceLoc = "D"
-                Call SharedCode.CheckGapCount(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "D", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             ' A gap count above 1, or MyJoker set, leads the later diamond; otherwise the anchor
@@ -1870,13 +1838,9 @@ CheckEastDiamondsDOWNLoop2ndLoop:
 
             DataVariables.Answer = ""
             If Jokers = "Y" Then
-                HiLo = "E"
-                AceLoc = "D"
-                Call SharedCodewithJokers.CheckGapCountWithJokers(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCodewithJokers.CheckGapCountWithJokers("E", "D", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             Else
-                HiLo = "E"
-                AceLoc = "D"
-                Call SharedCode.CheckGapCount(HiLo, AceLoc, SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
+                Call SharedCode.CheckGapCount("E", "D", SortedEastHandValue(FromCard), SortedEastHandValue(ef), Answer)
             End If
 
             ' No Exit Sub is needed here, since both branches run straight to the end of the

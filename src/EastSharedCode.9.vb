@@ -11,8 +11,6 @@ Partial Module EastSharedCode
 	Public Sub EastCheckMyDiscards(ByRef CheckSuit As String, ByRef SkipSuit As String)
 		Dim Counter As Integer
 		Dim ValueToCheck As Integer
-		Dim CheckDirection As String
-		Dim CheckSuit1 As String
 		
 		' Cleared first so every early Exit Sub returns "" rather than whatever value the caller
 		' passed in.
@@ -58,16 +56,9 @@ Partial Module EastSharedCode
 										' Jokers = "Y" selects the gap count that allows for
 										' jokers; any other value uses the plain count.
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "S"
-											' The parentheses pass copies of CheckDirection and
-											' CheckSuit1, so the called routine cannot change
-											' these locals even through ByRef parameters.
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "S", DataVariables.EastSecondHighestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "S"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "S", DataVariables.EastSecondHighestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
 										End If
 										
 										' Only a gap count of exactly 1 marks the suit to skip;
@@ -108,13 +99,9 @@ Partial Module EastSharedCode
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "S"
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "S", DataVariables.EastSecondLowestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "S"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "S", DataVariables.EastSecondLowestRemainingSpadeValue, ValueToCheck, DataVariables.Answer)
 										End If
 									End If
 									If DataVariables.GapCount = 1 Then
@@ -149,13 +136,9 @@ Partial Module EastSharedCode
 										If DataVariables.EastHandDiscard(Counter) = "P" Then Exit Sub
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "H"
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "H", DataVariables.EastSecondHighestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "H"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "H", DataVariables.EastSecondHighestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
 										End If
 										If DataVariables.GapCount = 1 Then
 											SkipSuit = "Y"
@@ -186,13 +169,9 @@ Partial Module EastSharedCode
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "H"
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "H", DataVariables.EastSecondLowestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "H"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "H", DataVariables.EastSecondLowestRemainingHeartValue, ValueToCheck, DataVariables.Answer)
 										End If
 										If DataVariables.GapCount = 1 Then
 											SkipSuit = "Y"
@@ -229,13 +208,9 @@ Partial Module EastSharedCode
 										
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "C"
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingClubValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "C", DataVariables.EastSecondHighestRemainingClubValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "C"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingClubValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "C", DataVariables.EastSecondHighestRemainingClubValue, ValueToCheck, DataVariables.Answer)
 										End If
 										
 										If DataVariables.GapCount = 1 Then
@@ -267,13 +242,9 @@ Partial Module EastSharedCode
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "C"
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingClubValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "C", DataVariables.EastSecondLowestRemainingClubValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "C"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingClubValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "C", DataVariables.EastSecondLowestRemainingClubValue, ValueToCheck, DataVariables.Answer)
 										End If
 										If DataVariables.GapCount = 1 Then
 											SkipSuit = "Y"
@@ -311,13 +282,9 @@ Partial Module EastSharedCode
 										
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "D"
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "D", DataVariables.EastSecondHighestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "D"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondHighestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "D", DataVariables.EastSecondHighestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
 										End If
 										
 										If DataVariables.GapCount = 1 Then
@@ -349,13 +316,9 @@ Partial Module EastSharedCode
 									Else
 										ValueToCheck = DataVariables.SortedEastHandValue(Counter)
 										If DataVariables.Jokers = "Y" Then
-											CheckDirection = "E"
-											CheckSuit1 = "D"
-											SharedCodewithJokers.CheckGapCountWithJokers((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
+											SharedCodewithJokers.CheckGapCountWithJokers("E", "D", DataVariables.EastSecondLowestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
 										Else
-											CheckDirection = "E"
-											CheckSuit1 = "D"
-											SharedCode.CheckGapCount((CheckDirection), (CheckSuit1), DataVariables.EastSecondLowestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
+											SharedCode.CheckGapCount("E", "D", DataVariables.EastSecondLowestRemainingDiamondValue, ValueToCheck, DataVariables.Answer)
 										End If
 										If DataVariables.GapCount = 1 Then
 											SkipSuit = "Y"
