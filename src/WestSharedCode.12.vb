@@ -26,10 +26,6 @@ Partial Module WestSharedCode
         Dim PartnerSmallDiamondHold1 As String
         Dim PartnerSmallDiamondHold2 As String
 
-        ' These only carry "W" and a suit letter into CheckGapCount. They are assigned afresh
-        ' before every call, so no rule depends on what they held from an earlier call.
-        Dim Temp3Direction As String
-        Dim Temp3Suit As String
         Dim EastWestRemainingWinners As Integer
         Dim WestCheckValue As Integer
         Dim LowestCount As Integer
@@ -39,10 +35,6 @@ Partial Module WestSharedCode
         Dim HeartGap As Integer
         Dim ClubGap As Integer
         Dim DiamondGap As Integer
-        ' Same role as Temp3Direction and Temp3Suit, used by the single-suit gap tests rather than
-        ' the two-suit comparisons.
-        Dim SafeTempDirection As String
-        Dim SafeTempSuit As String
 
 
         ' Starting at "0" keeps the count numeric when West has no spades, so the first heart,
@@ -530,14 +522,12 @@ Partial Module WestSharedCode
                                             If PartnerSmallHeartHold1 = "Y" Then
                                                 If PartnerSmallClubHold1 = "" Then
                                                     If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                        SafeTempDirection = "W"
-                                                        SafeTempSuit = "C"
                                                         ' CheckGapCount reports through
                                                         ' DataVariables.GapCount, which is read straight
                                                         ' after the call, before any other call can replace
                                                         ' it. DataVariables.Answer is passed along but never
                                                         ' read in this method.
-                                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                        CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "C"
                                                             Exit Sub
@@ -552,9 +542,7 @@ Partial Module WestSharedCode
                                                     End If
 
                                                     If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                        SafeTempDirection = "W"
-                                                        SafeTempSuit = "S"
-                                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                        CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
                                                             Exit Sub
@@ -608,9 +596,7 @@ Partial Module WestSharedCode
                                                     ' length test after it always true, so any other
                                                     ' value gives "h".
                                                     If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                        SafeTempDirection = "W"
-                                                        SafeTempSuit = "H"
-                                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                        CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "H"
                                                             Exit Sub
@@ -622,9 +608,7 @@ Partial Module WestSharedCode
                                                     End If
 
                                                     If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                        SafeTempDirection = "W"
-                                                        SafeTempSuit = "S"
-                                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                        CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
                                                             Exit Sub
@@ -671,9 +655,7 @@ Partial Module WestSharedCode
                                             If PartnerSmallHeartHold1 = "Y" Then
                                                 If PartnerSmallSpadeHold1 = "" Then
                                                     If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                        SafeTempDirection = "W"
-                                                        SafeTempSuit = "S"
-                                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                        CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
                                                             Exit Sub
@@ -685,9 +667,7 @@ Partial Module WestSharedCode
                                                     End If
 
                                                     If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                        SafeTempDirection = "W"
-                                                        SafeTempSuit = "S"
-                                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                        CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
                                                             Exit Sub
@@ -737,18 +717,14 @@ Partial Module WestSharedCode
                                         ' led. HeartGap 2 against ClubGap 99 gives "H".
                                         If PartnerSmallSpadeHold1 = "Y" Then
                                             If PartnerSmallHeartHold2 = "Y" Then
-                                                Temp3Direction = "W"
-                                                Temp3Suit = "H"
                                                 ' The result is copied out of DataVariables.GapCount
                                                 ' before the club call replaces it, so the two suits
                                                 ' can be compared afterwards.
-                                                CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                 HeartGap = DataVariables.GapCount
                                             End If
                                             If PartnerSmallClubHold2 = "Y" Then
-                                                Temp3Direction = "W"
-                                                Temp3Suit = "C"
-                                                CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 ClubGap = DataVariables.GapCount
                                             End If
                                             ' Strict less-than in both directions leaves equal
@@ -784,15 +760,11 @@ Partial Module WestSharedCode
                                         ' spades against clubs.
                                         If PartnerSmallHeartHold1 = "Y" Then
                                             If PartnerSmallSpadeHold2 = "Y" Then
-                                                Temp3Direction = "W"
-                                                Temp3Suit = "S"
-                                                CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 SpadeGap = DataVariables.GapCount
                                             End If
                                             If PartnerSmallClubHold2 = "Y" Then
-                                                Temp3Direction = "W"
-                                                Temp3Suit = "C"
-                                                CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 ClubGap = DataVariables.GapCount
                                             End If
                                             ' A measured spade gap beats an unmeasured club (99),
@@ -824,15 +796,11 @@ Partial Module WestSharedCode
                                         ' hearts against spades.
                                         If PartnerSmallClubHold1 = "Y" Then
                                             If PartnerSmallHeartHold2 = "Y" Then
-                                                Temp3Direction = "W"
-                                                Temp3Suit = "H"
-                                                CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                 HeartGap = DataVariables.GapCount
                                             End If
                                             If PartnerSmallSpadeHold2 = "Y" Then
-                                                Temp3Direction = "W"
-                                                Temp3Suit = "S"
-                                                CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 SpadeGap = DataVariables.GapCount
                                             End If
                                             If HeartGap < SpadeGap Then
@@ -911,9 +879,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                             If PartnerSmallDiamondHold1 = "" Then
                                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "D"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
                                                         Exit Sub
@@ -929,9 +895,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                             If PartnerSmallSpadeHold1 = "" Then
                                                 If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "S"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -946,9 +910,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
                                             If PartnerSmallDiamondHold1 = "" Then
                                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "D"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
                                                         Exit Sub
@@ -964,9 +926,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
                                             If PartnerSmallSpadeHold1 = "" Then
                                                 If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "S"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1033,9 +993,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                             If PartnerSmallHeartHold1 = "" Then
                                                 If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -1051,9 +1009,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                             If PartnerSmallSpadeHold1 = "" Then
                                                 If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "S"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1068,9 +1024,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
                                             If PartnerSmallHeartHold1 = "" Then
                                                 If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -1086,9 +1040,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
                                             If PartnerSmallSpadeHold1 = "" Then
                                                 If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "S"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1111,9 +1063,7 @@ Partial Module WestSharedCode
                                                 ' CheckGapCount on West's top two diamonds: GapCount
                                                 ' 1 gives "D".
                                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "D"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
                                                         Exit Sub
@@ -1148,9 +1098,7 @@ Partial Module WestSharedCode
                                                 ' always passes after the > 1 guard, so any other
                                                 ' value gives "h".
                                                 If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -1177,9 +1125,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallHeartHold1 = "Y" Then
                                             If PartnerSmallSpadeHold1 = "" Then
                                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "S"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1210,15 +1156,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallSpadeHold1 = "Y" Then
                                         If PartnerSmallHeartHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "H"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallDiamondHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "D"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
                                         If HeartGap < DiamondGap Then
@@ -1248,15 +1190,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallHeartHold1 = "Y" Then
                                         If PartnerSmallSpadeHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "S"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallDiamondHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "D"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
                                         If SpadeGap < DiamondGap Then
@@ -1286,15 +1224,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallDiamondHold1 = "Y" Then
                                         If PartnerSmallHeartHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "H"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallSpadeHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "S"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
                                         If HeartGap < SpadeGap Then
@@ -1385,9 +1319,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                         If PartnerSmallDiamondHold1 = "" Then
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "D"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                                CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "D"
                                                     Exit Sub
@@ -1403,9 +1335,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -1423,9 +1353,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
                                         If PartnerSmallDiamondHold1 = "" Then
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "D"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                                CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "D"
                                                     Exit Sub
@@ -1443,9 +1371,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -1519,9 +1445,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                         If PartnerSmallClubHold1 = "" Then
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -1537,9 +1461,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -1554,9 +1476,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
                                         If PartnerSmallClubHold1 = "" Then
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -1574,9 +1494,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -1600,9 +1518,7 @@ Partial Module WestSharedCode
                                             ' gives "D", and any other value gives "d" because the
                                             ' > 1 guard makes the next test pass.
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "D"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                                CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "D"
                                                     Exit Sub
@@ -1635,9 +1551,7 @@ Partial Module WestSharedCode
                                             ' Reached only with at least two clubs, so the >= 2
                                             ' test inside always passes.
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -1663,9 +1577,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "Y" Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -1696,15 +1608,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallSpadeHold1 = "Y" Then
                                     If PartnerSmallClubHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "C"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                        CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallDiamondHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "D"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
                                     If ClubGap < DiamondGap Then
@@ -1733,15 +1641,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallClubHold1 = "Y" Then
                                     If PartnerSmallSpadeHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "S"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                        CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallDiamondHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "D"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
                                     If SpadeGap < DiamondGap Then
@@ -1770,15 +1674,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallDiamondHold1 = "Y" Then
                                     If PartnerSmallClubHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "C"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                        CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallSpadeHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "S"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
+                                        CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
                                     If ClubGap < SpadeGap Then
@@ -1825,9 +1725,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallHeartHold1 = "Y" Then
                                             If PartnerSmallClubHold1 = "" Then
                                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "C"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount > 1 Then
                                                         Suit = "C"
                                                         Exit Sub
@@ -1869,9 +1767,7 @@ Partial Module WestSharedCode
                                                 ' GapCount on West's two lowest hearts: above 1
                                                 ' gives "H", otherwise "h".
                                                 If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount > 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -1905,9 +1801,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallHeartHold1 = "Y" Then
                                             If PartnerSmallSpadeHold1 = "" Then
                                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "S"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount > 1 Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1946,17 +1840,13 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallSpadeHold1 = "Y" Then
                                         If PartnerSmallHeartHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "H"
                                             ' Measured from West's lowest and second-lowest
                                             ' hearts, not the top two.
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallClubHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "C"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                            CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
                                         If HeartGap < ClubGap Then
@@ -1986,15 +1876,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallHeartHold1 = "Y" Then
                                         If PartnerSmallSpadeHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "S"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallClubHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "C"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                            CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
                                         If SpadeGap < ClubGap Then
@@ -2024,15 +1910,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallClubHold1 = "Y" Then
                                         If PartnerSmallHeartHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "H"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallSpadeHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "S"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
                                         If HeartGap < SpadeGap Then
@@ -2113,9 +1995,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                         If PartnerSmallDiamondHold1 = "" Then
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "D"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                                CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
                                                     Exit Sub
@@ -2131,9 +2011,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -2148,9 +2026,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
                                         If PartnerSmallDiamondHold1 = "" Then
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "D"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                                CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
                                                     Exit Sub
@@ -2166,9 +2042,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -2236,9 +2110,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                         If PartnerSmallClubHold1 = "" Then
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -2254,9 +2126,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -2271,9 +2141,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
                                         If PartnerSmallClubHold1 = "" Then
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -2289,9 +2157,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -2315,9 +2181,7 @@ Partial Module WestSharedCode
                                             ' GapCount on West's two lowest diamonds: above 1
                                             ' gives "D", otherwise "d".
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "D"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                                CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
                                                     Exit Sub
@@ -2347,9 +2211,7 @@ Partial Module WestSharedCode
                                             ' Above 1 gives "H". Otherwise the always-true length
                                             ' test gives "h".
                                             If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "H"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -2374,9 +2236,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallHeartHold1 = "Y" Then
                                         If PartnerSmallSpadeHold1 = "" Then
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "S"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                                CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -2407,15 +2267,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallSpadeHold1 = "Y" Then
                                     If PartnerSmallHeartHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "H"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                        CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallDiamondHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "D"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
                                     If HeartGap < DiamondGap Then
@@ -2445,15 +2301,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallHeartHold1 = "Y" Then
                                     If PartnerSmallSpadeHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "S"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                        CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallDiamondHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "D"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
                                     If SpadeGap < DiamondGap Then
@@ -2483,15 +2335,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallDiamondHold1 = "Y" Then
                                     If PartnerSmallHeartHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "H"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                        CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallSpadeHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "S"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                        CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
                                     If HeartGap < SpadeGap Then
@@ -2554,9 +2402,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallSpadeHold1 = "Y" Then
                                     If PartnerSmallDiamondHold1 = "" Then
                                         If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "D"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "D"
                                                 Exit Sub
@@ -2573,9 +2419,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallDiamondHold1 = "Y" Then
                                     If PartnerSmallSpadeHold1 = "" Then
                                         If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "S"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -2623,9 +2467,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallSpadeHold1 = "Y" Then
                                     If PartnerSmallClubHold1 = "" Then
                                         If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "C"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                            CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "C"
                                                 Exit Sub
@@ -2642,9 +2484,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallClubHold1 = "Y" Then
                                     If PartnerSmallSpadeHold1 = "" Then
                                         If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "S"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -2667,9 +2507,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallDiamondHold1 = "" Then
                                         ' Above 1 gives "D", otherwise "d".
                                         If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "D"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "D"
                                                 Exit Sub
@@ -2683,9 +2521,7 @@ Partial Module WestSharedCode
                                         ' holds both lowest spades. Their gap decides between "S"
                                         ' and "s".
                                         If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "S"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -2721,9 +2557,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "" Then
                                         ' Above 1 gives "C", otherwise "c".
                                         If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "C"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                            CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "C"
                                                 Exit Sub
@@ -2736,9 +2570,7 @@ Partial Module WestSharedCode
                                         ' Again, Hold2 with Hold1 set means West holds both lowest
                                         ' spades.
                                         If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "S"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -2769,9 +2601,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallClubHold1 = "Y" Then
                                     If PartnerSmallSpadeHold1 = "" Then
                                         If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "S"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -2782,9 +2612,7 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                         If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "S"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                            CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -2819,15 +2647,11 @@ Partial Module WestSharedCode
                             DiamondGap = 99
                             If PartnerSmallSpadeHold1 = "Y" Then
                                 If PartnerSmallClubHold2 = "Y" Then
-                                    Temp3Direction = "W"
-                                    Temp3Suit = "C"
-                                    CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                    CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     ClubGap = DataVariables.GapCount
                                 End If
                                 If PartnerSmallDiamondHold2 = "Y" Then
-                                    Temp3Direction = "W"
-                                    Temp3Suit = "D"
-                                    CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                    CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     DiamondGap = DataVariables.GapCount
                                 End If
                                 ' A lower value wins. An unmeasured suit keeps 99 and loses to any
@@ -2859,15 +2683,11 @@ Partial Module WestSharedCode
                             DiamondGap = 99
                             If PartnerSmallClubHold1 = "Y" Then
                                 If PartnerSmallSpadeHold2 = "Y" Then
-                                    Temp3Direction = "W"
-                                    Temp3Suit = "S"
-                                    CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                    CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                     SpadeGap = DataVariables.GapCount
                                 End If
                                 If PartnerSmallDiamondHold2 = "Y" Then
-                                    Temp3Direction = "W"
-                                    Temp3Suit = "D"
-                                    CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                    CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     DiamondGap = DataVariables.GapCount
                                 End If
                                 If SpadeGap < DiamondGap Then
@@ -2897,15 +2717,11 @@ Partial Module WestSharedCode
                             DiamondGap = 99
                             If PartnerSmallDiamondHold1 = "Y" Then
                                 If PartnerSmallClubHold2 = "Y" Then
-                                    Temp3Direction = "W"
-                                    Temp3Suit = "C"
-                                    CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                    CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     ClubGap = DataVariables.GapCount
                                 End If
                                 If PartnerSmallSpadeHold2 = "Y" Then
-                                    Temp3Direction = "W"
-                                    Temp3Suit = "S"
-                                    CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
+                                    CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                     SpadeGap = DataVariables.GapCount
                                 End If
                                 If ClubGap < SpadeGap Then
@@ -2989,9 +2805,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                             If PartnerSmallClubHold1 = "" Then
                                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "C"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "C"
                                                         Exit Sub
@@ -3006,9 +2820,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                             If PartnerSmallHeartHold1 = "" Then
                                                 If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -3023,9 +2835,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
                                             If PartnerSmallClubHold1 = "" Then
                                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "C"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "C"
                                                         Exit Sub
@@ -3042,9 +2852,7 @@ Partial Module WestSharedCode
                                         If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
                                             If PartnerSmallHeartHold1 = "" Then
                                                 If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -3069,9 +2877,7 @@ Partial Module WestSharedCode
                                                 ' GapCount 1 on West's top two clubs gives "C".
                                                 ' Otherwise the always-true length test gives "c".
                                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "C"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "C"
                                                         Exit Sub
@@ -3082,9 +2888,7 @@ Partial Module WestSharedCode
                                                     End If
                                                 End If
                                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -3120,9 +2924,7 @@ Partial Module WestSharedCode
                                             If PartnerSmallDiamondHold1 = "" Then
                                                 ' GapCount 1 gives "D", otherwise "d".
                                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "D"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
                                                         Exit Sub
@@ -3133,9 +2935,7 @@ Partial Module WestSharedCode
                                                     End If
                                                 End If
                                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -3169,9 +2969,7 @@ Partial Module WestSharedCode
                                             If PartnerSmallHeartHold1 = "" Then
                                                 ' GapCount 1 gives "H", otherwise "h".
                                                 If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -3182,9 +2980,7 @@ Partial Module WestSharedCode
                                                     End If
                                                 End If
                                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                    SafeTempDirection = "W"
-                                                    SafeTempSuit = "H"
-                                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                                    CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -3219,15 +3015,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallHeartHold1 = "Y" Then
                                         If PartnerSmallDiamondHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "D"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallClubHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "C"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                            CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
                                         If DiamondGap < ClubGap Then
@@ -3256,15 +3048,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallClubHold1 = "Y" Then
                                         If PartnerSmallDiamondHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "D"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallHeartHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "H"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
                                         If DiamondGap < HeartGap Then
@@ -3293,15 +3081,11 @@ Partial Module WestSharedCode
                                     DiamondGap = 99
                                     If PartnerSmallDiamondHold1 = "Y" Then
                                         If PartnerSmallHeartHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "H"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
                                         If PartnerSmallClubHold2 = "Y" Then
-                                            Temp3Direction = "W"
-                                            Temp3Suit = "C"
-                                            CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                            CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
                                         If HeartGap < ClubGap Then
@@ -3364,9 +3148,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                     If PartnerSmallDiamondHold1 = "" Then
                                         If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "D"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "D"
                                                 Exit Sub
@@ -3381,9 +3163,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                     If PartnerSmallHeartHold1 = "" Then
                                         If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "H"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "H"
                                                 Exit Sub
@@ -3400,9 +3180,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
                                     If PartnerSmallDiamondHold1 = "" Then
                                         If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "D"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                            CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "D"
                                                 Exit Sub
@@ -3419,9 +3197,7 @@ Partial Module WestSharedCode
                                 If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
                                     If PartnerSmallHeartHold1 = "" Then
                                         If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                            SafeTempDirection = "W"
-                                            SafeTempSuit = "H"
-                                            CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
+                                            CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "H"
                                                 Exit Sub
@@ -3482,9 +3258,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                         If PartnerSmallClubHold1 = "" Then
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -3499,9 +3273,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                         If PartnerSmallHeartHold1 = "" Then
                                             If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "H"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -3516,9 +3288,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
                                         If PartnerSmallClubHold1 = "" Then
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -3536,9 +3306,7 @@ Partial Module WestSharedCode
                                     If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
                                         If PartnerSmallHeartHold1 = "" Then
                                             If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "H"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -3563,9 +3331,7 @@ Partial Module WestSharedCode
                                             ' Above 1 on West's two lowest clubs gives "C",
                                             ' otherwise "c".
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "C"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                                CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
                                                     Exit Sub
@@ -3576,9 +3342,7 @@ Partial Module WestSharedCode
                                                 End If
                                             End If
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "H"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -3612,9 +3376,7 @@ Partial Module WestSharedCode
                                             ' Above 1 on West's two lowest diamonds gives "D",
                                             ' otherwise "d".
                                             If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "D"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                                CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
                                                     Exit Sub
@@ -3625,9 +3387,7 @@ Partial Module WestSharedCode
                                                 End If
                                             End If
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "H"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -3661,9 +3421,7 @@ Partial Module WestSharedCode
                                             ' Above 1 on West's two lowest hearts gives "H",
                                             ' otherwise "h".
                                             If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "H"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -3674,9 +3432,7 @@ Partial Module WestSharedCode
                                                 End If
                                             End If
                                             If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                                SafeTempDirection = "W"
-                                                SafeTempSuit = "H"
-                                                CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                                CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -3711,15 +3467,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallHeartHold1 = "Y" Then
                                     If PartnerSmallDiamondHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "D"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallClubHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "C"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                        CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
                                     If DiamondGap < ClubGap Then
@@ -3749,15 +3501,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallClubHold1 = "Y" Then
                                     If PartnerSmallDiamondHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "D"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallHeartHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "H"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                        CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
                                     If DiamondGap < HeartGap Then
@@ -3787,15 +3535,11 @@ Partial Module WestSharedCode
                                 DiamondGap = 99
                                 If PartnerSmallDiamondHold1 = "Y" Then
                                     If PartnerSmallHeartHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "H"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                        CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
                                     If PartnerSmallClubHold2 = "Y" Then
-                                        Temp3Direction = "W"
-                                        Temp3Suit = "C"
-                                        CheckGapCount(Temp3Direction, Temp3Suit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                        CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
                                     If HeartGap < ClubGap Then
@@ -3857,9 +3601,7 @@ Partial Module WestSharedCode
                             If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                 If PartnerSmallDiamondHold1 = "" Then
                                     If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "D"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "D"
                                             Exit Sub
@@ -3874,9 +3616,7 @@ Partial Module WestSharedCode
                             If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                 If PartnerSmallHeartHold1 = "" Then
                                     If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "H"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                        CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "H"
                                             Exit Sub
@@ -3893,9 +3633,7 @@ Partial Module WestSharedCode
                             If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
                                 If PartnerSmallDiamondHold1 = "" Then
                                     If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "D"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "D"
                                             Exit Sub
@@ -3912,9 +3650,7 @@ Partial Module WestSharedCode
                             If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
                                 If PartnerSmallHeartHold1 = "" Then
                                     If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "H"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
+                                        CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "H"
                                             Exit Sub
@@ -3997,9 +3733,7 @@ Partial Module WestSharedCode
                             If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                 If PartnerSmallDiamondHold1 = "" Then
                                     If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "D"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "D"
                                             Exit Sub
@@ -4015,9 +3749,7 @@ Partial Module WestSharedCode
                             If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                 If PartnerSmallClubHold1 = "" Then
                                     If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "C"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                        CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "C"
                                             Exit Sub
@@ -4034,9 +3766,7 @@ Partial Module WestSharedCode
                             If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
                                 If PartnerSmallDiamondHold1 = "" Then
                                     If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "D"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "D"
                                             Exit Sub
@@ -4052,9 +3782,7 @@ Partial Module WestSharedCode
                             If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
                                 If PartnerSmallClubHold1 = "" Then
                                     If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                        SafeTempDirection = "W"
-                                        SafeTempSuit = "C"
-                                        CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
+                                        CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "C"
                                             Exit Sub
@@ -4130,9 +3858,7 @@ Partial Module WestSharedCode
                         If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                             If PartnerSmallDiamondHold1 = "" Then
                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                    SafeTempDirection = "W"
-                                    SafeTempSuit = "D"
-                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                    CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "D"
                                         Exit Sub
@@ -4148,9 +3874,7 @@ Partial Module WestSharedCode
                         If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                             If PartnerSmallClubHold1 = "" Then
                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                    SafeTempDirection = "W"
-                                    SafeTempSuit = "C"
-                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                    CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "C"
                                         Exit Sub
@@ -4167,9 +3891,7 @@ Partial Module WestSharedCode
                         If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
                             If PartnerSmallDiamondHold1 = "" Then
                                 If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                    SafeTempDirection = "W"
-                                    SafeTempSuit = "D"
-                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
+                                    CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "D"
                                         Exit Sub
@@ -4185,9 +3907,7 @@ Partial Module WestSharedCode
                         If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
                             If PartnerSmallClubHold1 = "" Then
                                 If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                    SafeTempDirection = "W"
-                                    SafeTempSuit = "C"
-                                    CheckGapCount(SafeTempDirection, SafeTempSuit, DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
+                                    CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "C"
                                         Exit Sub

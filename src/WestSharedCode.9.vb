@@ -10,8 +10,6 @@ Partial Module WestSharedCode
     Public Sub WestCheckMyDiscards(ByRef CheckSuit As String, ByRef SkipSuit As String)
         Dim I As Integer
         Dim TempValue As Integer
-        Dim LHO As String
-        Dim MyHand As String
 
         'Check My Lowest (2nd) Discards (and 3rd if 3 or more discards) 
 
@@ -19,7 +17,7 @@ Partial Module WestSharedCode
 
         ' Each suit block ends in Exit Sub, so only the block that matches CheckSuit ever runs.
         ' The Heart, Club and Diamond blocks repeat this Spade logic with their own counts, ranges
-        ' and MyHand letter, so a change here must be copied to all four.
+        ' and suit letter, so a change here must be copied to all four.
         If CheckSuit = "S" Then
             ' A void suit has nothing to protect, so it returns unflagged.
             If DataVariables.WestTotalSpadeCount = 0 Then
@@ -75,13 +73,9 @@ HaveSecondSpade:
                                 ' the same arguments, so the rest of the logic does not depend on
                                 ' which one runs.
                                 If DataVariables.Jokers = "Y" Then
-                                    ' LHO is "W" in every call in this method. MyHand carries the
-                                    ' suit letter matching CheckSuit, not a direction.
-                                    LHO = "W" : MyHand = "S"
-                                    CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondHighestRemainingSpadeValue, TempValue, DataVariables.Answer)
+                                    CheckGapCountWithJokers("W", "S", DataVariables.WestSecondHighestRemainingSpadeValue, TempValue, DataVariables.Answer)
                                 Else
-                                    LHO = "W" : MyHand = "S"
-                                    CheckGapCount(LHO, MyHand, DataVariables.WestSecondHighestRemainingSpadeValue, TempValue, DataVariables.Answer)
+                                    CheckGapCount("W", "S", DataVariables.WestSecondHighestRemainingSpadeValue, TempValue, DataVariables.Answer)
                                 End If
                                 ' The decision reads DataVariables.GapCount after the call, not
                                 ' the Answer argument. Any value other than 1 leaves SkipSuit as
@@ -124,11 +118,9 @@ HaveSecondSpade:
                                     End If
                                     TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
-                                        LHO = "W" : MyHand = "S"
-                                        CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingSpadeValue, TempValue, DataVariables.Answer)
+                                        CheckGapCountWithJokers("W", "S", DataVariables.WestSecondLowestRemainingSpadeValue, TempValue, DataVariables.Answer)
                                     Else
-                                        LHO = "W" : MyHand = "S"
-                                        CheckGapCount(LHO, MyHand, DataVariables.WestSecondLowestRemainingSpadeValue, TempValue, DataVariables.Answer)
+                                        CheckGapCount("W", "S", DataVariables.WestSecondLowestRemainingSpadeValue, TempValue, DataVariables.Answer)
                                     End If
                                     ' As in the "U" branch, only a GapCount of 1 flags the suit.
                                     If DataVariables.GapCount = 1 Then
@@ -182,13 +174,9 @@ HaveSecondHeart:
                                 End If
                                 TempValue = DataVariables.SortedWestHandValue(I)
                                 If DataVariables.Jokers = "Y" Then
-                                    ' MyHand is "H" here so the gap routine is given the heart
-                                    ' suit letter.
-                                    LHO = "W" : MyHand = "H"
-                                    CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondHighestRemainingHeartValue, TempValue, DataVariables.Answer)
+                                    CheckGapCountWithJokers("W", "H", DataVariables.WestSecondHighestRemainingHeartValue, TempValue, DataVariables.Answer)
                                 Else
-                                    LHO = "W" : MyHand = "H"
-                                    CheckGapCount(LHO, MyHand, DataVariables.WestSecondHighestRemainingHeartValue, TempValue, DataVariables.Answer)
+                                    CheckGapCount("W", "H", DataVariables.WestSecondHighestRemainingHeartValue, TempValue, DataVariables.Answer)
                                 End If
                                 If DataVariables.GapCount = 1 Then
                                     SkipSuit = "Y"
@@ -221,11 +209,9 @@ HaveSecondHeart:
                                     End If
                                     TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
-                                        LHO = "W" : MyHand = "H"
-                                        CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingHeartValue, TempValue, DataVariables.Answer)
+                                        CheckGapCountWithJokers("W", "H", DataVariables.WestSecondLowestRemainingHeartValue, TempValue, DataVariables.Answer)
                                     Else
-                                        LHO = "W" : MyHand = "H"
-                                        CheckGapCount(LHO, MyHand, DataVariables.WestSecondLowestRemainingHeartValue, TempValue, DataVariables.Answer)
+                                        CheckGapCount("W", "H", DataVariables.WestSecondLowestRemainingHeartValue, TempValue, DataVariables.Answer)
                                     End If
                                     If DataVariables.GapCount = 1 Then
                                         SkipSuit = "Y"
@@ -272,12 +258,9 @@ HaveSecondClub:
                                 End If
                                 TempValue = DataVariables.SortedWestHandValue(I)
                                 If DataVariables.Jokers = "Y" Then
-                                    ' MyHand is "C" here, matching the Club block.
-                                    LHO = "W" : MyHand = "C"
-                                    CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondHighestRemainingClubValue, TempValue, DataVariables.Answer)
+                                    CheckGapCountWithJokers("W", "C", DataVariables.WestSecondHighestRemainingClubValue, TempValue, DataVariables.Answer)
                                 Else
-                                    LHO = "W" : MyHand = "C"
-                                    CheckGapCount(LHO, MyHand, DataVariables.WestSecondHighestRemainingClubValue, TempValue, DataVariables.Answer)
+                                    CheckGapCount("W", "C", DataVariables.WestSecondHighestRemainingClubValue, TempValue, DataVariables.Answer)
                                 End If
                                 If DataVariables.GapCount = 1 Then
                                     SkipSuit = "Y"
@@ -310,11 +293,9 @@ HaveSecondClub:
                                     End If
                                     TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
-                                        LHO = "W" : MyHand = "C"
-                                        CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingClubValue, TempValue, DataVariables.Answer)
+                                        CheckGapCountWithJokers("W", "C", DataVariables.WestSecondLowestRemainingClubValue, TempValue, DataVariables.Answer)
                                     Else
-                                        LHO = "W" : MyHand = "C"
-                                        CheckGapCount(LHO, MyHand, DataVariables.WestSecondLowestRemainingClubValue, TempValue, DataVariables.Answer)
+                                        CheckGapCount("W", "C", DataVariables.WestSecondLowestRemainingClubValue, TempValue, DataVariables.Answer)
                                     End If
                                     If DataVariables.GapCount = 1 Then
                                         SkipSuit = "Y"
@@ -361,12 +342,9 @@ HaveSecondDiamond:
                                 End If
                                 TempValue = DataVariables.SortedWestHandValue(I)
                                 If DataVariables.Jokers = "Y" Then
-                                    ' MyHand is "D" here, matching the Diamond block.
-                                    LHO = "W" : MyHand = "D"
-                                    CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondHighestRemainingDiamondValue, TempValue, DataVariables.Answer)
+                                    CheckGapCountWithJokers("W", "D", DataVariables.WestSecondHighestRemainingDiamondValue, TempValue, DataVariables.Answer)
                                 Else
-                                    LHO = "W" : MyHand = "D"
-                                    CheckGapCount(LHO, MyHand, DataVariables.WestSecondHighestRemainingDiamondValue, TempValue, DataVariables.Answer)
+                                    CheckGapCount("W", "D", DataVariables.WestSecondHighestRemainingDiamondValue, TempValue, DataVariables.Answer)
                                 End If
                                 If DataVariables.GapCount = 1 Then
                                     SkipSuit = "Y"
@@ -399,11 +377,9 @@ HaveSecondDiamond:
                                     End If
                                     TempValue = DataVariables.SortedWestHandValue(I - 1)
                                     If DataVariables.Jokers = "Y" Then
-                                        LHO = "W" : MyHand = "D"
-                                        CheckGapCountWithJokers(LHO, MyHand, DataVariables.WestSecondLowestRemainingDiamondValue, TempValue, DataVariables.Answer)
+                                        CheckGapCountWithJokers("W", "D", DataVariables.WestSecondLowestRemainingDiamondValue, TempValue, DataVariables.Answer)
                                     Else
-                                        LHO = "W" : MyHand = "D"
-                                        CheckGapCount(LHO, MyHand, DataVariables.WestSecondLowestRemainingDiamondValue, TempValue, DataVariables.Answer)
+                                        CheckGapCount("W", "D", DataVariables.WestSecondLowestRemainingDiamondValue, TempValue, DataVariables.Answer)
                                     End If
                                     If DataVariables.GapCount = 1 Then
                                         SkipSuit = "Y"
