@@ -560,8 +560,7 @@ NextLowDiamond:
         If PlayTrumpSuit = "S" Or (SelectedWestTrumpSuit = "N" And HoldSelectedWestTrumpSuit = "S") Then
             ResetWestTrumpRange()
         End If
-        Dim xKey As String = "S"
-        ResetWestSuitRange(xKey)
+        ResetWestSuitRange("S")
 
         ' The played suit and value were saved above, so this receives the card just played.
         RecordWestResults(WestCardSuitPlayed, WestCardValuePlayed)
@@ -600,8 +599,7 @@ NextLowDiamond:
         If PlayTrumpSuit = "H" Or (SelectedWestTrumpSuit = "N" And HoldSelectedWestTrumpSuit = "H") Then
             ResetWestTrumpRange()
         End If
-        Dim xKey As String = "H"
-        ResetWestSuitRange(xKey)
+        ResetWestSuitRange("H")
 
         RecordWestResults(WestCardSuitPlayed, WestCardValuePlayed)
     End Sub
@@ -639,8 +637,7 @@ NextLowDiamond:
         If PlayTrumpSuit = "C" Or (SelectedWestTrumpSuit = "N" And HoldSelectedWestTrumpSuit = "C") Then
             ResetWestTrumpRange()
         End If
-        Dim xKey As String = "C"
-        ResetWestSuitRange(xKey)
+        ResetWestSuitRange("C")
 
         RecordWestResults(WestCardSuitPlayed, WestCardValuePlayed)
     End Sub
@@ -679,8 +676,7 @@ NextLowDiamond:
             ResetWestTrumpRange()
         End If
 
-        Dim xKey As String = "D"
-        ResetWestSuitRange(xKey)
+        ResetWestSuitRange("D")
 
         RecordWestResults(WestCardSuitPlayed, WestCardValuePlayed)
     End Sub
