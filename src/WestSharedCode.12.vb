@@ -12,19 +12,19 @@ Partial Module WestSharedCode
         ' Though declared as String, this holds a count of the suits West still has. The additions
         ' and the > 3 test depend on implicit numeric conversion, so the value ends up as the
         ' digit text of the count.
-        Dim WestPartnerMINTReplyValue As String
+        Dim WestSuitsHeld As String
         ' Each suit has two flags. Hold1 is "Y" when West holds the end card of the suit, and
         ' Hold2 when West holds the next card in from that end. Whether the end is the top or the
         ' bottom depends on PlayHandDirection. An empty string means the flag is not set, and
         ' every test below compares against "Y" or "".
-        Dim PartnerSmallSpadeHold1 As String
-        Dim PartnerSmallSpadeHold2 As String
-        Dim PartnerSmallHeartHold1 As String
-        Dim PartnerSmallHeartHold2 As String
-        Dim PartnerSmallClubHold1 As String
-        Dim PartnerSmallClubHold2 As String
-        Dim PartnerSmallDiamondHold1 As String
-        Dim PartnerSmallDiamondHold2 As String
+        Dim WestSpadeHold1 As String
+        Dim WestSpadeHold2 As String
+        Dim WestHeartHold1 As String
+        Dim WestHeartHold2 As String
+        Dim WestClubHold1 As String
+        Dim WestClubHold2 As String
+        Dim WestDiamondHold1 As String
+        Dim WestDiamondHold2 As String
 
         Dim EastWestRemainingWinners As Integer
         Dim WestCheckValue As Integer
@@ -39,18 +39,18 @@ Partial Module WestSharedCode
 
         ' Starting at "0" keeps the count numeric when West has no spades, so the first heart,
         ' club or diamond addition yields 1.
-        WestPartnerMINTReplyValue = CStr(0)
+        WestSuitsHeld = CStr(0)
         ' Suit is cleared before any test, so every early exit below hands back an empty result
         ' unless a rule has set it.
         Suit = ""
-        PartnerSmallSpadeHold1 = ""
-        PartnerSmallHeartHold1 = ""
-        PartnerSmallClubHold1 = ""
-        PartnerSmallDiamondHold1 = ""
-        PartnerSmallSpadeHold2 = ""
-        PartnerSmallHeartHold2 = ""
-        PartnerSmallClubHold2 = ""
-        PartnerSmallDiamondHold2 = ""
+        WestSpadeHold1 = ""
+        WestHeartHold1 = ""
+        WestClubHold1 = ""
+        WestDiamondHold1 = ""
+        WestSpadeHold2 = ""
+        WestHeartHold2 = ""
+        WestClubHold2 = ""
+        WestDiamondHold2 = ""
 
         'COMPETITIVE LEAD CODE        
         If DataVariables.PlayRound = 0 Then
@@ -124,25 +124,25 @@ Partial Module WestSharedCode
             ' Spades set the count to 1 rather than adding to it. That is the same as adding only
             ' because the count is still "0" at this point, so spades must stay the first suit
             ' counted.
-            WestPartnerMINTReplyValue = CStr(1)
+            WestSuitsHeld = CStr(1)
         End If
         If DataVariables.WestTotalHeartCount > 0 Then
             ' String plus Integer here performs numeric addition through implicit conversion, and
             ' the sum is stored back as text.
-            WestPartnerMINTReplyValue = WestPartnerMINTReplyValue + 1
+            WestSuitsHeld = WestSuitsHeld + 1
         End If
         If DataVariables.WestTotalClubCount > 0 Then
-            WestPartnerMINTReplyValue = WestPartnerMINTReplyValue + 1
+            WestSuitsHeld = WestSuitsHeld + 1
         End If
         If DataVariables.WestTotalDiamondCount > 0 Then
-            WestPartnerMINTReplyValue = WestPartnerMINTReplyValue + 1
+            WestSuitsHeld = WestSuitsHeld + 1
         End If
         ' Past this test West holds at most three suits. The four checks above add one for each
         ' suit that still has cards, so a count of 4 leaves here with Suit empty. Every
         ' suit-combination block below relies on this. For example, the block for spades, hearts
         ' and clubs never has to consider diamonds. Worked case: spades, hearts and clubs but no
         ' diamonds gives "1", then 2, then 3, and 3 is not above 3, so the search goes on.
-        If WestPartnerMINTReplyValue > 3 Then
+        If WestSuitsHeld > 3 Then
             Exit Sub
         End If
 
@@ -284,47 +284,47 @@ Partial Module WestSharedCode
             ' cards in the suit. So Hold2 without Hold1 describes a holding one card short of the
             ' top.
             If DataVariables.WestTotalSpadeCount > 0 And DataVariables.WestHighestRemainingSpadeValue = DataVariables.PlayHighestRemainingSpadeValue Then
-                PartnerSmallSpadeHold1 = "Y"
+                WestSpadeHold1 = "Y"
                 ' When West holds the top two remaining spades with three cards in the suit, both
                 ' flags become "Y".
                 If DataVariables.WestTotalSpadeCount > 1 And DataVariables.WestSecondHighestRemainingSpadeValue = DataVariables.PlaySecondHighestRemainingSpadeValue Then
-                    PartnerSmallSpadeHold2 = "Y"
+                    WestSpadeHold2 = "Y"
                 End If
             Else
                 ' The > 1 test matters here. West needs the second-highest spade plus at least one
                 ' more card for this holding to count.
                 If DataVariables.WestTotalSpadeCount > 1 And DataVariables.WestHighestRemainingSpadeValue = DataVariables.PlaySecondHighestRemainingSpadeValue Then
-                    PartnerSmallSpadeHold2 = "Y"
+                    WestSpadeHold2 = "Y"
                 End If
             End If
             If DataVariables.WestTotalHeartCount > 0 And DataVariables.WestHighestRemainingHeartValue = DataVariables.PlayHighestRemainingHeartValue Then
-                PartnerSmallHeartHold1 = "Y"
+                WestHeartHold1 = "Y"
                 If DataVariables.WestTotalHeartCount > 1 And DataVariables.WestSecondHighestRemainingHeartValue = DataVariables.PlaySecondHighestRemainingHeartValue Then
-                    PartnerSmallHeartHold2 = "Y"
+                    WestHeartHold2 = "Y"
                 End If
             Else
                 If DataVariables.WestTotalHeartCount > 1 And DataVariables.WestHighestRemainingHeartValue = DataVariables.PlaySecondHighestRemainingHeartValue Then
-                    PartnerSmallHeartHold2 = "Y"
+                    WestHeartHold2 = "Y"
                 End If
             End If
             If DataVariables.WestTotalClubCount > 0 And DataVariables.WestHighestRemainingClubValue = DataVariables.PlayHighestRemainingClubValue Then
-                PartnerSmallClubHold1 = "Y"
+                WestClubHold1 = "Y"
                 If DataVariables.WestTotalClubCount > 1 And DataVariables.WestSecondHighestRemainingClubValue = DataVariables.PlaySecondHighestRemainingClubValue Then
-                    PartnerSmallClubHold2 = "Y"
+                    WestClubHold2 = "Y"
                 End If
             Else
                 If DataVariables.WestTotalClubCount > 1 And DataVariables.WestHighestRemainingClubValue = DataVariables.PlaySecondHighestRemainingClubValue Then
-                    PartnerSmallClubHold2 = "Y"
+                    WestClubHold2 = "Y"
                 End If
             End If
             If DataVariables.WestTotalDiamondCount > 0 And DataVariables.WestHighestRemainingDiamondValue = DataVariables.PlayHighestRemainingDiamondValue Then
-                PartnerSmallDiamondHold1 = "Y"
+                WestDiamondHold1 = "Y"
                 If DataVariables.WestTotalDiamondCount > 1 And DataVariables.WestSecondHighestRemainingDiamondValue = DataVariables.PlaySecondHighestRemainingDiamondValue Then
-                    PartnerSmallDiamondHold2 = "Y"
+                    WestDiamondHold2 = "Y"
                 End If
             Else
                 If DataVariables.WestTotalDiamondCount > 1 And DataVariables.WestHighestRemainingDiamondValue = DataVariables.PlaySecondHighestRemainingDiamondValue Then
-                    PartnerSmallDiamondHold2 = "Y"
+                    WestDiamondHold2 = "Y"
                 End If
             End If
         End If
@@ -333,43 +333,43 @@ Partial Module WestSharedCode
         ' the same variables either way, so what a flag means depends on PlayHandDirection.
         If DataVariables.PlayHandDirection = "D" Then
             If DataVariables.WestTotalSpadeCount > 0 And DataVariables.WestLowestRemainingSpadeValue = DataVariables.PlayLowestRemainingSpadeValue Then
-                PartnerSmallSpadeHold1 = "Y"
+                WestSpadeHold1 = "Y"
                 If DataVariables.WestTotalSpadeCount > 1 And DataVariables.WestSecondLowestRemainingSpadeValue = DataVariables.PlaySecondLowestRemainingSpadeValue Then
-                    PartnerSmallSpadeHold2 = "Y"
+                    WestSpadeHold2 = "Y"
                 End If
             Else
                 If DataVariables.WestTotalSpadeCount > 1 And DataVariables.WestLowestRemainingSpadeValue = DataVariables.PlaySecondLowestRemainingSpadeValue Then
-                    PartnerSmallSpadeHold2 = "Y"
+                    WestSpadeHold2 = "Y"
                 End If
             End If
             If DataVariables.WestTotalHeartCount > 0 And DataVariables.WestLowestRemainingHeartValue = DataVariables.PlayLowestRemainingHeartValue Then
-                PartnerSmallHeartHold1 = "Y"
+                WestHeartHold1 = "Y"
                 If DataVariables.WestTotalHeartCount > 1 And DataVariables.WestSecondLowestRemainingHeartValue = DataVariables.PlaySecondLowestRemainingHeartValue Then
-                    PartnerSmallHeartHold2 = "Y"
+                    WestHeartHold2 = "Y"
                 End If
             Else
                 If DataVariables.WestTotalHeartCount > 1 And DataVariables.WestLowestRemainingHeartValue = DataVariables.PlaySecondLowestRemainingHeartValue Then
-                    PartnerSmallHeartHold2 = "Y"
+                    WestHeartHold2 = "Y"
                 End If
             End If
             If DataVariables.WestTotalClubCount > 0 And DataVariables.WestLowestRemainingClubValue = DataVariables.PlayLowestRemainingClubValue Then
-                PartnerSmallClubHold1 = "Y"
+                WestClubHold1 = "Y"
                 If DataVariables.WestTotalClubCount > 1 And DataVariables.WestSecondLowestRemainingClubValue = DataVariables.PlaySecondLowestRemainingClubValue Then
-                    PartnerSmallClubHold2 = "Y"
+                    WestClubHold2 = "Y"
                 End If
             Else
                 If DataVariables.WestTotalClubCount > 1 And DataVariables.WestLowestRemainingClubValue = DataVariables.PlaySecondLowestRemainingClubValue Then
-                    PartnerSmallClubHold2 = "Y"
+                    WestClubHold2 = "Y"
                 End If
             End If
             If DataVariables.WestTotalDiamondCount > 0 And DataVariables.WestLowestRemainingDiamondValue = DataVariables.PlayLowestRemainingDiamondValue Then
-                PartnerSmallDiamondHold1 = "Y"
+                WestDiamondHold1 = "Y"
                 If DataVariables.WestTotalDiamondCount > 1 And DataVariables.WestSecondLowestRemainingDiamondValue = DataVariables.PlaySecondLowestRemainingDiamondValue Then
-                    PartnerSmallDiamondHold2 = "Y"
+                    WestDiamondHold2 = "Y"
                 End If
             Else
                 If DataVariables.WestTotalDiamondCount > 1 And DataVariables.WestLowestRemainingDiamondValue = DataVariables.PlaySecondLowestRemainingDiamondValue Then
-                    PartnerSmallDiamondHold2 = "Y"
+                    WestDiamondHold2 = "Y"
                 End If
             End If
         End If
@@ -518,10 +518,10 @@ Partial Module WestSharedCode
                                         ' second-highest remaining, CheckGapCount on West's top
                                         ' two clubs decides: GapCount 1 gives "C", anything else
                                         ' gives "c".
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallHeartHold1 = "Y" Then
-                                                If PartnerSmallClubHold1 = "" Then
-                                                    If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestHeartHold1 = "Y" Then
+                                                If WestClubHold1 = "" Then
+                                                    If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                         ' CheckGapCount reports through
                                                         ' DataVariables.GapCount, which is read straight
                                                         ' after the call, before any other call can replace
@@ -541,7 +541,7 @@ Partial Module WestSharedCode
                                                         End If
                                                     End If
 
-                                                    If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                                    If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                         CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
@@ -560,7 +560,7 @@ Partial Module WestSharedCode
                                                         Suit = "s"
                                                         Exit Sub
                                                     End If
-                                                    If PartnerSmallClubHold1 = "" Then
+                                                    If WestClubHold1 = "" Then
                                                         ' A club trump that reaches this point has at most
                                                         ' two cards, so >= 2 means exactly two.
                                                         If DataVariables.HoldSelectedWestTrumpSuit = "C" Then
@@ -589,13 +589,13 @@ Partial Module WestSharedCode
                                         ' hearts is the suit without its top card. A
                                         ' second-highest heart is judged by CheckGapCount on
                                         ' West's top two hearts.
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallClubHold1 = "Y" Then
-                                                If PartnerSmallHeartHold1 = "" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestClubHold1 = "Y" Then
+                                                If WestHeartHold1 = "" Then
                                                     ' GapCount 1 gives "H". The > 1 guard makes the
                                                     ' length test after it always true, so any other
                                                     ' value gives "h".
-                                                    If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                                    If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                         CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "H"
@@ -607,7 +607,7 @@ Partial Module WestSharedCode
                                                         End If
                                                     End If
 
-                                                    If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                                    If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                         CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
@@ -625,7 +625,7 @@ Partial Module WestSharedCode
                                                         Suit = "s"
                                                         Exit Sub
                                                     End If
-                                                    If PartnerSmallHeartHold1 = "" Then
+                                                    If WestHeartHold1 = "" Then
                                                         ' Hearts as trump. If this test passes, West holds
                                                         ' exactly two hearts, since longer holdings ended in
                                                         ' HOLDCONTINUE.
@@ -651,10 +651,10 @@ Partial Module WestSharedCode
 
                                         ' Applies when West has the top club and top heart but not
                                         ' the top spade.
-                                        If PartnerSmallClubHold1 = "Y" Then
-                                            If PartnerSmallHeartHold1 = "Y" Then
-                                                If PartnerSmallSpadeHold1 = "" Then
-                                                    If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestClubHold1 = "Y" Then
+                                            If WestHeartHold1 = "Y" Then
+                                                If WestSpadeHold1 = "" Then
+                                                    If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                         CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
@@ -666,7 +666,7 @@ Partial Module WestSharedCode
                                                         End If
                                                     End If
 
-                                                    If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                                    If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                         CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                         If DataVariables.GapCount = 1 Then
                                                             Suit = "S"
@@ -715,15 +715,15 @@ Partial Module WestSharedCode
                                         ' earlier rule fired. Between hearts and clubs, the suit
                                         ' with the lower GapCount from West's top two cards is
                                         ' led. HeartGap 2 against ClubGap 99 gives "H".
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallHeartHold2 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestHeartHold2 = "Y" Then
                                                 ' The result is copied out of DataVariables.GapCount
                                                 ' before the club call replaces it, so the two suits
                                                 ' can be compared afterwards.
                                                 CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                 HeartGap = DataVariables.GapCount
                                             End If
-                                            If PartnerSmallClubHold2 = "Y" Then
+                                            If WestClubHold2 = "Y" Then
                                                 CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 ClubGap = DataVariables.GapCount
                                             End If
@@ -758,12 +758,12 @@ Partial Module WestSharedCode
                                         DiamondGap = 99
                                         ' Same comparison when West holds the top heart, weighing
                                         ' spades against clubs.
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold2 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
                                                 CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 SpadeGap = DataVariables.GapCount
                                             End If
-                                            If PartnerSmallClubHold2 = "Y" Then
+                                            If WestClubHold2 = "Y" Then
                                                 CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 ClubGap = DataVariables.GapCount
                                             End If
@@ -794,12 +794,12 @@ Partial Module WestSharedCode
                                         DiamondGap = 99
                                         ' Same comparison when West holds the top club, weighing
                                         ' hearts against spades.
-                                        If PartnerSmallClubHold1 = "Y" Then
-                                            If PartnerSmallHeartHold2 = "Y" Then
+                                        If WestClubHold1 = "Y" Then
+                                            If WestHeartHold2 = "Y" Then
                                                 CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                 HeartGap = DataVariables.GapCount
                                             End If
-                                            If PartnerSmallSpadeHold2 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
                                                 CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 SpadeGap = DataVariables.GapCount
                                             End If
@@ -827,22 +827,22 @@ Partial Module WestSharedCode
                                     End If
 
                                     If DataVariables.WestTotalHeartCount = 0 Then
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold2 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
                                                 Suit = "S"
                                                 Exit Sub
                                             End If
                                         End If
-                                        If PartnerSmallDiamondHold1 = "Y" Then
-                                            If PartnerSmallDiamondHold2 = "Y" Then
+                                        If WestDiamondHold1 = "Y" Then
+                                            If WestDiamondHold2 = "Y" Then
                                                 Suit = "D"
                                                 Exit Sub
                                             End If
                                         End If
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold2 = "Y" Then
-                                                If PartnerSmallDiamondHold1 = "Y" Then
-                                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
+                                                If WestDiamondHold1 = "Y" Then
+                                                    If WestDiamondHold2 = "Y" Then
                                                         If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalDiamondCount Then
                                                             Suit = "S"
                                                             Exit Sub
@@ -855,17 +855,17 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold2 = "Y" Then
-                                                If PartnerSmallDiamondHold1 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
+                                                If WestDiamondHold1 = "Y" Then
                                                     Suit = "S"
                                                     Exit Sub
                                                 End If
                                             End If
                                         End If
 
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallDiamondHold1 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestDiamondHold1 = "Y" Then
                                                 If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalDiamondCount Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -876,9 +876,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                            If PartnerSmallDiamondHold1 = "" Then
-                                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                        If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                            If WestDiamondHold1 = "" Then
+                                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                     CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
@@ -892,9 +892,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                            If PartnerSmallSpadeHold1 = "" Then
-                                                If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                            If WestSpadeHold1 = "" Then
+                                                If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                     CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
@@ -907,9 +907,9 @@ Partial Module WestSharedCode
                                                 End If
                                             End If
                                         End If
-                                        If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
-                                            If PartnerSmallDiamondHold1 = "" Then
-                                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                        If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
+                                            If WestDiamondHold1 = "" Then
+                                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                     CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
@@ -923,9 +923,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
-                                            If PartnerSmallSpadeHold1 = "" Then
-                                                If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
+                                            If WestSpadeHold1 = "" Then
+                                                If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                     CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
@@ -941,22 +941,22 @@ Partial Module WestSharedCode
                                     End If
 
                                     If DataVariables.WestTotalDiamondCount = 0 Then
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold2 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
                                                 Suit = "S"
                                                 Exit Sub
                                             End If
                                         End If
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallHeartHold2 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestHeartHold2 = "Y" Then
                                                 Suit = "H"
                                                 Exit Sub
                                             End If
                                         End If
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold2 = "Y" Then
-                                                If PartnerSmallHeartHold1 = "Y" Then
-                                                    If PartnerSmallHeartHold2 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
+                                                If WestHeartHold1 = "Y" Then
+                                                    If WestHeartHold2 = "Y" Then
                                                         If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalHeartCount Then
                                                             Suit = "S"
                                                             Exit Sub
@@ -969,17 +969,17 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold2 = "Y" Then
-                                                If PartnerSmallHeartHold1 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestSpadeHold2 = "Y" Then
+                                                If WestHeartHold1 = "Y" Then
                                                     Suit = "S"
                                                     Exit Sub
                                                 End If
                                             End If
                                         End If
 
-                                        If PartnerSmallSpadeHold1 = "Y" Then
-                                            If PartnerSmallHeartHold1 = "Y" Then
+                                        If WestSpadeHold1 = "Y" Then
+                                            If WestHeartHold1 = "Y" Then
                                                 If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalHeartCount Then
                                                     Suit = "S"
                                                     Exit Sub
@@ -990,9 +990,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                            If PartnerSmallHeartHold1 = "" Then
-                                                If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                        If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                            If WestHeartHold1 = "" Then
+                                                If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -1006,9 +1006,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                            If PartnerSmallSpadeHold1 = "" Then
-                                                If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                            If WestSpadeHold1 = "" Then
+                                                If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                     CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
@@ -1021,9 +1021,9 @@ Partial Module WestSharedCode
                                                 End If
                                             End If
                                         End If
-                                        If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
-                                            If PartnerSmallHeartHold1 = "" Then
-                                                If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                        If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
+                                            If WestHeartHold1 = "" Then
+                                                If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -1037,9 +1037,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
 
-                                        If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
-                                            If PartnerSmallSpadeHold1 = "" Then
-                                                If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
+                                            If WestSpadeHold1 = "" Then
+                                                If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                     CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
@@ -1057,12 +1057,12 @@ Partial Module WestSharedCode
                                     ' This is the spades, hearts and diamonds case, with no clubs.
                                     ' With the top spade and top heart, a second-highest diamond
                                     ' is tried first, then the longer of spades and hearts.
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallDiamondHold1 = "" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestDiamondHold1 = "" Then
                                                 ' CheckGapCount on West's top two diamonds: GapCount
                                                 ' 1 gives "D".
-                                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                     CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
@@ -1091,13 +1091,13 @@ Partial Module WestSharedCode
                                     ' Applies when West has the top spade and top diamond but not
                                     ' the top heart. A second-highest heart is judged by West's
                                     ' top two hearts.
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "Y" Then
-                                            If PartnerSmallHeartHold1 = "" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestDiamondHold1 = "Y" Then
+                                            If WestHeartHold1 = "" Then
                                                 ' GapCount 1 gives "H". The length test that follows
                                                 ' always passes after the > 1 guard, so any other
                                                 ' value gives "h".
-                                                If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                                If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -1121,10 +1121,10 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold1 = "" Then
-                                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestSpadeHold1 = "" Then
+                                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                     CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "S"
@@ -1154,12 +1154,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallHeartHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
                                             CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
@@ -1188,12 +1188,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
@@ -1222,12 +1222,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallHeartHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
                                             CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
@@ -1261,8 +1261,8 @@ Partial Module WestSharedCode
                                 If DataVariables.WestTotalClubCount = 0 Then
                                     ' Holding both the top and second-highest spade makes spades
                                     ' the lead, whatever the diamonds look like.
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             Suit = "S"
                                             Exit Sub
                                         End If
@@ -1270,16 +1270,16 @@ Partial Module WestSharedCode
 
                                     ' This point is reached only when West lacks the top spade
                                     ' pair. The top diamond pair then makes diamonds the lead.
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             Suit = "D"
                                             Exit Sub
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallDiamondHold1 = "Y" Then
-                                                If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestDiamondHold1 = "Y" Then
+                                                If WestDiamondHold2 = "Y" Then
                                                     If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalDiamondCount Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1292,9 +1292,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallDiamondHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestDiamondHold1 = "Y" Then
                                                 Suit = "S"
                                                 Exit Sub
                                             End If
@@ -1304,8 +1304,8 @@ Partial Module WestSharedCode
                                     ' Neither suit has its top pair at this point, since both pair
                                     ' tests above already returned. When West tops each suit, the
                                     ' longer one is led, with spades on a tie.
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestDiamondHold1 = "Y" Then
                                             If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalDiamondCount Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -1316,9 +1316,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                        If PartnerSmallDiamondHold1 = "" Then
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestDiamondHold1 = "" Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "D"
@@ -1332,9 +1332,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
@@ -1350,9 +1350,9 @@ Partial Module WestSharedCode
                                     ' With a singleton top spade and only the second-highest
                                     ' diamond, West's top two diamonds decide: GapCount 1 gives
                                     ' "D", anything else gives "d".
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
-                                        If PartnerSmallDiamondHold1 = "" Then
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
+                                        If WestDiamondHold1 = "" Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "D"
@@ -1368,9 +1368,9 @@ Partial Module WestSharedCode
 
                                     ' With a singleton top diamond and only the second-highest
                                     ' spade, West's top two spades decide between "S" and "s".
-                                    If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
@@ -1389,24 +1389,24 @@ Partial Module WestSharedCode
                                 ' matches the spade-diamond case: a solid top pair first, spades
                                 ' before clubs.
                                 If DataVariables.WestTotalDiamondCount = 0 Then
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             Suit = "S"
                                             Exit Sub
                                         End If
                                     End If
 
                                     ' Reached only when West lacks the top spade pair.
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallClubHold2 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestClubHold2 = "Y" Then
                                             Suit = "C"
                                             Exit Sub
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallClubHold1 = "Y" Then
-                                                If PartnerSmallClubHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestClubHold1 = "Y" Then
+                                                If WestClubHold2 = "Y" Then
                                                     If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalClubCount Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1419,9 +1419,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallClubHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestClubHold1 = "Y" Then
                                                 Suit = "S"
                                                 Exit Sub
                                             End If
@@ -1430,8 +1430,8 @@ Partial Module WestSharedCode
 
                                     ' Each suit is topped but neither with its top pair. The
                                     ' longer suit is led, with spades on a tie.
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallClubHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestClubHold1 = "Y" Then
                                             If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalClubCount Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -1442,9 +1442,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                        If PartnerSmallClubHold1 = "" Then
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestClubHold1 = "" Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "C"
@@ -1458,9 +1458,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
@@ -1473,9 +1473,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
-                                        If PartnerSmallClubHold1 = "" Then
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
+                                        If WestClubHold1 = "" Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "C"
@@ -1491,9 +1491,9 @@ Partial Module WestSharedCode
 
                                     ' With a singleton top club and only the second-highest spade,
                                     ' West's top two spades decide between "S" and "s".
-                                    If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
@@ -1511,13 +1511,13 @@ Partial Module WestSharedCode
                                 ' This is the spades, clubs and diamonds case, with no hearts.
                                 ' With the top spade and top club, a second-highest diamond is
                                 ' tried first.
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestDiamondHold1 = "" Then
                                             ' CheckGapCount on West's top two diamonds. GapCount 1
                                             ' gives "D", and any other value gives "d" because the
                                             ' > 1 guard makes the next test pass.
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "D"
@@ -1545,12 +1545,12 @@ Partial Module WestSharedCode
                                 ' Applies when West has the top spade and top diamond but not the
                                 ' top club. A second-highest club is judged on West's top two
                                 ' clubs: 1 gives "C", otherwise "c".
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallClubHold1 = "" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestClubHold1 = "" Then
                                             ' Reached only with at least two clubs, so the >= 2
                                             ' test inside always passes.
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "C"
@@ -1573,10 +1573,10 @@ Partial Module WestSharedCode
                                     End If
                                 End If
 
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount = 1 Then
                                                     Suit = "S"
@@ -1606,12 +1606,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallClubHold2 = "Y" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestClubHold2 = "Y" Then
                                         CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
@@ -1639,12 +1639,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallClubHold1 = "Y" Then
-                                    If PartnerSmallSpadeHold2 = "Y" Then
+                                If WestClubHold1 = "Y" Then
+                                    If WestSpadeHold2 = "Y" Then
                                         CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
@@ -1672,12 +1672,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallClubHold2 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestClubHold2 = "Y" Then
                                         CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestSpadeHold2 = "Y" Then
                                         CheckGapCount("W", "S", DataVariables.WestHighestRemainingSpadeValue, DataVariables.WestSecondHighestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
@@ -1721,10 +1721,10 @@ Partial Module WestSharedCode
                                     ' club, CheckGapCount on West's two lowest clubs decides. Here
                                     ' a GapCount above 1 picks the upper-case code, while the
                                     ' high-card rules pick it on a GapCount of exactly 1.
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallClubHold1 = "" Then
-                                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestClubHold1 = "" Then
+                                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                     CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount > 1 Then
                                                         Suit = "C"
@@ -1737,7 +1737,7 @@ Partial Module WestSharedCode
                                                         Exit Sub
                                                     End If
                                                 End If
-                                                If PartnerSmallClubHold1 = "" Then
+                                                If WestClubHold1 = "" Then
                                                     ' Clubs as trump, with at most two cards, so the
                                                     ' test means exactly two.
                                                     If DataVariables.HoldSelectedWestTrumpSuit = "C" Then
@@ -1761,12 +1761,12 @@ Partial Module WestSharedCode
                                     ' Applies when West has the lowest spade and lowest club but
                                     ' not the lowest heart. This mirrors the block above with
                                     ' hearts in place of clubs.
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallClubHold1 = "Y" Then
-                                            If PartnerSmallHeartHold1 = "" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestClubHold1 = "Y" Then
+                                            If WestHeartHold1 = "" Then
                                                 ' GapCount on West's two lowest hearts: above 1
                                                 ' gives "H", otherwise "h".
-                                                If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                                If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount > 1 Then
                                                         Suit = "H"
@@ -1777,7 +1777,7 @@ Partial Module WestSharedCode
                                                         Exit Sub
                                                     End If
                                                 End If
-                                                If PartnerSmallHeartHold1 = "" Then
+                                                If WestHeartHold1 = "" Then
                                                     ' Hearts as trump, with at most two cards.
                                                     If DataVariables.HoldSelectedWestTrumpSuit = "H" Then
                                                         If DataVariables.WestTotalHeartCount >= 2 Then
@@ -1797,10 +1797,10 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallSpadeHold1 = "" Then
-                                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestSpadeHold1 = "" Then
+                                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                     CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                     If DataVariables.GapCount > 1 Then
                                                         Suit = "S"
@@ -1838,14 +1838,14 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallHeartHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
                                             ' Measured from West's lowest and second-lowest
                                             ' hearts, not the top two.
                                             CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallClubHold2 = "Y" Then
+                                        If WestClubHold2 = "Y" Then
                                             CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
@@ -1874,12 +1874,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallClubHold2 = "Y" Then
+                                        If WestClubHold2 = "Y" Then
                                             CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
@@ -1908,12 +1908,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallHeartHold2 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
                                             CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             SpadeGap = DataVariables.GapCount
                                         End If
@@ -1942,23 +1942,23 @@ Partial Module WestSharedCode
                                 End If
 
                                 If DataVariables.WestTotalClubCount = 0 Then
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             Suit = "S"
                                             Exit Sub
                                         End If
                                     End If
 
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             Suit = "D"
                                             Exit Sub
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallDiamondHold1 = "Y" Then
-                                                If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestDiamondHold1 = "Y" Then
+                                                If WestDiamondHold2 = "Y" Then
                                                     If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalDiamondCount Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -1971,17 +1971,17 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallDiamondHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestDiamondHold1 = "Y" Then
                                                 Suit = "S"
                                                 Exit Sub
                                             End If
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestDiamondHold1 = "Y" Then
                                             If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalDiamondCount Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -1992,9 +1992,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                        If PartnerSmallDiamondHold1 = "" Then
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestDiamondHold1 = "" Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
@@ -2008,9 +2008,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
@@ -2023,9 +2023,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
-                                        If PartnerSmallDiamondHold1 = "" Then
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
+                                        If WestDiamondHold1 = "" Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
@@ -2039,9 +2039,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
@@ -2057,23 +2057,23 @@ Partial Module WestSharedCode
                                 End If
 
                                 If DataVariables.WestTotalDiamondCount = 0 Then
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
                                             Suit = "S"
                                             Exit Sub
                                         End If
                                     End If
 
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallClubHold2 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestClubHold2 = "Y" Then
                                             Suit = "C"
                                             Exit Sub
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallClubHold1 = "Y" Then
-                                                If PartnerSmallClubHold2 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestClubHold1 = "Y" Then
+                                                If WestClubHold2 = "Y" Then
                                                     If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalClubCount Then
                                                         Suit = "S"
                                                         Exit Sub
@@ -2086,17 +2086,17 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold2 = "Y" Then
-                                            If PartnerSmallClubHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestSpadeHold2 = "Y" Then
+                                            If WestClubHold1 = "Y" Then
                                                 Suit = "S"
                                                 Exit Sub
                                             End If
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" Then
-                                        If PartnerSmallClubHold1 = "Y" Then
+                                    If WestSpadeHold1 = "Y" Then
+                                        If WestClubHold1 = "Y" Then
                                             If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalClubCount Then
                                                 Suit = "S"
                                                 Exit Sub
@@ -2107,9 +2107,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
-                                        If PartnerSmallClubHold1 = "" Then
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestClubHold1 = "" Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
@@ -2123,9 +2123,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
@@ -2138,9 +2138,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
-                                        If PartnerSmallClubHold1 = "" Then
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestSpadeHold1 = "Y" And DataVariables.WestTotalSpadeCount = 1 Then
+                                        If WestClubHold1 = "" Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
@@ -2154,9 +2154,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
 
-                                    If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                    If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
@@ -2175,12 +2175,12 @@ Partial Module WestSharedCode
                                 ' This is spades, hearts and diamonds in "D" play. With the lowest
                                 ' spade and lowest heart, a second-lowest diamond is tried first,
                                 ' then the longer of spades and hearts.
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestDiamondHold1 = "" Then
                                             ' GapCount on West's two lowest diamonds: above 1
                                             ' gives "D", otherwise "d".
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
@@ -2205,12 +2205,12 @@ Partial Module WestSharedCode
                                 ' Applies with the lowest spade and lowest diamond but not the
                                 ' lowest heart. A second-lowest heart is judged on West's two
                                 ' lowest hearts.
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallHeartHold1 = "" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestHeartHold1 = "" Then
                                             ' Above 1 gives "H". Otherwise the always-true length
                                             ' test gives "h".
-                                            If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                            If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                 CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
@@ -2232,10 +2232,10 @@ Partial Module WestSharedCode
                                         End If
                                     End If
                                 End If
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallSpadeHold1 = "" Then
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestSpadeHold1 = "" Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "S"
@@ -2265,12 +2265,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallHeartHold2 = "Y" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestHeartHold2 = "Y" Then
                                         CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
@@ -2299,12 +2299,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallHeartHold1 = "Y" Then
-                                    If PartnerSmallSpadeHold2 = "Y" Then
+                                If WestHeartHold1 = "Y" Then
+                                    If WestSpadeHold2 = "Y" Then
                                         CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
@@ -2333,12 +2333,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallHeartHold2 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestHeartHold2 = "Y" Then
                                         CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallSpadeHold2 = "Y" Then
+                                    If WestSpadeHold2 = "Y" Then
                                         CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                         SpadeGap = DataVariables.GapCount
                                     End If
@@ -2369,24 +2369,24 @@ Partial Module WestSharedCode
                             ' spades and diamonds are the only suits.
                             If DataVariables.WestTotalClubCount = 0 Then
                                 ' Holding the two lowest remaining spades makes spades the lead.
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallSpadeHold2 = "Y" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestSpadeHold2 = "Y" Then
                                         Suit = "S"
                                         Exit Sub
                                     End If
                                 End If
                                 ' Reached only when West lacks the two lowest spades. The two
                                 ' lowest diamonds then make diamonds the lead.
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         Suit = "D"
                                         Exit Sub
                                     End If
                                 End If
                                 ' Both suits hold their lowest card but neither its lowest pair.
                                 ' The longer suit is led, with spades on a tie.
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
                                         If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalDiamondCount Then
                                             Suit = "S"
                                             Exit Sub
@@ -2399,9 +2399,9 @@ Partial Module WestSharedCode
                                 ' Applies with the lowest spade and only the second-lowest
                                 ' diamond. Unlike the high-card version, there is no length guard
                                 ' on spades. The diamond gap decides between "D" and "d".
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "" Then
-                                        If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestDiamondHold1 = "" Then
+                                        If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                             CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "D"
@@ -2416,9 +2416,9 @@ Partial Module WestSharedCode
                                 End If
                                 ' Applies with the lowest diamond and only the second-lowest
                                 ' spade. The spade gap decides between "S" and "s".
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallSpadeHold1 = "" Then
-                                        If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestSpadeHold1 = "" Then
+                                        If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
@@ -2436,14 +2436,14 @@ Partial Module WestSharedCode
                             ' Spades and clubs only, in "D" play, in the same order as the
                             ' spade-diamond case above.
                             If DataVariables.WestTotalDiamondCount = 0 Then
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallSpadeHold2 = "Y" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestSpadeHold2 = "Y" Then
                                         Suit = "S"
                                         Exit Sub
                                     End If
                                 End If
-                                If PartnerSmallClubHold1 = "Y" Then
-                                    If PartnerSmallClubHold2 = "Y" Then
+                                If WestClubHold1 = "Y" Then
+                                    If WestClubHold2 = "Y" Then
                                         Suit = "C"
                                         Exit Sub
                                     End If
@@ -2451,8 +2451,8 @@ Partial Module WestSharedCode
                                 ' Each suit holds its lowest card but neither its lowest pair,
                                 ' since those returned above. The longer suit is led, with spades
                                 ' on a tie.
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallClubHold1 = "Y" Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
                                         If DataVariables.WestTotalSpadeCount >= DataVariables.WestTotalClubCount Then
                                             Suit = "S"
                                             Exit Sub
@@ -2464,9 +2464,9 @@ Partial Module WestSharedCode
                                 End If
                                 ' Lowest spade with only the second-lowest club: the club gap
                                 ' decides between "C" and "c".
-                                If PartnerSmallSpadeHold1 = "Y" Then
-                                    If PartnerSmallClubHold1 = "" Then
-                                        If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                If WestSpadeHold1 = "Y" Then
+                                    If WestClubHold1 = "" Then
+                                        If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                             CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "C"
@@ -2481,9 +2481,9 @@ Partial Module WestSharedCode
                                 End If
                                 ' Lowest club with only the second-lowest spade: the spade gap
                                 ' decides between "S" and "s".
-                                If PartnerSmallClubHold1 = "Y" Then
-                                    If PartnerSmallSpadeHold1 = "" Then
-                                        If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                If WestClubHold1 = "Y" Then
+                                    If WestSpadeHold1 = "" Then
+                                        If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
@@ -2502,11 +2502,11 @@ Partial Module WestSharedCode
                             ' spade and lowest club, the rules try in turn a second-lowest
                             ' diamond, West's own two lowest spades, spades as trump, and finally
                             ' the longer of spades and clubs.
-                            If PartnerSmallSpadeHold1 = "Y" Then
-                                If PartnerSmallClubHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "" Then
+                            If WestSpadeHold1 = "Y" Then
+                                If WestClubHold1 = "Y" Then
+                                    If WestDiamondHold1 = "" Then
                                         ' Above 1 gives "D", otherwise "d".
-                                        If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                        If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                             CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "D"
@@ -2520,7 +2520,7 @@ Partial Module WestSharedCode
                                         ' Spade Hold1 is already set here, so Hold2 means West
                                         ' holds both lowest spades. Their gap decides between "S"
                                         ' and "s".
-                                        If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
@@ -2552,11 +2552,11 @@ Partial Module WestSharedCode
                             ' Same sequence for the lowest spade with the lowest diamond: a
                             ' second-lowest club first, then West's two lowest spades, then spades
                             ' as trump, then the longer of spades and diamonds.
-                            If PartnerSmallSpadeHold1 = "Y" Then
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallClubHold1 = "" Then
+                            If WestSpadeHold1 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestClubHold1 = "" Then
                                         ' Above 1 gives "C", otherwise "c".
-                                        If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                             CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "C"
@@ -2569,7 +2569,7 @@ Partial Module WestSharedCode
                                         End If
                                         ' Again, Hold2 with Hold1 set means West holds both lowest
                                         ' spades.
-                                        If PartnerSmallSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
+                                        If WestSpadeHold2 = "Y" And DataVariables.WestTotalSpadeCount > 1 Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
@@ -2597,10 +2597,10 @@ Partial Module WestSharedCode
                                 End If
                             End If
 
-                            If PartnerSmallDiamondHold1 = "Y" Then
-                                If PartnerSmallClubHold1 = "Y" Then
-                                    If PartnerSmallSpadeHold1 = "" Then
-                                        If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                            If WestDiamondHold1 = "Y" Then
+                                If WestClubHold1 = "Y" Then
+                                    If WestSpadeHold1 = "" Then
+                                        If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
@@ -2611,7 +2611,7 @@ Partial Module WestSharedCode
                                                 Exit Sub
                                             End If
                                         End If
-                                        If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                             CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                             If DataVariables.GapCount > 1 Then
                                                 Suit = "S"
@@ -2645,12 +2645,12 @@ Partial Module WestSharedCode
                             HeartGap = 99
                             ClubGap = 99
                             DiamondGap = 99
-                            If PartnerSmallSpadeHold1 = "Y" Then
-                                If PartnerSmallClubHold2 = "Y" Then
+                            If WestSpadeHold1 = "Y" Then
+                                If WestClubHold2 = "Y" Then
                                     CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     ClubGap = DataVariables.GapCount
                                 End If
-                                If PartnerSmallDiamondHold2 = "Y" Then
+                                If WestDiamondHold2 = "Y" Then
                                     CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     DiamondGap = DataVariables.GapCount
                                 End If
@@ -2681,12 +2681,12 @@ Partial Module WestSharedCode
                             HeartGap = 99
                             ClubGap = 99
                             DiamondGap = 99
-                            If PartnerSmallClubHold1 = "Y" Then
-                                If PartnerSmallSpadeHold2 = "Y" Then
+                            If WestClubHold1 = "Y" Then
+                                If WestSpadeHold2 = "Y" Then
                                     CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                     SpadeGap = DataVariables.GapCount
                                 End If
-                                If PartnerSmallDiamondHold2 = "Y" Then
+                                If WestDiamondHold2 = "Y" Then
                                     CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     DiamondGap = DataVariables.GapCount
                                 End If
@@ -2715,12 +2715,12 @@ Partial Module WestSharedCode
                             HeartGap = 99
                             ClubGap = 99
                             DiamondGap = 99
-                            If PartnerSmallDiamondHold1 = "Y" Then
-                                If PartnerSmallClubHold2 = "Y" Then
+                            If WestDiamondHold1 = "Y" Then
+                                If WestClubHold2 = "Y" Then
                                     CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     ClubGap = DataVariables.GapCount
                                 End If
-                                If PartnerSmallSpadeHold2 = "Y" Then
+                                If WestSpadeHold2 = "Y" Then
                                     CheckGapCount("W", "S", DataVariables.WestLowestRemainingSpadeValue, DataVariables.WestSecondLowestRemainingSpadeValue, DataVariables.Answer)
                                     SpadeGap = DataVariables.GapCount
                                 End If
@@ -2766,10 +2766,10 @@ Partial Module WestSharedCode
                                     ' When West holds the top pair in both suits, the longer suit
                                     ' is led, with hearts on a tie.
                                     If DataVariables.WestTotalDiamondCount = 0 Then
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallHeartHold2 = "Y" Then
-                                                If PartnerSmallClubHold1 = "Y" Then
-                                                    If PartnerSmallClubHold2 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestHeartHold2 = "Y" Then
+                                                If WestClubHold1 = "Y" Then
+                                                    If WestClubHold2 = "Y" Then
                                                         If DataVariables.WestTotalHeartCount >= DataVariables.WestTotalClubCount Then
                                                             Suit = "H"
                                                             Exit Sub
@@ -2783,9 +2783,9 @@ Partial Module WestSharedCode
                                         End If
                                         ' Hearts have their top pair and clubs their top card:
                                         ' hearts are led.
-                                        If PartnerSmallHeartHold1 = "Y" Then
-                                            If PartnerSmallHeartHold2 = "Y" Then
-                                                If PartnerSmallClubHold1 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
+                                            If WestHeartHold2 = "Y" Then
+                                                If WestClubHold1 = "Y" Then
                                                     Suit = "H"
                                                     Exit Sub
                                                 End If
@@ -2794,17 +2794,17 @@ Partial Module WestSharedCode
                                         ' Reached only when West lacks the top heart pair, because
                                         ' the test above would have fired. The solid club pair is
                                         ' led.
-                                        If PartnerSmallClubHold1 = "Y" Then
-                                            If PartnerSmallClubHold2 = "Y" Then
-                                                If PartnerSmallHeartHold1 = "Y" Then
+                                        If WestClubHold1 = "Y" Then
+                                            If WestClubHold2 = "Y" Then
+                                                If WestHeartHold1 = "Y" Then
                                                     Suit = "C"
                                                     Exit Sub
                                                 End If
                                             End If
                                         End If
-                                        If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                            If PartnerSmallClubHold1 = "" Then
-                                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                            If WestClubHold1 = "" Then
+                                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                     CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "C"
@@ -2817,9 +2817,9 @@ Partial Module WestSharedCode
                                                 End If
                                             End If
                                         End If
-                                        If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                            If PartnerSmallHeartHold1 = "" Then
-                                                If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                        If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                            If WestHeartHold1 = "" Then
+                                                If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -2832,9 +2832,9 @@ Partial Module WestSharedCode
                                                 End If
                                             End If
                                         End If
-                                        If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
-                                            If PartnerSmallClubHold1 = "" Then
-                                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
+                                            If WestClubHold1 = "" Then
+                                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                     CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "C"
@@ -2849,9 +2849,9 @@ Partial Module WestSharedCode
                                         End If
                                         ' With a singleton top club and only the second-highest
                                         ' heart, West's top two hearts decide between "H" and "h".
-                                        If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
-                                            If PartnerSmallHeartHold1 = "" Then
-                                                If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                        If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
+                                            If WestHeartHold1 = "" Then
+                                                If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -2871,12 +2871,12 @@ Partial Module WestSharedCode
 
                                     ' This is hearts, clubs and diamonds. With the top heart and
                                     ' top diamond, a second-highest club is tried first.
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "Y" Then
-                                            If PartnerSmallClubHold1 = "" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestDiamondHold1 = "Y" Then
+                                            If WestClubHold1 = "" Then
                                                 ' GapCount 1 on West's top two clubs gives "C".
                                                 ' Otherwise the always-true length test gives "c".
-                                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                     CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "C"
@@ -2887,7 +2887,7 @@ Partial Module WestSharedCode
                                                         Exit Sub
                                                     End If
                                                 End If
-                                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -2919,11 +2919,11 @@ Partial Module WestSharedCode
                                     ' Applies with the top heart and top club but not the top
                                     ' diamond. A second-highest diamond is judged on West's top
                                     ' two diamonds.
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallClubHold1 = "Y" Then
-                                            If PartnerSmallDiamondHold1 = "" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestClubHold1 = "Y" Then
+                                            If WestDiamondHold1 = "" Then
                                                 ' GapCount 1 gives "D", otherwise "d".
-                                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                     CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "D"
@@ -2934,7 +2934,7 @@ Partial Module WestSharedCode
                                                         Exit Sub
                                                     End If
                                                 End If
-                                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -2964,11 +2964,11 @@ Partial Module WestSharedCode
                                     ' Applies with the top diamond and top club but not the top
                                     ' heart. A second-highest heart is judged on West's top two
                                     ' hearts.
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallClubHold1 = "Y" Then
-                                            If PartnerSmallHeartHold1 = "" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestClubHold1 = "Y" Then
+                                            If WestHeartHold1 = "" Then
                                                 ' GapCount 1 gives "H", otherwise "h".
-                                                If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                                If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -2979,7 +2979,7 @@ Partial Module WestSharedCode
                                                         Exit Sub
                                                     End If
                                                 End If
-                                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                     CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                                     If DataVariables.GapCount = 1 Then
                                                         Suit = "H"
@@ -3013,12 +3013,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallClubHold2 = "Y" Then
+                                        If WestClubHold2 = "Y" Then
                                             CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
@@ -3046,12 +3046,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             DiamondGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallHeartHold2 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
                                             CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
@@ -3079,12 +3079,12 @@ Partial Module WestSharedCode
                                     HeartGap = 99
                                     ClubGap = 99
                                     DiamondGap = 99
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallHeartHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
                                             CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             HeartGap = DataVariables.GapCount
                                         End If
-                                        If PartnerSmallClubHold2 = "Y" Then
+                                        If WestClubHold2 = "Y" Then
                                             CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                             ClubGap = DataVariables.GapCount
                                         End If
@@ -3110,10 +3110,10 @@ Partial Module WestSharedCode
 
                                 ' Hearts and diamonds only, with no clubs or spades. When both top
                                 ' pairs are held, the longer suit is led, with hearts on a tie.
-                                If PartnerSmallHeartHold1 = "Y" Then
-                                    If PartnerSmallHeartHold2 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "Y" Then
-                                            If PartnerSmallDiamondHold2 = "Y" Then
+                                If WestHeartHold1 = "Y" Then
+                                    If WestHeartHold2 = "Y" Then
+                                        If WestDiamondHold1 = "Y" Then
+                                            If WestDiamondHold2 = "Y" Then
                                                 If DataVariables.WestTotalHeartCount >= DataVariables.WestTotalDiamondCount Then
                                                     Suit = "H"
                                                     Exit Sub
@@ -3127,9 +3127,9 @@ Partial Module WestSharedCode
                                 End If
                                 ' Hearts have their top pair and diamonds their top card: hearts
                                 ' are led.
-                                If PartnerSmallHeartHold1 = "Y" Then
-                                    If PartnerSmallHeartHold2 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "Y" Then
+                                If WestHeartHold1 = "Y" Then
+                                    If WestHeartHold2 = "Y" Then
+                                        If WestDiamondHold1 = "Y" Then
                                             Suit = "H"
                                             Exit Sub
                                         End If
@@ -3137,17 +3137,17 @@ Partial Module WestSharedCode
                                 End If
                                 ' Reached only when West lacks the top heart pair. The solid
                                 ' diamond pair is led.
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold2 = "Y" Then
-                                        If PartnerSmallHeartHold1 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
+                                        If WestHeartHold1 = "Y" Then
                                             Suit = "D"
                                             Exit Sub
                                         End If
                                     End If
                                 End If
-                                If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                    If PartnerSmallDiamondHold1 = "" Then
-                                        If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                    If WestDiamondHold1 = "" Then
+                                        If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                             CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "D"
@@ -3160,9 +3160,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
                                 End If
-                                If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                    If PartnerSmallHeartHold1 = "" Then
-                                        If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                    If WestHeartHold1 = "" Then
+                                        If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                             CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "H"
@@ -3177,9 +3177,9 @@ Partial Module WestSharedCode
                                 End If
                                 ' With a singleton top heart and only the second-highest diamond,
                                 ' West's top two diamonds decide between "D" and "d".
-                                If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
-                                    If PartnerSmallDiamondHold1 = "" Then
-                                        If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
+                                    If WestDiamondHold1 = "" Then
+                                        If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                             CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "D"
@@ -3194,9 +3194,9 @@ Partial Module WestSharedCode
                                 End If
                                 ' With a singleton top diamond and only the second-highest heart,
                                 ' West's top two hearts decide between "H" and "h".
-                                If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
-                                    If PartnerSmallHeartHold1 = "" Then
-                                        If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
+                                    If WestHeartHold1 = "" Then
+                                        If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                             CheckGapCount("W", "H", DataVariables.WestHighestRemainingHeartValue, DataVariables.WestSecondHighestRemainingHeartValue, DataVariables.Answer)
                                             If DataVariables.GapCount = 1 Then
                                                 Suit = "H"
@@ -3221,10 +3221,10 @@ Partial Module WestSharedCode
                                 ' Hearts and clubs only, low-card version. When both lowest pairs
                                 ' are held, the longer suit is led, with hearts on a tie.
                                 If DataVariables.WestTotalDiamondCount = 0 Then
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallHeartHold2 = "Y" Then
-                                            If PartnerSmallClubHold1 = "Y" Then
-                                                If PartnerSmallClubHold2 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
+                                            If WestClubHold1 = "Y" Then
+                                                If WestClubHold2 = "Y" Then
                                                     If DataVariables.WestTotalHeartCount >= DataVariables.WestTotalClubCount Then
                                                         Suit = "H"
                                                         Exit Sub
@@ -3237,9 +3237,9 @@ Partial Module WestSharedCode
                                         End If
                                     End If
                                     ' The lowest heart pair plus the lowest club: hearts are led.
-                                    If PartnerSmallHeartHold1 = "Y" Then
-                                        If PartnerSmallHeartHold2 = "Y" Then
-                                            If PartnerSmallClubHold1 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
+                                        If WestHeartHold2 = "Y" Then
+                                            If WestClubHold1 = "Y" Then
                                                 Suit = "H"
                                                 Exit Sub
                                             End If
@@ -3247,17 +3247,17 @@ Partial Module WestSharedCode
                                     End If
                                     ' Reached only when West lacks the lowest heart pair. The
                                     ' lowest club pair is led.
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallClubHold2 = "Y" Then
-                                            If PartnerSmallHeartHold1 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestClubHold2 = "Y" Then
+                                            If WestHeartHold1 = "Y" Then
                                                 Suit = "C"
                                                 Exit Sub
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                        If PartnerSmallClubHold1 = "" Then
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                        If WestClubHold1 = "" Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
@@ -3270,9 +3270,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                        If PartnerSmallHeartHold1 = "" Then
-                                            If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                    If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                        If WestHeartHold1 = "" Then
+                                            If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                 CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
@@ -3285,9 +3285,9 @@ Partial Module WestSharedCode
                                             End If
                                         End If
                                     End If
-                                    If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
-                                        If PartnerSmallClubHold1 = "" Then
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                    If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
+                                        If WestClubHold1 = "" Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
@@ -3303,9 +3303,9 @@ Partial Module WestSharedCode
                                     ' With a singleton lowest club and only the second-lowest
                                     ' heart, West's two lowest hearts decide. Above 1 gives "H",
                                     ' otherwise "h".
-                                    If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
-                                        If PartnerSmallHeartHold1 = "" Then
-                                            If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                    If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
+                                        If WestHeartHold1 = "" Then
+                                            If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                 CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
@@ -3325,12 +3325,12 @@ Partial Module WestSharedCode
 
                                 ' This is hearts, clubs and diamonds in "D" play. With the lowest
                                 ' heart and lowest diamond, a second-lowest club is tried first.
-                                If PartnerSmallHeartHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallClubHold1 = "" Then
+                                If WestHeartHold1 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestClubHold1 = "" Then
                                             ' Above 1 on West's two lowest clubs gives "C",
                                             ' otherwise "c".
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "C"
@@ -3341,7 +3341,7 @@ Partial Module WestSharedCode
                                                     Exit Sub
                                                 End If
                                             End If
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
@@ -3370,12 +3370,12 @@ Partial Module WestSharedCode
                                 End If
                                 ' Applies with the lowest heart and lowest club but not the lowest
                                 ' diamond.
-                                If PartnerSmallHeartHold1 = "Y" Then
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold1 = "" Then
+                                If WestHeartHold1 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestDiamondHold1 = "" Then
                                             ' Above 1 on West's two lowest diamonds gives "D",
                                             ' otherwise "d".
-                                            If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                            If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                                 CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "D"
@@ -3386,7 +3386,7 @@ Partial Module WestSharedCode
                                                     Exit Sub
                                                 End If
                                             End If
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
@@ -3415,12 +3415,12 @@ Partial Module WestSharedCode
                                 End If
                                 ' Applies with the lowest diamond and lowest club but not the
                                 ' lowest heart.
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallClubHold1 = "Y" Then
-                                        If PartnerSmallHeartHold1 = "" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestClubHold1 = "Y" Then
+                                        If WestHeartHold1 = "" Then
                                             ' Above 1 on West's two lowest hearts gives "H",
                                             ' otherwise "h".
-                                            If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                            If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                                 CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
@@ -3431,7 +3431,7 @@ Partial Module WestSharedCode
                                                     Exit Sub
                                                 End If
                                             End If
-                                            If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                            If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                                 CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                                 If DataVariables.GapCount > 1 Then
                                                     Suit = "H"
@@ -3465,12 +3465,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallHeartHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                If WestHeartHold1 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallClubHold2 = "Y" Then
+                                    If WestClubHold2 = "Y" Then
                                         CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
@@ -3499,12 +3499,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallClubHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                                If WestClubHold1 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         DiamondGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallHeartHold2 = "Y" Then
+                                    If WestHeartHold2 = "Y" Then
                                         CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
@@ -3533,12 +3533,12 @@ Partial Module WestSharedCode
                                 HeartGap = 99
                                 ClubGap = 99
                                 DiamondGap = 99
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallHeartHold2 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestHeartHold2 = "Y" Then
                                         CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         HeartGap = DataVariables.GapCount
                                     End If
-                                    If PartnerSmallClubHold2 = "Y" Then
+                                    If WestClubHold2 = "Y" Then
                                         CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                         ClubGap = DataVariables.GapCount
                                     End If
@@ -3564,10 +3564,10 @@ Partial Module WestSharedCode
 
                             ' Hearts and diamonds only in "D" play. When both lowest pairs are
                             ' held, the longer suit is led, with hearts on a tie.
-                            If PartnerSmallHeartHold1 = "Y" Then
-                                If PartnerSmallHeartHold2 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                            If WestHeartHold1 = "Y" Then
+                                If WestHeartHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             If DataVariables.WestTotalHeartCount >= DataVariables.WestTotalDiamondCount Then
                                                 Suit = "H"
                                                 Exit Sub
@@ -3580,9 +3580,9 @@ Partial Module WestSharedCode
                                 End If
                             End If
                             ' The lowest heart pair plus the lowest diamond: hearts are led.
-                            If PartnerSmallHeartHold1 = "Y" Then
-                                If PartnerSmallHeartHold2 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
+                            If WestHeartHold1 = "Y" Then
+                                If WestHeartHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
                                         Suit = "H"
                                         Exit Sub
                                     End If
@@ -3590,17 +3590,17 @@ Partial Module WestSharedCode
                             End If
                             ' Reached only when West lacks the lowest heart pair. The lowest
                             ' diamond pair is led.
-                            If PartnerSmallDiamondHold1 = "Y" Then
-                                If PartnerSmallDiamondHold2 = "Y" Then
-                                    If PartnerSmallHeartHold1 = "Y" Then
+                            If WestDiamondHold1 = "Y" Then
+                                If WestDiamondHold2 = "Y" Then
+                                    If WestHeartHold1 = "Y" Then
                                         Suit = "D"
                                         Exit Sub
                                     End If
                                 End If
                             End If
-                            If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
-                                If PartnerSmallDiamondHold1 = "" Then
-                                    If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                            If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                                If WestDiamondHold1 = "" Then
+                                    If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                         CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "D"
@@ -3613,9 +3613,9 @@ Partial Module WestSharedCode
                                     End If
                                 End If
                             End If
-                            If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                If PartnerSmallHeartHold1 = "" Then
-                                    If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                            If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                If WestHeartHold1 = "" Then
+                                    If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                         CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "H"
@@ -3630,9 +3630,9 @@ Partial Module WestSharedCode
                             End If
                             ' With a singleton lowest heart and only the second-lowest diamond,
                             ' the diamond gap decides between "D" and "d".
-                            If PartnerSmallHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
-                                If PartnerSmallDiamondHold1 = "" Then
-                                    If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                            If WestHeartHold1 = "Y" And DataVariables.WestTotalHeartCount = 1 Then
+                                If WestDiamondHold1 = "" Then
+                                    If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                         CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "D"
@@ -3647,9 +3647,9 @@ Partial Module WestSharedCode
                             End If
                             ' With a singleton lowest diamond and only the second-lowest heart,
                             ' the heart gap decides between "H" and "h".
-                            If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
-                                If PartnerSmallHeartHold1 = "" Then
-                                    If PartnerSmallHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
+                            If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
+                                If WestHeartHold1 = "" Then
+                                    If WestHeartHold2 = "Y" And DataVariables.WestTotalHeartCount > 1 Then
                                         CheckGapCount("W", "H", DataVariables.WestLowestRemainingHeartValue, DataVariables.WestSecondLowestRemainingHeartValue, DataVariables.Answer)
                                         If DataVariables.GapCount > 1 Then
                                             Suit = "H"
@@ -3675,8 +3675,8 @@ Partial Module WestSharedCode
 
                         Else
                             ' The top club pair is led first.
-                            If PartnerSmallClubHold1 = "Y" Then
-                                If PartnerSmallClubHold2 = "Y" Then
+                            If WestClubHold1 = "Y" Then
+                                If WestClubHold2 = "Y" Then
                                     Suit = "C"
                                     Exit Sub
                                 End If
@@ -3684,17 +3684,17 @@ Partial Module WestSharedCode
 
                             ' Reached only when West lacks the top club pair. The top diamond pair
                             ' is led.
-                            If PartnerSmallDiamondHold1 = "Y" Then
-                                If PartnerSmallDiamondHold2 = "Y" Then
+                            If WestDiamondHold1 = "Y" Then
+                                If WestDiamondHold2 = "Y" Then
                                     Suit = "D"
                                     Exit Sub
                                 End If
                             End If
 
-                            If PartnerSmallClubHold1 = "Y" Then
-                                If PartnerSmallClubHold2 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
-                                        If PartnerSmallDiamondHold2 = "Y" Then
+                            If WestClubHold1 = "Y" Then
+                                If WestClubHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
+                                        If WestDiamondHold2 = "Y" Then
                                             If DataVariables.WestTotalClubCount >= DataVariables.WestTotalDiamondCount Then
                                                 Suit = "C"
                                                 Exit Sub
@@ -3707,9 +3707,9 @@ Partial Module WestSharedCode
                                 End If
                             End If
 
-                            If PartnerSmallClubHold1 = "Y" Then
-                                If PartnerSmallClubHold2 = "Y" Then
-                                    If PartnerSmallDiamondHold1 = "Y" Then
+                            If WestClubHold1 = "Y" Then
+                                If WestClubHold2 = "Y" Then
+                                    If WestDiamondHold1 = "Y" Then
                                         Suit = "C"
                                         Exit Sub
                                     End If
@@ -3718,8 +3718,8 @@ Partial Module WestSharedCode
 
                             ' Each suit is topped but neither with its top pair. The longer suit
                             ' is led, with clubs on a tie.
-                            If PartnerSmallClubHold1 = "Y" Then
-                                If PartnerSmallDiamondHold1 = "Y" Then
+                            If WestClubHold1 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
                                     If DataVariables.WestTotalClubCount >= DataVariables.WestTotalDiamondCount Then
                                         Suit = "C"
                                         Exit Sub
@@ -3730,9 +3730,9 @@ Partial Module WestSharedCode
                                 End If
                             End If
 
-                            If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                                If PartnerSmallDiamondHold1 = "" Then
-                                    If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                            If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                                If WestDiamondHold1 = "" Then
+                                    If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                         CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "D"
@@ -3746,9 +3746,9 @@ Partial Module WestSharedCode
                                 End If
                             End If
 
-                            If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                                If PartnerSmallClubHold1 = "" Then
-                                    If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                            If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                                If WestClubHold1 = "" Then
+                                    If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                         CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "C"
@@ -3763,9 +3763,9 @@ Partial Module WestSharedCode
                             End If
                             ' With a singleton top club and only the second-highest diamond,
                             ' West's top two diamonds decide between "D" and "d".
-                            If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
-                                If PartnerSmallDiamondHold1 = "" Then
-                                    If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                            If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
+                                If WestDiamondHold1 = "" Then
+                                    If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                         CheckGapCount("W", "D", DataVariables.WestHighestRemainingDiamondValue, DataVariables.WestSecondHighestRemainingDiamondValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "D"
@@ -3779,9 +3779,9 @@ Partial Module WestSharedCode
                                 End If
                             End If
 
-                            If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
-                                If PartnerSmallClubHold1 = "" Then
-                                    If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                            If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
+                                If WestClubHold1 = "" Then
+                                    If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                         CheckGapCount("W", "C", DataVariables.WestHighestRemainingClubValue, DataVariables.WestSecondHighestRemainingClubValue, DataVariables.Answer)
                                         If DataVariables.GapCount = 1 Then
                                             Suit = "C"
@@ -3800,8 +3800,8 @@ Partial Module WestSharedCode
 
                         ' Low-card version for clubs and diamonds: the lowest club pair is led
                         ' first.
-                        If PartnerSmallClubHold1 = "Y" Then
-                            If PartnerSmallClubHold2 = "Y" Then
+                        If WestClubHold1 = "Y" Then
+                            If WestClubHold2 = "Y" Then
                                 Suit = "C"
                                 Exit Sub
                             End If
@@ -3809,17 +3809,17 @@ Partial Module WestSharedCode
 
                         ' Reached only when West lacks the lowest club pair. The lowest diamond
                         ' pair is led.
-                        If PartnerSmallDiamondHold1 = "Y" Then
-                            If PartnerSmallDiamondHold2 = "Y" Then
+                        If WestDiamondHold1 = "Y" Then
+                            If WestDiamondHold2 = "Y" Then
                                 Suit = "D"
                                 Exit Sub
                             End If
                         End If
 
-                        If PartnerSmallClubHold1 = "Y" Then
-                            If PartnerSmallClubHold2 = "Y" Then
-                                If PartnerSmallDiamondHold1 = "Y" Then
-                                    If PartnerSmallDiamondHold2 = "Y" Then
+                        If WestClubHold1 = "Y" Then
+                            If WestClubHold2 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
+                                    If WestDiamondHold2 = "Y" Then
                                         If DataVariables.WestTotalClubCount >= DataVariables.WestTotalDiamondCount Then
                                             Suit = "C"
                                             Exit Sub
@@ -3832,9 +3832,9 @@ Partial Module WestSharedCode
                             End If
                         End If
 
-                        If PartnerSmallClubHold1 = "Y" Then
-                            If PartnerSmallClubHold2 = "Y" Then
-                                If PartnerSmallDiamondHold1 = "Y" Then
+                        If WestClubHold1 = "Y" Then
+                            If WestClubHold2 = "Y" Then
+                                If WestDiamondHold1 = "Y" Then
                                     Suit = "C"
                                     Exit Sub
                                 End If
@@ -3843,8 +3843,8 @@ Partial Module WestSharedCode
 
                         ' Each suit holds its lowest card but neither its lowest pair. The longer
                         ' suit is led, with clubs on a tie.
-                        If PartnerSmallClubHold1 = "Y" Then
-                            If PartnerSmallDiamondHold1 = "Y" Then
+                        If WestClubHold1 = "Y" Then
+                            If WestDiamondHold1 = "Y" Then
                                 If DataVariables.WestTotalClubCount >= DataVariables.WestTotalDiamondCount Then
                                     Suit = "C"
                                     Exit Sub
@@ -3855,9 +3855,9 @@ Partial Module WestSharedCode
                             End If
                         End If
 
-                        If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
-                            If PartnerSmallDiamondHold1 = "" Then
-                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                        If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                            If WestDiamondHold1 = "" Then
+                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                     CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "D"
@@ -3871,9 +3871,9 @@ Partial Module WestSharedCode
                             End If
                         End If
 
-                        If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
-                            If PartnerSmallClubHold1 = "" Then
-                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                        If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                            If WestClubHold1 = "" Then
+                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                     CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "C"
@@ -3888,9 +3888,9 @@ Partial Module WestSharedCode
                         End If
                         ' With a singleton lowest club and only the second-lowest diamond, West's
                         ' two lowest diamonds decide. Above 1 gives "D", otherwise "d".
-                        If PartnerSmallClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
-                            If PartnerSmallDiamondHold1 = "" Then
-                                If PartnerSmallDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
+                        If WestClubHold1 = "Y" And DataVariables.WestTotalClubCount = 1 Then
+                            If WestDiamondHold1 = "" Then
+                                If WestDiamondHold2 = "Y" And DataVariables.WestTotalDiamondCount > 1 Then
                                     CheckGapCount("W", "D", DataVariables.WestLowestRemainingDiamondValue, DataVariables.WestSecondLowestRemainingDiamondValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "D"
@@ -3904,9 +3904,9 @@ Partial Module WestSharedCode
                             End If
                         End If
 
-                        If PartnerSmallDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
-                            If PartnerSmallClubHold1 = "" Then
-                                If PartnerSmallClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
+                        If WestDiamondHold1 = "Y" And DataVariables.WestTotalDiamondCount = 1 Then
+                            If WestClubHold1 = "" Then
+                                If WestClubHold2 = "Y" And DataVariables.WestTotalClubCount > 1 Then
                                     CheckGapCount("W", "C", DataVariables.WestLowestRemainingClubValue, DataVariables.WestSecondLowestRemainingClubValue, DataVariables.Answer)
                                     If DataVariables.GapCount > 1 Then
                                         Suit = "C"
