@@ -686,11 +686,7 @@ ClubDiamondEnd:
     Public Sub WestGapCount(ByRef Suit As String, ByRef FirstCard As Integer, ByRef SecondCard As Integer)
         '2nd Pnt/'3rd Pnt
         DataVariables.GapCount = 0
-        Dim CardHolder As Integer
-        Dim CardHolder2 As Integer
         If DataVariables.PlayHandDirection = "U" Then
-            CardHolder = FirstCard
-            CardHolder2 = SecondCard
             ' A singleton in "U" direction is measured from 1, so a lone card of 4 gives a gap of
             ' 3. Outside "U" there is no singleton case: SecondCard = -1 makes the result
             ' FirstCard + 1.
@@ -702,7 +698,7 @@ ClubDiamondEnd:
             End If
             ' In "U" the cards come from the start of the range, so the second is normally the
             ' larger. Cards 3 and 7 give a gap of 4.
-            DataVariables.GapCount = CardHolder2 - CardHolder
+            DataVariables.GapCount = SecondCard - FirstCard
         Else
             ' Outside "U" a FirstCard of 1 counts as sitting just above 13, so the gap is measured
             ' from 13 instead. Cards 1 and 11 give 13 - 11 = 2, where plain subtraction would give
