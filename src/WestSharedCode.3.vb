@@ -530,7 +530,6 @@ GuessWinsExit2:
 	End Sub
 	
 	Private Sub ValidateGoodLead(ByRef Suit As String, ByRef Reply As String)
-		Dim Direction As String
 		
 		Reply = ""
 		
@@ -562,8 +561,7 @@ GuessWinsExit2:
 		
 		' Reply is cleared so that ValidateSuitSelection alone decides the result.
 		Reply = ""
-		Direction = "S"
-		ValidateSuitSelection(Direction, Reply)
+		ValidateSuitSelection("S", Reply)
 		Exit Sub
 		
 TestHearts: 
@@ -585,8 +583,7 @@ TestHearts:
 		End If
 		
 		Reply = ""
-		Direction = "H"
-		ValidateSuitSelection(Direction, Reply)
+		ValidateSuitSelection("H", Reply)
 		Exit Sub
 		
 TestClubs: 
@@ -609,8 +606,7 @@ TestClubs:
 		End If
 		
 		Reply = ""
-		Direction = "C"
-		ValidateSuitSelection(Direction, Reply)
+		ValidateSuitSelection("C", Reply)
 		Exit Sub
 		
 TestDiamonds: 
@@ -633,8 +629,7 @@ TestDiamonds:
 		End If
 		
 		Reply = ""
-		Direction = "D"
-		ValidateSuitSelection(Direction, Reply)
+		ValidateSuitSelection("D", Reply)
 		
 	End Sub
 End Module

@@ -8,7 +8,6 @@ Partial Module WestWithJokers
 		Dim I, ItemNumber, LimitItem As Integer
 		
 		ItemNumber = 0
-		Dim str As String
 		
 		' "F" lets the first unplayed card be taken; clearing it makes later calls skip one card
 		' first.
@@ -73,9 +72,8 @@ Partial Module WestWithJokers
 			DataVariables.WestCardSuitPlayed = DataVariables.SortedWestHandSuit(LimitItem)
 			DataVariables.WestCardValuePlayed = DataVariables.SortedWestHandValue(LimitItem)
 			I = DataVariables.SortedWestHandValue(LimitItem)
-			str = "W"
 			
-			SharedCodewithJokers.RecordPlayedCardWithJokers(str, DataVariables.SortedWestHandSuit(LimitItem), DataVariables.SortedWestHandValue(LimitItem))
+			SharedCodewithJokers.RecordPlayedCardWithJokers("W", DataVariables.SortedWestHandSuit(LimitItem), DataVariables.SortedWestHandValue(LimitItem))
 			
 			DataVariables.frmJ.WestCard.Image = DataVariables.SortedWestHand(LimitItem)
 			DataVariables.WestTotalDiamondCount = DataVariables.WestTotalDiamondCount - 1
@@ -93,8 +91,7 @@ Partial Module WestWithJokers
 		
 	FinishUp: 
 		
-		str = "D"
-		ResetWestSuitRangeWithJokers(str)
+		ResetWestSuitRangeWithJokers("D")
 		RecordWestResultsWithJokers(DataVariables.WestCardSuitPlayed, DataVariables.WestCardValuePlayed)
 		
 	End Sub

@@ -14,7 +14,6 @@ Partial Module WestWithJokers
         Dim WestDiamondFindMatch As Integer = -1
         Dim WestDiamondMissedCardFound As String = ""
         Dim WestDiamondGoDown As String = ""
-        Dim z As String
         ' -1 means no match yet. This is overwritten by every later match, so it ends as the last
         ' qualifying card scanned.
         WestDiamondLastMatch = -1
@@ -130,10 +129,9 @@ Partial Module WestWithJokers
             DataVariables.WestCardSuitPlayed = DataVariables.SortedWestHandSuit(WestDiamondCardNumber)
             DataVariables.WestCardValuePlayed = DataVariables.SortedWestHandValue(WestDiamondCardNumber)
             WestCardPlayed = (DataVariables.SortedWestHandValue(WestDiamondCardNumber))
-            z = "W"
             ' The card is recorded before the image and counts change, so the recording sees this
             ' card as the one just played.
-            RecordPlayedCardWithJokers(z, DataVariables.SortedWestHandSuit(WestDiamondCardNumber), DataVariables.SortedWestHandValue(WestDiamondCardNumber)) ' this will record card in all players hand
+            RecordPlayedCardWithJokers("W", DataVariables.SortedWestHandSuit(WestDiamondCardNumber), DataVariables.SortedWestHandValue(WestDiamondCardNumber)) ' this will record card in all players hand
             DataVariables.frmJ.WestCard.Image = DataVariables.SortedWestHand(WestDiamondCardNumber)
             ' Both diamond counts drop by exactly one per card played.
             DataVariables.WestTotalDiamondCount = DataVariables.WestTotalDiamondCount - 1
@@ -304,8 +302,7 @@ Partial Module WestWithJokers
                     DataVariables.WestCardSuitPlayed = DataVariables.SortedWestHandSuit(WestDiamondCardNumber)
                     DataVariables.WestCardValuePlayed = DataVariables.SortedWestHandValue(WestDiamondCardNumber)
                     WestCardPlayed = (DataVariables.SortedWestHandValue(WestDiamondCardNumber))
-                    z = "W"
-                    RecordPlayedCardWithJokers(z, DataVariables.SortedWestHandSuit(WestDiamondCardNumber), DataVariables.SortedWestHandValue(WestDiamondCardNumber)) ' this will record card in all players hand
+                    RecordPlayedCardWithJokers("W", DataVariables.SortedWestHandSuit(WestDiamondCardNumber), DataVariables.SortedWestHandValue(WestDiamondCardNumber)) ' this will record card in all players hand
                     DataVariables.frmJ.WestCard.Image = DataVariables.SortedWestHand(WestDiamondCardNumber)
                     DataVariables.WestTotalDiamondCount = DataVariables.WestTotalDiamondCount - 1
                     DataVariables.PlayWestRemainingDiamondsCount = DataVariables.PlayWestRemainingDiamondsCount - 1
@@ -349,8 +346,7 @@ Partial Module WestWithJokers
                     DataVariables.WestCardSuitPlayed = DataVariables.SortedWestHandSuit(WestDiamondCardNumber)
                     DataVariables.WestCardValuePlayed = DataVariables.SortedWestHandValue(WestDiamondCardNumber)
                     WestCardPlayed = (DataVariables.SortedWestHandValue(WestDiamondCardNumber))
-                    z = "W"
-                    RecordPlayedCardWithJokers(z, DataVariables.SortedWestHandSuit(WestDiamondCardNumber), DataVariables.SortedWestHandValue(WestDiamondCardNumber)) ' this will record card in all players hand
+                    RecordPlayedCardWithJokers("W", DataVariables.SortedWestHandSuit(WestDiamondCardNumber), DataVariables.SortedWestHandValue(WestDiamondCardNumber)) ' this will record card in all players hand
                     DataVariables.frmJ.WestCard.Image = DataVariables.SortedWestHand(WestDiamondCardNumber)
                     DataVariables.WestTotalDiamondCount = DataVariables.WestTotalDiamondCount - 1
                     DataVariables.PlayWestRemainingDiamondsCount = DataVariables.PlayWestRemainingDiamondsCount - 1

@@ -13,7 +13,6 @@ Partial Module WestWithJokers
         Dim SecondCardFound As Integer = -1
         Dim ThirdCardFound As Integer
         Dim LastICardFound As Integer
-        Dim CardPlayed As String
         Dim PlayCard As Integer
         Dim smallcardplayed As Integer
         If DataVariables.PlayHandDirection = "U" Then
@@ -140,8 +139,7 @@ FoundLowCard:
             DataVariables.WestCardSuitPlayed = DataVariables.SortedWestHandSuit(PlayCard)
             DataVariables.WestCardValuePlayed = DataVariables.SortedWestHandValue(PlayCard)
             smallcardplayed = DataVariables.SortedWestHandValue(PlayCard)
-            CardPlayed = "W"
-            Call RecordPlayedCardWithJokers(CardPlayed, DataVariables.SortedWestHandSuit(PlayCard), DataVariables.SortedWestHandValue(PlayCard))
+            Call RecordPlayedCardWithJokers("W", DataVariables.SortedWestHandSuit(PlayCard), DataVariables.SortedWestHandValue(PlayCard))
             DataVariables.frmJ.WestCard.Image = DataVariables.SortedWestHand(PlayCard)
             ' Both heart counters drop by one for each heart played. Code elsewhere reads either
             ' one.
@@ -308,8 +306,7 @@ FindLowCard:
                 DataVariables.WestCardSuitPlayed = DataVariables.SortedWestHandSuit(PlayCard)
                 DataVariables.WestCardValuePlayed = DataVariables.SortedWestHandValue(PlayCard)
                 smallcardplayed = DataVariables.SortedWestHandValue(PlayCard)
-                CardPlayed = "W"
-                Call RecordPlayedCardWithJokers(CardPlayed, DataVariables.SortedWestHandSuit(PlayCard), DataVariables.SortedWestHandValue(PlayCard))
+                Call RecordPlayedCardWithJokers("W", DataVariables.SortedWestHandSuit(PlayCard), DataVariables.SortedWestHandValue(PlayCard))
                 DataVariables.frmJ.WestCard.Image = DataVariables.SortedWestHand(PlayCard)
                 DataVariables.WestTotalHeartCount = DataVariables.WestTotalHeartCount - 1%
                 DataVariables.PlayWestRemainingHeartsCount = DataVariables.PlayWestRemainingHeartsCount - 1%
@@ -357,8 +354,7 @@ SetFoundCardValue:
             DataVariables.WestCardSuitPlayed = DataVariables.SortedWestHandSuit(PlayCard)
             DataVariables.WestCardValuePlayed = DataVariables.SortedWestHandValue(PlayCard)
             smallcardplayed = DataVariables.SortedWestHandValue(PlayCard)
-            CardPlayed = "W"
-            Call RecordPlayedCardWithJokers(CardPlayed, DataVariables.SortedWestHandSuit(PlayCard), DataVariables.SortedWestHandValue(PlayCard))
+            Call RecordPlayedCardWithJokers("W", DataVariables.SortedWestHandSuit(PlayCard), DataVariables.SortedWestHandValue(PlayCard))
             DataVariables.frmJ.WestCard.Image = DataVariables.SortedWestHand(PlayCard)
             DataVariables.WestTotalHeartCount = DataVariables.WestTotalHeartCount - 1%
             DataVariables.PlayWestRemainingHeartsCount = DataVariables.PlayWestRemainingHeartsCount - 1%
@@ -378,10 +374,9 @@ FoundLastCard:
         End If
         GoTo TrumpPlayStart
 ' The card is already marked "P" before this point. That lets the heart range be reset without
-' including it, and the result is recorded afterwards. CardPlayed is reused here as the suit code.
+' including it, and the result is recorded afterwards.
 EndRoutine:
-        CardPlayed = "H"
-        Call ResetWestSuitRangeWithJokers(CardPlayed)
+        Call ResetWestSuitRangeWithJokers("H")
         Call RecordWestResultsWithJokers(DataVariables.WestCardSuitPlayed, DataVariables.WestCardValuePlayed)
     End Sub
 End Module
