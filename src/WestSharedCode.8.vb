@@ -17,7 +17,7 @@ Partial Module WestSharedCode
         Dim FoundIdx As Integer
         Dim JokerValue As Integer
         Dim LoopInspectCount As Integer
-        Dim SouthWouldBeIdx As String
+        Dim ReferenceIdx As String
         Dim SolidLoopCounter As Integer
 
         LoopCounter = 0
@@ -29,7 +29,7 @@ Partial Module WestSharedCode
         PlayThisCard = -1
         SolidLoopCounter = 0
         PlayThisCard = -1
-        SouthWouldBeIdx = -1
+        ReferenceIdx = -1
         LoopInspectCount = 0
 
         ' This runs before every other rule, including the declarer rules. When both North and
@@ -560,7 +560,7 @@ WestSpadeAce:
                 ' index is tested against it, and the reference is led when the range has no next
                 ' index.
                 WestFirstFoundSpade = FoundIdx
-                SouthWouldBeIdx = FoundIdx
+                ReferenceIdx = FoundIdx
                 If DataVariables.PlayHandDirection = "D" Then
                     If DataVariables.WestSpadeStartAt = DataVariables.WestSpadeEndAt Then
                         PlayThisCard = DataVariables.SortedWestHandValue(WestFirstFoundSpade)
@@ -596,9 +596,9 @@ WestLoop:
                 If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                     If WestFirstFoundSpade = -1 Then
                         WestFirstFoundSpade = FoundIdx
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     Else
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     End If
                 End If
 ' Running past WestSpadeEndAt before a second unmarked entry is found exits with PlayThisCard
@@ -625,13 +625,13 @@ WestSolidSpadesAceChecking:
 
             ' Answer is cleared before the call. The choice below reads DataVariables.GapCount as
             ' left by CheckGapCount, or by CheckGapCountWithJokers when Jokers is "Y". The card
-            ' values passed in are the reference index SouthWouldBeIdx and the current FoundIdx.
+            ' values passed in are the reference index ReferenceIdx and the current FoundIdx.
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "S", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "S", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "S", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "S", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             ' A GapCount above 1, or any JokerValue set by the joker rules, leads the later card
@@ -651,7 +651,7 @@ WestReversedSolidSpades:
             If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                 If WestFirstFoundSpade = -1 Then
                     WestFirstFoundSpade = FoundIdx
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 ElseIf (DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 0 Or DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 1) And FoundIdx = DataVariables.WestSpadeEndAt Then
                     ' Ace path with "D": the reference was set at the start of the range. If that
                     ' card's value is 0 or 1 and the scan is still at the range end, the end card
@@ -662,7 +662,7 @@ WestReversedSolidSpades:
                     ' Later cards move the compare-from index, while WestFirstFoundSpade keeps the
                     ' start-of-range card from the ace path as the fallback lead. So the pair
                     ' tested and the fallback card can differ here.
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 End If
             End If
 ' Stepping below WestSpadeStartAt without a comparison exits with PlayThisCard still -1.
@@ -685,9 +685,9 @@ WestReversedSolidSpadesAceChecking:
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "S", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "S", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "S", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "S", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             If DataVariables.GapCount > 1 Or JokerValue >= 1 Then
@@ -819,7 +819,7 @@ WestHeartAce:
                 Exit Sub
             Else
                 WestFirstFoundSpade = FoundIdx
-                SouthWouldBeIdx = FoundIdx
+                ReferenceIdx = FoundIdx
                 If DataVariables.PlayHandDirection = "D" Then
 
                     If DataVariables.WestHeartStartAt = DataVariables.WestHeartEndAt Then
@@ -852,9 +852,9 @@ WestLoopHearts:
                 If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                     If WestFirstFoundSpade = -1 Then
                         WestFirstFoundSpade = FoundIdx
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     Else
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     End If
                 End If
 WestLoopIncrementHearts:
@@ -877,9 +877,9 @@ WestSolidHeartsAceChecking:
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "H", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "H", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "H", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "H", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             ' A GapCount above 1, or a JokerValue set above, leads the later heart of the pair;
@@ -895,11 +895,11 @@ WestReversedSolidHearts:
             If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                 If WestFirstFoundSpade = -1 Then
                     WestFirstFoundSpade = FoundIdx
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 ElseIf (DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 0 Or DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 1) And FoundIdx = DataVariables.WestHeartEndAt Then
                     GoTo WestReversedSolidHeartsAceChecking
                 Else
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 End If
             End If
 WestReversedSolidLoopIncrementHearts:
@@ -919,9 +919,9 @@ WestReversedSolidHeartsAceChecking:
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "H", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "H", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "H", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "H", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             If DataVariables.GapCount > 1 Or JokerValue >= 1 Then
@@ -1046,7 +1046,7 @@ WestClubAce:
                 Exit Sub
             Else
                 WestFirstFoundSpade = FoundIdx
-                SouthWouldBeIdx = FoundIdx
+                ReferenceIdx = FoundIdx
                 If DataVariables.PlayHandDirection = "D" Then
                     If DataVariables.WestClubStartAt = DataVariables.WestClubEndAt Then
                         PlayThisCard = DataVariables.SortedWestHandValue(WestFirstFoundSpade)
@@ -1078,9 +1078,9 @@ WestLoop4Ever:
                 If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                     If WestFirstFoundSpade = -1 Then
                         WestFirstFoundSpade = FoundIdx
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     Else
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     End If
                 End If
 WestLoopIncrementClubs:
@@ -1103,9 +1103,9 @@ WestSolidClubsAceChecking:
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "C", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "C", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "C", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "C", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             ' A GapCount above 1, or a JokerValue set above, leads the later club of the pair;
@@ -1121,11 +1121,11 @@ WestReversedSolidClubs:
             If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                 If WestFirstFoundSpade = -1 Then
                     WestFirstFoundSpade = FoundIdx
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 ElseIf (DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 0 Or DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 1) And FoundIdx = DataVariables.WestClubEndAt Then
                     GoTo WestReversedSolidClubsAceChecking
                 Else
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 End If
             End If
 WestReversedSolidLoopIncrementClubs:
@@ -1145,9 +1145,9 @@ WestReversedSolidClubsAceChecking:
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "C", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "C", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "C", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "C", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             If DataVariables.GapCount > 1 Or JokerValue >= 1 Then
@@ -1275,7 +1275,7 @@ WestDiamondAce:
                 Exit Sub
             Else
                 WestFirstFoundSpade = FoundIdx
-                SouthWouldBeIdx = FoundIdx
+                ReferenceIdx = FoundIdx
                 If DataVariables.PlayHandDirection = "D" Then
                     If DataVariables.WestDiamondStartAt = DataVariables.WestDiamondEndAt Then
                         PlayThisCard = DataVariables.SortedWestHandValue(WestFirstFoundSpade)
@@ -1307,9 +1307,9 @@ WestLoop4EverDiamonds:
                 If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                     If WestFirstFoundSpade = -1 Then
                         WestFirstFoundSpade = FoundIdx
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     Else
-                        SouthWouldBeIdx = FoundIdx
+                        ReferenceIdx = FoundIdx
                     End If
                 End If
 WestLoopIncrementDiamonds:
@@ -1332,9 +1332,9 @@ WestSolidDiamondsAceChecking:
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "D", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "D", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "D", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "D", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             ' A GapCount above 1, or a JokerValue set above, leads the later diamond of the pair;
@@ -1350,11 +1350,11 @@ WestReversedSolidDiamonds:
             If DataVariables.WestHandDiscard(FoundIdx) <> "P" Then
                 If WestFirstFoundSpade = -1 Then
                     WestFirstFoundSpade = FoundIdx
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 ElseIf (DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 0 Or DataVariables.SortedWestHandValue(WestFirstFoundSpade) = 1) And FoundIdx = DataVariables.WestDiamondEndAt Then
                     GoTo WestReversedSolidDiamondsAceChecking
                 Else
-                    SouthWouldBeIdx = FoundIdx
+                    ReferenceIdx = FoundIdx
                 End If
             End If
 WestReversedSolidLoopIncrementDiamonds:
@@ -1374,9 +1374,9 @@ WestReversedSolidDiamondsAceChecking:
             DataVariables.Answer = ""
 
             If DataVariables.Jokers = "Y" Then
-                CheckGapCountWithJokers("W", "D", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCountWithJokers("W", "D", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             Else
-                CheckGapCount("W", "D", DataVariables.SortedWestHandValue(SouthWouldBeIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
+                CheckGapCount("W", "D", DataVariables.SortedWestHandValue(ReferenceIdx), DataVariables.SortedWestHandValue(FoundIdx), DataVariables.Answer)
             End If
 
             ' This is the last block, so reaching End Sub here has the same effect as Exit Sub in
