@@ -7,9 +7,6 @@ Partial Module WestSharedCode
    ''' </summary>
    Private Sub ValidateSuitSelection(ByRef Suit As String, ByRef Reply As String)
 
-      Dim HasntTrumped As Boolean
-      Dim HasDiscarded As Boolean
-
       ' Reply defaults to allowing the lead, so every early exit and every unmatched suit returns
       ' "Y". The caller's incoming Reply is never read.
       Reply = "Y"
@@ -29,10 +26,8 @@ Partial Module WestSharedCode
             ' Reject a suit of five or more in West's original hand while North, East and South
             ' have all still neither trumped nor discarded in it.
             If DataVariables.NorthHasTrumpedSpades = "" And DataVariables.NorthHasDiscardedSpades = "" Then
-               HasntTrumped = (DataVariables.EastHasTrumpedSpades = "" And DataVariables.EastHasDiscardedSpades = "")
-               If HasntTrumped Then
-                  HasDiscarded = (DataVariables.SouthHasTrumpedSpades = "" And DataVariables.SouthHasDiscardedSpades = "")
-                  If HasDiscarded Then
+               If (DataVariables.EastHasTrumpedSpades = "" And DataVariables.EastHasDiscardedSpades = "") Then
+                  If (DataVariables.SouthHasTrumpedSpades = "" And DataVariables.SouthHasDiscardedSpades = "") Then
                      If DataVariables.WestOriginalSpadeCount >= 5 Then
                         Reply = ""
                         Exit Sub
@@ -71,10 +66,8 @@ Partial Module WestSharedCode
             ' Hearts, clubs and diamonds repeat the spade rules with their own flags and West
             ' counts, so all four blocks must be changed together.
             If DataVariables.NorthHasTrumpedHearts = "" And DataVariables.NorthHasDiscardedHearts = "" Then
-               HasntTrumped = (DataVariables.EastHasTrumpedHearts = "" And DataVariables.EastHasDiscardedHearts = "")
-               If HasntTrumped Then
-                  HasDiscarded = (DataVariables.SouthHasTrumpedHearts = "" And DataVariables.SouthHasDiscardedHearts = "")
-                  If HasDiscarded Then
+               If (DataVariables.EastHasTrumpedHearts = "" And DataVariables.EastHasDiscardedHearts = "") Then
+                  If (DataVariables.SouthHasTrumpedHearts = "" And DataVariables.SouthHasDiscardedHearts = "") Then
                      If DataVariables.WestOriginalHeartCount >= 5 Then
                         Reply = ""
                         Exit Sub
@@ -106,10 +99,8 @@ Partial Module WestSharedCode
             Exit Sub
          Else
             If DataVariables.NorthHasTrumpedClubs = "" And DataVariables.NorthHasDiscardedClubs = "" Then
-               HasntTrumped = (DataVariables.EastHasTrumpedClubs = "" And DataVariables.EastHasDiscardedClubs = "")
-               If HasntTrumped Then
-                  HasDiscarded = (DataVariables.SouthHasTrumpedClubs = "" And DataVariables.SouthHasDiscardedClubs = "")
-                  If HasDiscarded Then
+               If (DataVariables.EastHasTrumpedClubs = "" And DataVariables.EastHasDiscardedClubs = "") Then
+                  If (DataVariables.SouthHasTrumpedClubs = "" And DataVariables.SouthHasDiscardedClubs = "") Then
                      If DataVariables.WestOriginalClubCount >= 5 Then
                         Reply = ""
                         Exit Sub
@@ -141,10 +132,8 @@ Partial Module WestSharedCode
             Exit Sub
          Else
             If DataVariables.NorthHasTrumpedDiamonds = "" And DataVariables.NorthHasDiscardedDiamonds = "" Then
-               HasntTrumped = (DataVariables.EastHasTrumpedDiamonds = "" And DataVariables.EastHasDiscardedDiamonds = "")
-               If HasntTrumped Then
-                  HasDiscarded = (DataVariables.SouthHasTrumpedDiamonds = "" And DataVariables.SouthHasDiscardedDiamonds = "")
-                  If HasDiscarded Then
+               If (DataVariables.EastHasTrumpedDiamonds = "" And DataVariables.EastHasDiscardedDiamonds = "") Then
+                  If (DataVariables.SouthHasTrumpedDiamonds = "" And DataVariables.SouthHasDiscardedDiamonds = "") Then
                      If DataVariables.WestOriginalDiamondCount >= 5 Then
                         Reply = ""
                         Exit Sub
