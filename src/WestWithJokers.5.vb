@@ -24,13 +24,13 @@ Partial Module WestWithJokers
         ' when that joker is in the hand.
         Dim jokerValue(0 To 0) As String
         ReDim jokerValue(0 To 2)
-        Dim TmpSuit As String
+        Dim JokersPlaced As String
         Dim jokerPicture(0 To 0) As Image
         ReDim jokerPicture(0 To 2)
 
-        ' TmpSuit becomes "Y" once the trump jokers have been placed, so they are inserted at most
+        ' JokersPlaced becomes "Y" once the trump jokers have been placed, so they are inserted at most
         ' once per call.
-        TmpSuit = ""
+        JokersPlaced = ""
         Dim SpadeStartAt As Integer
         Dim SpadeEndAt As Integer
         Dim HeartStartAt As Integer
@@ -122,20 +122,20 @@ Load_Suit:
         WestClubEndAt = -1
         WestDiamondStartAt = -1
         WestDiamondEndAt = -1
-        TmpSuit = ""
+        JokersPlaced = ""
 Load_Spades:
         ' WestTotalSpadeCount still holds the value from before this call; it is overwritten only
         ' after the loop. When trumps are spades and West holds none, the jokers go into slots 0
         ' and 1 on the first pass.
         If WestTotalSpadeCount = 0 Then
-            If TmpSuit = "" Then
+            If JokersPlaced = "" Then
                 If PlayTrumpSuit = "S" Then
                     ' The start is taken before the jokers are written, so the spade range begins
                     ' at the first joker.
                     If SpadeStartAt = -1 Then
                         SpadeStartAt = WestPictureCounter
                     End If
-                    TmpSuit = "Y"
+                    JokersPlaced = "Y"
                     WestHighestRemainingTrumpValue = 0
                     WestLowestRemainingTrumpValue = 0
                     WestHighestRemainingSpadeValue = 0
@@ -174,9 +174,9 @@ Load_Spades:
             End If
             ' When spades are trump and West holds spades, the jokers are inserted directly before
             ' the first spade.
-            If TmpSuit = "" Then
+            If JokersPlaced = "" Then
                 If PlayTrumpSuit = "S" Then
-                    TmpSuit = "Y"
+                    JokersPlaced = "Y"
                     WestHighestRemainingTrumpValue = 0
                     WestLowestRemainingTrumpValue = 0
                     WestHighestRemainingSpadeValue = 0
@@ -215,12 +215,12 @@ Load_Spades:
             ' This is reached only for a card that is not a spade. A void trump heart suit
             ' therefore receives its jokers right after the last spade.
             If WestTotalHeartCount = 0 Then
-                If TmpSuit = "" Then
+                If JokersPlaced = "" Then
                     If PlayTrumpSuit = "H" Then
                         If HeartStartAt = -1 Then
                             HeartStartAt = WestPictureCounter
                         End If
-                        TmpSuit = "Y"
+                        JokersPlaced = "Y"
                         WestHighestRemainingTrumpValue = 0
                         WestLowestRemainingTrumpValue = 0
                         WestHighestRemainingHeartValue = 0
@@ -252,9 +252,9 @@ Load_Spades:
                 If HeartStartAt = -1 Then
                     HeartStartAt = WestPictureCounter
                 End If
-                If TmpSuit = "" Then
+                If JokersPlaced = "" Then
                     If PlayTrumpSuit = "H" Then
-                        TmpSuit = "Y"
+                        JokersPlaced = "Y"
                         WestHighestRemainingTrumpValue = 0
                         WestLowestRemainingTrumpValue = 0
                         WestHighestRemainingHeartValue = 0
@@ -294,12 +294,12 @@ Load_Spades:
                 ' This check runs only for cards that are neither spades nor hearts. A void trump
                 ' club suit therefore gets its jokers right after the hearts.
                 If WestTotalClubCount = 0 Then
-                    If TmpSuit = "" Then
+                    If JokersPlaced = "" Then
                         If PlayTrumpSuit = "C" Then
                             If ClubStartAt = -1 Then
                                 ClubStartAt = WestPictureCounter
                             End If
-                            TmpSuit = "Y"
+                            JokersPlaced = "Y"
                             WestHighestRemainingTrumpValue = 0
                             WestLowestRemainingTrumpValue = 0
                             WestHighestRemainingClubValue = 0
@@ -332,9 +332,9 @@ Load_Spades:
                     If ClubStartAt = -1 Then
                         ClubStartAt = WestPictureCounter
                     End If
-                    If TmpSuit = "" Then
+                    If JokersPlaced = "" Then
                         If PlayTrumpSuit = "C" Then
-                            TmpSuit = "Y"
+                            JokersPlaced = "Y"
                             WestHighestRemainingTrumpValue = 0
                             WestLowestRemainingTrumpValue = 0
                             WestHighestRemainingClubValue = 0
@@ -372,12 +372,12 @@ Load_Spades:
                     ' trailing slots left by removed jokers. A void trump diamond suit therefore
                     ' still gets its jokers at the end.
                     If WestTotalDiamondCount = 0 Then
-                        If TmpSuit = "" Then
+                        If JokersPlaced = "" Then
                             If PlayTrumpSuit = "D" Then
                                 If DiamondStartAt = -1 Then
                                     DiamondStartAt = WestPictureCounter
                                 End If
-                                TmpSuit = "Y"
+                                JokersPlaced = "Y"
                                 WestHighestRemainingTrumpValue = 0
                                 WestLowestRemainingTrumpValue = 0
                                 WestHighestRemainingDiamondValue = 0
@@ -412,9 +412,9 @@ Load_Spades:
                         If DiamondStartAt = -1 Then
                             DiamondStartAt = WestPictureCounter
                         End If
-                        If TmpSuit = "" Then
+                        If JokersPlaced = "" Then
                             If PlayTrumpSuit = "D" Then
-                                TmpSuit = "Y"
+                                JokersPlaced = "Y"
                                 WestHighestRemainingTrumpValue = 0
                                 WestLowestRemainingTrumpValue = 0
                                 WestHighestRemainingDiamondValue = 0
