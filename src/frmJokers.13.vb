@@ -415,8 +415,8 @@ Partial Public Class frmJokers
         W11.Image = SortedWestHand(10)
         W12.Image = SortedWestHand(11)
         Respond = MsgBox("Reshow your hand also?", MsgBoxStyle.YesNo, "Bid 2 Go® Bidwhist - EVALUATION SYSTEM")
-        ' 7 is the value MsgBox returns for No. Answering No leaves South's cards unchanged.
-        If Respond = vbNo Then Exit Sub
+        ' Answering No leaves South's cards unchanged.
+        If Respond = MsgBoxResult.No Then Exit Sub
         S1.Image = Nothing
         S2.Image = Nothing
         S3.Image = Nothing
