@@ -186,14 +186,14 @@ Partial Module West
                 End If
             End If
             If DataVariables.CurrentDealer = 1 And Trim(frmPlayTable.WBB.Text) = "North" Then
-                If DataVariables.SelectedWestTrumpSuit = "N" Then
+                If DataVariables.SelectedNorthTrumpSuit = "N" Then
                     If DataVariables.SouthNorthBoard <= -5 Then
                         Exit Sub
                     End If
-                    If DataVariables.SouthNorthBoard <= -2 And DataVariables.SelectedWestBid = 3 Then
+                    If DataVariables.SouthNorthBoard <= -2 And DataVariables.SelectedNorthBid = 3 Then
                         Exit Sub
                     End If
-                    If DataVariables.SelectedEastBid >= 3 And DataVariables.EastHandDirection = DataVariables.WestHandDirection Then
+                    If DataVariables.SelectedEastBid >= 3 And DataVariables.EastHandDirection = DataVariables.NorthHandDirection Then
                         Exit Sub
                     End If
                     If DataVariables.SelectedWestBid >= 3 And DataVariables.WestHandDirection = DataVariables.NorthHandDirection Then
@@ -223,7 +223,7 @@ Partial Module West
                         If DataVariables.WestHandDirection = DataVariables.NorthHandDirection Then
                             Exit Sub
                         End If
-                        If DataVariables.SelectedEastBid > 0 And DataVariables.EastHandDirection = DataVariables.WestHandDirection Then
+                        If DataVariables.SelectedEastBid > 0 And DataVariables.EastHandDirection = DataVariables.NorthHandDirection Then
                             Exit Sub
                         End If
                         If DataVariables.EastWestHasBump = "Y" Then

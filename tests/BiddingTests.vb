@@ -118,6 +118,40 @@ Public Class BiddingTests
     End Sub
 
     <Fact>
+    Public Sub WestDealingWeighsNorthsNoTrumpBidByNorthsOwnRules()
+        InFreshFolder()
+        Dim Table = MainTable()
+        Table.Show()
+        Application.DoEvents()
+        ' West holds only middle cards: 7 5 3 8 of spades, 9 7 5 of hearts, 8 6 3 of clubs,
+        ' 9 7 5 of diamonds; it has no bid of its own and judges the hand downtown.
+        SortedWestHandSuit = Split("S S S H H H C C C D D D")
+        SortedWestHandValue = {8, 10, 12, 6, 8, 10, 7, 9, 12, 6, 8, 10}
+        Jokers = "N"
+        PlayHalfBid = "N"
+        EastWestBoard = 0
+        SouthNorthHasBump = ""
+        EastWestHasBump = ""
+        SelectedEastBid = 0
+
+        ' West deals; North holds 4 No Trump uptown with South/North 5 down, so West lets it stand.
+        CurrentDealer = 1
+        SouthNorthBoard = -5
+        SelectedNorthBid = "4"
+        SelectedNorthTrumpSuit = "N"
+        NorthHandDirection = "U"
+        WinningBidLevel = 4
+        WinningSuit = "No"
+        Table.WBB.Text = "North"
+        West.WestP()
+        Assert.Equal("D", WestHandDirection)
+        Assert.Equal("Pass Pass", Shows(Table.WHB, Table.WHD, Table.WS))
+        Assert.Equal("North", Table.WBB.Text)
+        Assert.Equal(4, WinningBidLevel)
+        CloseMainTable()
+    End Sub
+
+    <Fact>
     Public Sub NorthDealingCountsTheWinningLevelOnce()
         InFreshFolder()
         Dim Table = MainTable()
