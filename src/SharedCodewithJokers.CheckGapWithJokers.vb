@@ -81,9 +81,9 @@ Partial Module SharedCodewithJokers
                             Else  '** In this case I'm the bidder.
                                 ' Here Hand is neither the bidder, since that hand was routed out
                                 ' at the top, nor the bidder's partner. Whether the bidder holds
-                                ' the big joker decides which side is better. A bidder of S, or a
-                                ' flag other than "Y" or "", matches none of these tests and falls
-                                ' through to the shared settings below, which set Ans to "Y".
+                                ' the big joker decides which side is better. A flag other than "Y"
+                                ' or "" matches none of these tests and falls through to the shared
+                                ' settings below, which set Ans to "Y".
                                 If WinningBidder = "E" And EastBigJoker = "Y" Then
                                     '** East Hand has the JOKER
                                     Ans = "Y"
@@ -100,8 +100,8 @@ Partial Module SharedCodewithJokers
                                         BetterCard = MyCard
                                         GoTo ExitSub
                                     Else
-                                        If WinningBidder = "N" And NorthBigJoker = "Y" Then
-                                            '** North Hand has the JOKER
+                                        If WinningBidder = "N" And NorthBigJoker = "Y" Or WinningBidder = "S" And SouthBigJoker = "Y" Then
+                                            '** North or South Hand has the JOKER
                                             Ans = "Y"
                                             TheirCardBetter = ""
                                             StartGapSearch = TheirCard
@@ -124,8 +124,8 @@ Partial Module SharedCodewithJokers
                                                     BetterCard = MyCard
                                                     GoTo ExitSub
                                                 Else
-                                                    If WinningBidder = "N" And NorthBigJoker = "" Then
-                                                        '** North Hand Does Not have the JOKER???
+                                                    If WinningBidder = "N" And NorthBigJoker = "" Or WinningBidder = "S" And SouthBigJoker = "" Then
+                                                        '** North or South Hand Does Not have the JOKER???
                                                         Ans = ""
                                                         TheirCardBetter = "Y"
                                                         StartGapSearch = TheirCard
