@@ -123,7 +123,7 @@ Public Class BiddingTests
         Dim Table = MainTable()
         Table.Show()
         Application.DoEvents()
-        ' West holds only middle cards: 7 5 3 8 of spades, 9 7 5 of hearts, 8 6 3 of clubs,
+        ' West holds only middle cards: 7 5 3 of spades, 9 7 5 of hearts, 8 6 3 of clubs,
         ' 9 7 5 of diamonds; it has no bid of its own and judges the hand downtown.
         SortedWestHandSuit = Split("S S S H H H C C C D D D")
         SortedWestHandValue = {8, 10, 12, 6, 8, 10, 7, 9, 12, 6, 8, 10}
@@ -157,7 +157,7 @@ Public Class BiddingTests
         Dim Table = MainTable()
         Table.Show()
         Application.DoEvents()
-        ' North holds only middle cards: 7 5 3 8 of spades, 9 7 5 of hearts, 8 6 3 of clubs,
+        ' North holds only middle cards: 7 5 3 of spades, 9 7 5 of hearts, 8 6 3 of clubs,
         ' 9 7 5 of diamonds.
         SortedNorthHandSuit = Split("S S S H H H C C C D D D")
         SortedNorthHandValue = {8, 10, 12, 6, 8, 10, 7, 9, 12, 6, 8, 10}
